@@ -1,0 +1,3 @@
+Partial Class BaseDownInstall20260312
+
+End Class
