@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Public members of a Friend module are reachable only inside this assembly. Module fields are
 ''' shared and exist once per application domain.
 ''' </summary>
@@ -14,6 +14,7 @@ Friend Module Module1
     ''' </summary>
     <Obsolete("因语言增多缓存会影响一定性能,已暂停使用")>
     Public MLangNameCach As New Dictionary(Of String, Dictionary(Of String, String))
+    Public MLog As New Qt.Config.TextLog
 End Module
 
 ''' <summary>
