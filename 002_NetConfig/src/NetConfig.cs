@@ -105,6 +105,23 @@ namespace NetConfig
         /// at all.
         /// </summary>
         public ShowLogType LogSaveType = ShowLogType.Normal;
+        public bool IsDebug = false;
+        public bool ProjectIsNetCore = false;
+        public string MuLangAppName = "";
+        public string MuLangAppVersion = "";
+        public string BaseProjectLangWpfDllPath = "";
+        public string Project_ContentRegex = "";
+        public string ScanCustom_WpfResourcesPath = "";
+        public bool Bak_UserApplicationDataBak = false;
+        public bool ProjectSyn_IsAddLandDll = false;
+        public bool ProjectSyn_IsAddAppNamespace = false;
+        public bool ProjectSyn_IsAddLangAttr = false;
+        public bool ProjectSyn_IsAddLangMu = false;
+        public bool ProjectSyn_IsAutoEnabledFormLoaclizable = false;
+        public bool ProjectSyn_IsEanbleWpfMuAdd = false;
+        public bool ProjectSyn_IsEanbleWpfMuContentGet = false;
+        public bool ProjectSyn_IsSetShowLoang = false;
+        public string ProjectSyn_IsSetShowLoangValue = "";
     }
 
     /// <summary>
@@ -172,7 +189,12 @@ namespace NetConfig
     {
         FileName,
         Content,
-        FilePath
+        FilePath,
+        RelativeFilePath,
+        ImportAss,
+        ExportAss,
+        CopyAss,
+        ResxDefaultOutName
     }
 
     [Serializable]
@@ -222,7 +244,11 @@ namespace NetConfig
         ASPNET = 1,
         NetLib = 2,
         WpfForm = 3,
-        AspNetWebMvc = 4
+        AspNetWebMvc = 4,
+        Console = 5,
+        WCFApplication = 6,
+        WinUI = 7,
+        SetWinformGlobalization = 8
     }
 
     [Serializable]
@@ -230,7 +256,17 @@ namespace NetConfig
     {
         Resx = 0,
         Dll = 1,
-        Resx_Dll = 2
+        Resx_Dll = 2,
+        VS2010 = 3,
+        VS2017 = 4,
+        RICH2017 = 5,
+        Mode_SynOnlyUserCodeResx = 6,
+        Mode_AllProject = 7,
+        Mode_Custom = 8,
+        Manual_Custom = 9,
+        Auto_Default = 10,
+        Auto_ResxChange = 11,
+        FileName = 12
     }
 
     /// <summary>
@@ -244,7 +280,28 @@ namespace NetConfig
         Normal = 1,
         MuLog = 2,
         AllLog = 3,
-        No = 100
+        No = 100,
+        Debug = 4,
+        ShowMsg = 5,
+        Info = 6,
+        InfoLogType = 7,
+        ShowLog = 8,
+        None = 9,
+        LogShowTypeAll = 10,
+        Error = 11,
+        Lable = 12,
+        Log = 13,
+        Err = 14,
+        Success = 15,
+        ServerExclusive = 16,
+        File = 17,
+        Box = 18,
+        ErrorLogType = 19,
+        Warning = 20,
+        ShowStatus = 21,
+        Popup = 22,
+        d = 23,
+        Show = 24
     }
 
     /// <summary>
@@ -258,7 +315,16 @@ namespace NetConfig
         AddDllReferenced = 2,
         GetProjectConfigInfo = 3,
         ProjectBuild = 4,
-        FileCodeScan = 5
+        FileCodeScan = 5,
+        all_go = 6,
+        Release = 7,
+        Dll = 8,
+        ProjectInfo = 9,
+        CodeScan = 10,
+        FileContentScan_解密 = 11,
+        NewYSHO = 12,
+        ProjectQuoteScanBuild = 13,
+        GenResoucesBase = 14
     }
 
     /// <summary>

@@ -383,7 +383,7 @@ Public Class WinFormFileCodeScan
                 Select Case Mode
                     Case NetConfig.FileScanAssModeEnum.FileName
                         VAssStr = IO.Path.GetFileName(VTreeItem.FillPath)
-                    Case NetConfig.FileScanAssModeEnum.ContextCode
+                    Case NetConfig.FileScanAssModeEnum.Content
                         ' File nodes carry no scanned content, so their file name is used instead.
                         If VTreeItem.ImageIndex = 1 Or VTreeItem.ImageIndex = 2 Then
                             VAssStr = IO.Path.GetFileName(VTreeItem.FillPath)
@@ -632,7 +632,7 @@ Public Class WinFormFileCodeScan
             Case "AddAss_FileName"
                 AddAss(NetConfig.FileScanAssModeEnum.FileName)
             Case "AddAss_Context"
-                AddAss(NetConfig.FileScanAssModeEnum.ContextCode)
+                AddAss(NetConfig.FileScanAssModeEnum.Content)
             Case "AddAss_RelativePath"
                 AddAss(NetConfig.FileScanAssModeEnum.RelativeFilePath)
         End Select

@@ -275,9 +275,9 @@ Public Class AddProjectLangAttr
 
                     Dim DefLangFile As String = String.Empty
                     Select Case MConfig.ProjectLang
-                        Case ProjectLangEnum.CsLang
+                        Case ProjectLangEnum.Charp
                             DefLangFile = MessageTexts._92()
-                        Case ProjectLangEnum.VBLang
+                        Case ProjectLangEnum.VB
                             DefLangFile = MessageTexts._93()
                     End Select
 

@@ -46,8 +46,8 @@ Public Class BaseCommon
                         ' VContent is reassigned for each entry of this mode; both reductions give
                         ' the same result when repeated, so later entries see the same text.
                         VContent = IO.Path.GetFileName(VContent)
-                    Case NetConfig.FileScanAssModeEnum.FileNameAllPath
-                    Case NetConfig.FileScanAssModeEnum.FileNameNotProjectPath
+                    Case NetConfig.FileScanAssModeEnum.FilePath
+                    Case NetConfig.FileScanAssModeEnum.RelativeFilePath
                         VContent = VContent.Replace(IO.Path.GetDirectoryName(MConfig.BaseProjectFilePath) + "\", String.Empty)
                 End Select
                 If mKeyvaluepair.IsRegex Then

@@ -20,11 +20,11 @@ Public Class SetDefaultShowLang
             Dim VAsStr = MProject.CompilationOptions.MainTypeName
 
             ' 根据配置的项目类型进行分支处理
-            If MConfig.ProjectType = ProjectTypeEnum.WindowsFormsApp AndAlso MConfig.ProjectLang = ProjectLangEnum.VB Then
+            If MConfig.ProjectType = ProjectTypeEnum.WinForms AndAlso MConfig.ProjectLang = ProjectLangEnum.VB Then
                 ' VB 项目：定位窗体文件
                 VB_WinForm(VShwoLang)
 
-            ElseIf MConfig.ProjectType = ProjectTypeEnum.WindowsFormsApp AndAlso MConfig.ProjectLang = ProjectLangEnum.CSharp Then
+            ElseIf MConfig.ProjectType = ProjectTypeEnum.WinForms AndAlso MConfig.ProjectLang = ProjectLangEnum.Charp Then
                 ' C# 项目：基于语法分析
                 Dim entryPoint As IMethodSymbol = MCompilation.GetEntryPoint(System.Threading.CancellationToken.None)
                 ' A compilation without an entry point (for example a class library) yields
@@ -33,13 +33,13 @@ Public Class SetDefaultShowLang
                     WriteLog("入口点为:" & entryPoint.ToDisplayString, ShowLogType.Debug)
                     ProcessMethodNodeFull(VShwoLang, entryPoint)
                 End If
-            ElseIf MConfig.ProjectType = ProjectTypeEnum.WebApplication Then
+            ElseIf MConfig.ProjectType = ProjectTypeEnum.ASPNET Then
                 Dim entryPoint As IMethodSymbol = MCompilation.GetEntryPoint(System.Threading.CancellationToken.None)
                 If Not IsNothing(entryPoint) Then
                     WriteLog("入口点为:" & entryPoint.ToDisplayString, ShowLogType.Debug)
                     ProcessMethodNodeFull(VShwoLang, entryPoint)
                 End If
-            ElseIf MConfig.ProjectType = ProjectTypeEnum.WPFAPP Then
+            ElseIf MConfig.ProjectType = ProjectTypeEnum.WpfForm Then
                 ' WPF projects take a separate path that works on in-memory documents only.
                 WpfShowMainSet.WepShowSet()
             ElseIf MConfig.ProjectType = ProjectTypeEnum.WCFApplication Then
