@@ -40,7 +40,7 @@ Public Class AWpfHandler
                     End If
 
                     Dim VDict As KeyValuePair(Of String, String)() = VNeedResxList.ToArray()
-                    Arh.ProjectHnadler.GenResx(VDict, MConfig.ScanCustom_WpfResourcesPath)
+                    ProjectHost.ProjectHnadler.GenResx(VDict, MConfig.ScanCustom_WpfResourcesPath)
                     MInfo.Send(InfoType.Succ, "提取wpf可译内容成功，文件：".Mu() & IO.Path.GetFileName(Module1.MConfig.BaseSaveResxFilePath.ToPrgPath()), ShowLogType.Debug)
                     StringExtensions.WriteLog(Module1.MConfig.ScanCustom_WpfResourcesPath.ToPrgPath(), ShowLogType.Info)
                 Catch ex As Exception

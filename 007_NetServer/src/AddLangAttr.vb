@@ -176,7 +176,7 @@ Public Class AddLangAttr
             For Each attrList As AttributeListSyntax In root.DescendantNodes().OfType(Of AttributeListSyntax)()
                 For Each attr As VisualBasic.Syntax.AttributeSyntax In attrList.Attributes
                     If attr.Target IsNot Nothing AndAlso
-                       VisualBasicExtensions.IsKind(attr.Target.AttributeModifier, Microsoft.CodeAnalysis.VisualBasic.SyntaxKind.AssemblyKeyword) AndAlso
+                       Microsoft.CodeAnalysis.VisualBasicExtensions.IsKind(attr.Target.AttributeModifier, Microsoft.CodeAnalysis.VisualBasic.SyntaxKind.AssemblyKeyword) AndAlso
                        attr.Name.ToString().Contains(pureAttrName) Then
                         ' Returns the whole attribute list, not the single attribute, so
                         ' ProcessAttribute replaces every attribute in that list.

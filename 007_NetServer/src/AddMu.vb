@@ -39,7 +39,7 @@ Friend Class AddMu
             If IsAlreadyWrapped(node) Then Return MyBase.VisitLiteralExpression(node)
             ' Returning a new node replaces the literal. The rewriter does not visit the
             ' replacement again, so it cannot be wrapped twice in one pass.
-            Return CS.SyntaxFactory.ParseExpression(String.Format("Forms.FN(""{0}"")", node.ToString()))
+            Return CS.SyntaxFactory.ParseExpression(String.Format("Forms.FN({0})", node.ToString()))
         End Function
 
         Private Function IsTargetMethod(invocation As CS.Syntax.InvocationExpressionSyntax) As Boolean
@@ -126,7 +126,7 @@ Friend Class AddMu
             Dim invocation As VB.Syntax.InvocationExpressionSyntax = node.Ancestors().OfType(Of VB.Syntax.InvocationExpressionSyntax)().FirstOrDefault()
             If invocation Is Nothing OrElse Not IsTargetMethod(invocation) Then Return MyBase.VisitLiteralExpression(node)
             If IsAlreadyWrapped(node) Then Return MyBase.VisitLiteralExpression(node)
-            Return VB.SyntaxFactory.ParseExpression(String.Format("Forms.FN(""{0}"")", node.ToString()))
+            Return VB.SyntaxFactory.ParseExpression(String.Format("Forms.FN({0})", node.ToString()))
         End Function
 
         Private Function IsTargetMethod(invocation As VB.Syntax.InvocationExpressionSyntax) As Boolean

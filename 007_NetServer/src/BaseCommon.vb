@@ -255,7 +255,7 @@ Public Class BaseCommon
             VFileSavePath = MConfig.FileBackPath + IO.Path.GetFileName(mOldPath)
         End If
 
-        VFileSavePath = VFileSavePath.Replace("/", "\")
+        VFileSavePath = VFileSavePath.Replace("/", IO.Path.DirectorySeparatorChar)
 
         Dim mfileDirectory As String = IO.Path.GetDirectoryName(VFileSavePath)
         Dim mfilename As String = IO.Path.GetFileNameWithoutExtension(VFileSavePath)
@@ -266,7 +266,7 @@ Public Class BaseCommon
         ' free name is found. The directory itself is not created here.
         Do While IO.File.Exists(VFileSavePath)
             i += 1
-            VFileSavePath = mfileDirectory + "\" + mfilename + i.ToString + mfileExtension
+            VFileSavePath = mfileDirectory + IO.Path.DirectorySeparatorChar + mfilename + i.ToString + mfileExtension
         Loop
         Return VFileSavePath
     End Function

@@ -215,13 +215,13 @@ RunDef:
     ''' <returns></returns>
     Public Shared Function GetClient() As NetConnClient
         Try
-            Dim Binding As New NetNamedPipeBinding
+            Dim Binding As New NetTcpBinding
             ' The security mode must match the one used by the host's endpoint, or the channel
             ' will not open.
-            Binding.Security.Mode = NetNamedPipeSecurityMode.None
+            Binding.Security.Mode = SecurityMode.None
             Dim callback As New ClientCallback_
             Dim context As New InstanceContext(callback)
-            MClient = New NetConnClient(context, Binding, New System.ServiceModel.EndpointAddress(New System.Uri("net.pipe://localhost/" + MPipName.ToString + "/pipe")))
+            MClient = New NetConnClient(context, Binding, New System.ServiceModel.EndpointAddress(New System.Uri("net.tcp://localhost/" + MPipName.ToString + "/pipe")))
             MClient.Open()
             Return MClient
         Catch ex As Exception

@@ -19,9 +19,9 @@ Imports NetConfig
 ''' </summary>
 Public Class DocLangAttrableVisitorCharp
     Inherits CSharpSyntaxRewriter
-    Public VInfo As Arh.ProjectHnadler.DocItem = Nothing
+    Public VInfo As ProjectHost.ProjectHnadler.DocItem = Nothing
 
-    Public Sub New(ByRef Vitem As Arh.ProjectHnadler.DocItem)
+    Public Sub New(ByRef Vitem As ProjectHost.ProjectHnadler.DocItem)
         ' False skips structured trivia, so attribute text inside directives or documentation
         ' comments is never visited.
         MyBase.New(False)
@@ -35,12 +35,12 @@ Public Class DocLangAttrableVisitorCharp
             ' Only the first attribute is tested, by case-insensitive substring, so
             ' "MyMuteAttr" also matches. One list can be added under both keys.
             If node.Target.GetFirstToken().ValueText.ToLower() = "assembly".ToLower() AndAlso node.Attributes(0).Name.ToFullString().ToLower().IndexOf(V_Mute) > -1 Then
-                VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(NameOf(Arh.ProjectHnadler.DocItem.VSyntaxMuteList), node))
+                VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(NameOf(ProjectHost.ProjectHnadler.DocItem.VSyntaxMuteList), node))
                 StringExtensions.WriteLog($"Scan Add Mute:{node.ToFullString()}---{node.GetLocation.SourceTree.FilePath}", ShowLogType.Debug)
             End If
 
             If node.Target.GetFirstToken().ValueText.ToLower() = "assembly".ToLower() AndAlso node.Attributes(0).Name.ToFullString().ToLower().IndexOf(V_Reactiveui) > -1 Then
-                VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(NameOf(Arh.ProjectHnadler.DocItem.VSyntaxReactiveuiList), node))
+                VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(NameOf(ProjectHost.ProjectHnadler.DocItem.VSyntaxReactiveuiList), node))
                 StringExtensions.WriteLog($"Scan Add Reactiveui:{node.ToFullString()}---{node.GetLocation.SourceTree.FilePath}", ShowLogType.Debug)
             End If
         End If

@@ -11,6 +11,7 @@ Module StringExtensions
         If Not System.IO.Directory.Exists(vDir) Then System.IO.Directory.CreateDirectory(vDir)
     End Sub
 
+    <Runtime.CompilerServices.Extension>
     Public Function ToPrgPath(Content As String) As String
         Dim vBasePath As String = System.IO.Path.GetDirectoryName(Module1.MConfig.BaseProjectFilePath) & MessageTexts._143()
         ' Replace is case-sensitive and removes every occurrence of the base directory prefix, not
@@ -22,6 +23,7 @@ Module StringExtensions
     ''' Unlike the string overload, this one does not check IsWriteLog. Exceptions are still logged
     ''' when general logging is off, subject only to the LogSaveType level.
     ''' </summary>
+    <Runtime.CompilerServices.Extension>
     Public Sub WriteLog(PointTitle As String, ByRef ex As Exception, Optional VLogType As ShowLogType = ShowLogType.Normal)
         ' Levels above the configured LogSaveType are dropped, so a higher ShowLogType value means
         ' a more verbose entry.
@@ -60,6 +62,7 @@ Module StringExtensions
         End If
     End Function
 
+    <Runtime.CompilerServices.Extension>
     Public Sub WriteLog(Content As String, Optional VLogType As ShowLogType = ShowLogType.Normal)
         If Not Module1.MConfig.IsWriteLog Then Return
         If VLogType > Module1.MConfig.LogSaveType Then Return
@@ -110,7 +113,7 @@ Module Module1
     ''' from the build directory at most once. Returning Nothing lets the default resolution
     ''' continue.
     ''' </summary>
-    Private Function vResolving(arg1 As Runtime.Loader.AssemblyLoadContext, arg2 As Reflection.AssemblyName) As Reflection.Assembly
+    Friend Function vResolving(arg1 As Runtime.Loader.AssemblyLoadContext, arg2 As Reflection.AssemblyName) As Reflection.Assembly
         Dim b = arg2
         SyncLock LockAssemblies
             Dim FoundedAssembly As Reflection.Assembly = Nothing

@@ -10,5 +10,10 @@ Public Enum IServerCallbackType As Integer
 	''' </summary>
 	<Runtime.Serialization.EnumMember()>
 	TestConn = 0
+	''' <summary>
+	''' Asks the helper to call ConnDebug back.
+	''' </summary>
+	<Runtime.Serialization.EnumMember()>
+	Debug = 1
 End Enum
 End Namespace

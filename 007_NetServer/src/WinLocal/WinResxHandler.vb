@@ -83,7 +83,7 @@ Namespace WinLocal
                     Dim VClass As String = symbol.Name
                     ' Built from the code file, not the designer file: C:\p\Form1.vb gives
                     ' C:\p\Form1.Designer.resx.
-                    Dim VFullPath As String = IO.Path.GetDirectoryName(obj_Doc.FilePath) & "\" & IO.Path.GetFileNameWithoutExtension(obj_Doc.FilePath) & ".Designer.resx"
+                    Dim VFullPath As String = IO.Path.GetDirectoryName(obj_Doc.FilePath) & IO.Path.DirectorySeparatorChar & IO.Path.GetFileNameWithoutExtension(obj_Doc.FilePath) & ".Designer.resx"
                     ' Sent for every form or component before the skip checks below, so the host's
                     ' list of expected resx files does not depend on whether the designer file is
                     ' later changed.
@@ -176,7 +176,7 @@ Namespace WinLocal
                     If Not String.IsNullOrWhiteSpace(VnameSpace) Then VFullName = VFullName & VnameSpace & "."
                     VFullName = VFullName & ClassName
                 End If
-                VfullFilePath = IO.Path.GetDirectoryName(syntaxTree.FilePath) & "\" & VrestxNmae
+                VfullFilePath = IO.Path.GetDirectoryName(syntaxTree.FilePath) & IO.Path.DirectorySeparatorChar & VrestxNmae
                 ' Runs before GenResx writes to VfullFilePath, so the backup reflects the file's
                 ' prior state.
                 BaseCommon.FileBak(VfullFilePath, syntaxTree.Encoding.CodePage.ToString)
@@ -365,7 +365,7 @@ Namespace WinLocal
                     If Not String.IsNullOrWhiteSpace(VnameSpace) Then VFullName = VFullName & VnameSpace & "."
                     VFullName = VFullName & ClassName
                 End If
-                Dim VfullFilePath As String = IO.Path.GetDirectoryName(VDocTree.FilePath) & "\" & VrestxNmae
+                Dim VfullFilePath As String = IO.Path.GetDirectoryName(VDocTree.FilePath) & IO.Path.DirectorySeparatorChar & VrestxNmae
                 MInfo.Send(InfoType.Data, "Local", "计算RESX", String.Empty, {VfullFilePath, VFullName, VnameSpace, ClassName, VTimerToke}, ShowLogType.Debug)
             Catch ex As Exception
                 StringExtensions.WriteLog("生成线程出现错误" & VCurrentName, ex, ShowLogType.Error)

@@ -182,7 +182,7 @@ Public Class WindowsVisitVB
         VInitializeComponentMethodBlock = node.Parent
         VIsExistsInitializeComponent = True
 
-        Dim VIsExistsInitializeComponentInsertStr As String = Space(8) & String.Format("Dim {0} As New System.ComponentModel.ComponentResourceManager(GetType({0}))", ClassName) & GetFileCodeScan_NewRowStr()
+        Dim VIsExistsInitializeComponentInsertStr As String = Space(8) & String.Format("Dim {0} As New System.ComponentModel.ComponentResourceManager(GetType({0}))", ClassName) & BaseCommon.GetFileCodeScan_NewRowStr()
         VOpertion.Add(New FileTextEidt.ContentItem(FileTextEidt.ModeEnum.Add, VInitializeComponentMethodStatement.FullSpan.Start + VInitializeComponentMethodStatement.FullSpan.Length,
                                         VIsExistsInitializeComponentInsertStr))
 
@@ -425,10 +425,10 @@ Public Class WindowsVisitVB
                 If item.Key = "System.Windows.Forms.Form" Then
                     ' The form gets an AutoScaleDimensions line instead of ApplyResources. The
                     ' leading line break keeps the insert on its own line.
-                    IscludeCode = GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
                 Else
                     ' Example for Button1: resources.ApplyResources(Me.Button1, "Button1").
-                    IscludeCode = GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & BaseCommon.GetFileCodeScan_NewRowStr()
                 End If
                 VOpertion.Add(New FileTextEidt.ContentItem(FileTextEidt.ModeEnum.Add, StartVInsertStart,
                                             IscludeCode))
@@ -487,9 +487,9 @@ Public Class WindowsVisitVB
                 End If
 
                 If item.Key = "System.Windows.Forms.Form" Then
-                    IscludeCode = GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
                 Else
-                    IscludeCode = GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & BaseCommon.GetFileCodeScan_NewRowStr()
                 End If
                 VOpertion.Add(New FileTextEidt.ContentItem(FileTextEidt.ModeEnum.Add, StartVInsertStart,
                                             IscludeCode))
@@ -595,9 +595,9 @@ Public Class WindowsVisitVB
                                                        col.GetLocation.SourceSpan.Start,
                                                        col.GetLocation.SourceSpan.Length,
                                                        String.Empty))
-                            Dim ReplaceStr = $"{VResxName} = resources.GetString(""{VResxName}"")" & GetFileCodeScan_NewRowStr()
+                            Dim ReplaceStr = $"{VResxName} = resources.GetString(""{VResxName}"")" & BaseCommon.GetFileCodeScan_NewRowStr()
                             If tIsMedControl Then
-                                ReplaceStr = $"resources.ApplyResources({VResxName}, ""{VResxName}"")" & GetFileCodeScan_NewRowStr()
+                                ReplaceStr = $"resources.ApplyResources({VResxName}, ""{VResxName}"")" & BaseCommon.GetFileCodeScan_NewRowStr()
                             End If
                             VOpertion.Add(New FileTextEidt.ContentItem(
                                                        FileTextEidt.ModeEnum.Add,
@@ -625,7 +625,7 @@ Public Class WindowsVisitVB
                             If Not Common.RegexVerify(VEStr2, VRegex) Then
                                 Continue For
                             End If
-                            VEStr = String.Format("{0}.InitializeProperty(""{1}"",resources.GetString(""{1}""));", CtName, VEStr1) & GetFileCodeScan_NewRowStr()
+                            VEStr = String.Format("{0}.InitializeProperty(""{1}"",resources.GetString(""{1}""));", CtName, VEStr1) & BaseCommon.GetFileCodeScan_NewRowStr()
 
                             VOpertion.Add(New FileTextEidt.ContentItem(
                                                        FileTextEidt.ModeEnum.Remove,

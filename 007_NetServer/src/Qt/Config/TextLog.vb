@@ -3,7 +3,7 @@ Public Class TextLog
     Public VSaveFilePrefix, VSaveLogDir As String
     Private VLogFileSaveType As SaveTpye
     Public Sub New(LogFolder As String, Optional SaveFilePrefix As String = "", Optional SaveIntervalType As SaveTpye = SaveTpye.Day)
-        VSaveLogDir = Application.StartupPath + "\Log"
+        VSaveLogDir = AppContext.BaseDirectory + "\Log"
         VLogFileSaveType = SaveTpye.Day
         VSaveFilePrefix = String.Empty
 
@@ -14,13 +14,13 @@ Public Class TextLog
         Try
             ' A null, empty or whitespace-only folder falls back to the Log folder under the
             ' application's startup path.
-            If String.IsNullOrWhiteSpace(VSaveLogDir) Then VSaveLogDir = Application.StartupPath + "\Log"
+            If String.IsNullOrWhiteSpace(VSaveLogDir) Then VSaveLogDir = AppContext.BaseDirectory + "\Log"
         Catch ex As Exception
 
         End Try
     End Sub
     Public Sub New()
-        VSaveLogDir = Application.StartupPath + "\Log"
+        VSaveLogDir = AppContext.BaseDirectory + "\Log"
         VLogFileSaveType = SaveTpye.Day
         VSaveFilePrefix = String.Empty
     End Sub

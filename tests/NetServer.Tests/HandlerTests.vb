@@ -1,0 +1,73 @@
+Imports System.IO
+Imports NetConfig
+Imports NetServer
+Imports Xunit
+
+''' <summary>
+''' Each test writes a small project to a temp folder, opens it as ProjectHnadler does, and runs one
+''' handler job on it.
+''' </summary>
+<Collection("NetServer")>
+Public Class HandlerTests
+    Private Shared Function NewProject(VName As String, VProjXml As String, ParamArray VFiles As String()) As String
+        Dim VDir = Path.Combine(Path.GetTempPath(), "ns7-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(VDir)
+        Dim VProj = Path.Combine(VDir, VName)
+        File.WriteAllText(VProj, "<Project Sdk=""Microsoft.NET.Sdk""><PropertyGroup>" & VProjXml & "</PropertyGroup></Project>")
+        For i = 0 To VFiles.Length - 1 Step 2
+            File.WriteAllText(Path.Combine(VDir, VFiles(i)), VFiles(i + 1))
+        Next
+        Using VRestore = Process.Start(New ProcessStartInfo("dotnet", "restore """ & VProj & """") With {.RedirectStandardOutput = True})
+            VRestore.StandardOutput.ReadToEnd()
+            VRestore.WaitForExit()
+        End Using
+        Module1.MIsDebug = True
+        Module1.MLog = New NetServer.Qt.Config.TextLog(Path.Combine(VDir, "log"))
+        Module1.MConfig = New WorkConfigItem With {.BaseProjectFilePath = VProj, .FileBackPath = Path.Combine(VDir, "bak"),
+            .Project_ContentRegex = "你好", .BaseProjectLangDllPath = Path.Combine(VDir, "lib", "Lang.dll"), .LogSaveType = ShowLogType.Debug}
+        ProjectHost.ProjectHnadler.OpenProjectAsync(VProj).GetAwaiter().GetResult()
+        Return VProj
+    End Function
+
+    <Theory>
+    <InlineData("A.vbproj", "M.vb", "Module M" & vbLf & "Sub S()" & vbLf & "System.Windows.Forms.MessageBox.Show(""你好"")" & vbLf & "End Sub" & vbLf & "End Module")>
+    <InlineData("A.csproj", "M.cs", "class M { void S() { System.Windows.Forms.MessageBox.Show(""你好""); } }")>
+    Public Sub AddMuWrapsMessageText(VProjName As String, VFile As String, VCode As String)
+        Dim VProj = NewProject(VProjName, "<TargetFramework>net10.0</TargetFramework>", VFile, VCode)
+        AddMu.MessageAddMu().GetAwaiter().GetResult()
+        Assert.Contains("Forms.FN(""你好"")", File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), VFile)))
+    End Sub
+
+    <Fact>
+    Public Sub AddGlobalNamespaceAddsImport()
+        Dim VProj = NewProject("A.vbproj", "<TargetFramework>net10.0</TargetFramework>", "M.vb", "Module M" & vbLf & "End Module")
+        AddGlobalNamespace.AddGlobalNamespaceSmart(VProj)
+        Dim VDoc = XDocument.Load(VProj)
+        Assert.Contains(VDoc.Descendants(), Function(i) i.Attributes().Any(Function(a) a.Value = MessageTexts._195))
+    End Sub
+
+    <Fact>
+    Public Sub AddDllReferenceAddsHintPath()
+        Dim VProj = NewProject("A.vbproj", "<TargetFramework>net10.0</TargetFramework>", "M.vb", "Module M" & vbLf & "End Module")
+        AddDllReference.AddDllReferenceIfMissing(VProj)
+        Dim VRef = XDocument.Load(VProj).Descendants().Single(Function(i) i.Attributes().Any(Function(a) a.Value = MessageTexts._195))
+        Assert.Equal(Module1.MConfig.BaseProjectLangDllPath, VRef.Elements().Single().Value)
+    End Sub
+
+    <Fact>
+    Public Sub WinResxHandlerMakesFormLocalizable()
+        Dim VProj = NewProject("A.vbproj", "<TargetFramework>net48</TargetFramework><MyType>Empty</MyType></PropertyGroup><ItemGroup><Reference Include=""System.Windows.Forms"" /><PackageReference Include=""Microsoft.NETFramework.ReferenceAssemblies.net48"" Version=""1.0.3"" /></ItemGroup><PropertyGroup>",
+            "Form1.vb", "Public Class Form1" & vbLf & "End Class",
+            "Form1.Designer.vb", "Partial Class Form1" & vbLf & "Inherits System.Windows.Forms.Form" & vbLf &
+            "Private Sub InitializeComponent()" & vbLf & "Me.Button1 = New System.Windows.Forms.Button()" & vbLf & "Me.SuspendLayout()" & vbLf &
+            "Me.Button1.Text = ""你好""" & vbLf & "Me.ResumeLayout(False)" & vbLf & "End Sub" & vbLf &
+            "Friend WithEvents Button1 As System.Windows.Forms.Button" & vbLf & "End Class")
+        Module1.MConfig.FileCodeScan_WinLocal_EnabledCachSet = False
+        NetServer.WinLocal.WinResxHandler.StartHandler()
+        Dim VDir = Path.GetDirectoryName(VProj)
+        Assert.Contains("你好", File.ReadAllText(Path.Combine(VDir, "form1.Designer.resx")))
+        Dim VDesigner = File.ReadAllText(Path.Combine(VDir, "Form1.Designer.vb"))
+        Assert.Contains("ComponentResourceManager(GetType(Form1))", VDesigner)
+        Assert.DoesNotContain("""你好""", VDesigner)
+    End Sub
+End Class
