@@ -179,10 +179,14 @@ Namespace DevExpress.Utils
 
     Public Class ToolTipController
         Inherits Component
+        Private ReadOnly Tip As New ToolTip
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
+        End Sub
+        Public Sub SetSuperTip(control As Control, superTip As SuperToolTip)
+            Tip.SetToolTip(control, superTip.ToString())
         End Sub
     End Class
 
