@@ -247,12 +247,12 @@ Namespace DevExpress.Utils.Svg
     <Serializable>
     Public Class SvgImage
         Public Property Data As Byte()
-        Public Shared Function FromStream(stream As IO.Stream) As SvgImage
+        Public Sub New(stream As IO.Stream)
             Using ms As New IO.MemoryStream()
                 stream.CopyTo(ms)
-                Return New SvgImage With {.Data = ms.ToArray()}
+                Data = ms.ToArray()
             End Using
-        End Function
+        End Sub
     End Class
 End Namespace
 
