@@ -4,7 +4,7 @@ Imports System.Text
 Imports MultiLangDll
 Imports NetConfig
 Imports ElsaNix.BaseCommonClass
-Imports ElsaNix.xCustomControl.ResxSynTypeData
+Imports ElsaNix.ResxSynTypeData
 Imports ElsaNix.Qt.Config
 Imports ElsaNix.Qt.Serialization2
 
@@ -585,7 +585,7 @@ Public Class BaseConfig
 
             MShowInfo.Show(InfoType.Info, "BaseConfig.Save:开始存储Config文件……".Mu)
             ' Serializes this instance, while the version upgrade saves through MConfig.
-            Dim ConfigJsonStr = Serialization.DataSerialization(Of BaseConfig)(Me)
+            Dim ConfigJsonStr = Serialization.DataSerialization(Me)
             ' The whole file is replaced. Encoding.UTF8 writes a byte order mark at the start.
             IO.File.WriteAllText(MConfigFilePath, ConfigJsonStr, System.Text.Encoding.UTF8)
             MShowInfo.Show(InfoType.Info, "BaseConfig.Save:存储Config文件完成".Mu)

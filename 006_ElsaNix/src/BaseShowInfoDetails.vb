@@ -10,7 +10,7 @@ Public Class BaseShowInfoDetails
     Private Sub 保存到文件ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 保存到文件ToolStripMenuItem.Click
         Try
             Dim MSfileDialog = New SaveFileDialog
-            MSfileDialog.FileName = Now.ToString(Qt.Comm.HSTime2Time(FormatType.ShortDashTime))
+            MSfileDialog.FileName = Now.ToString(Qt.Comm.HSTime2Time(Qt.Comm.FormatType.ShortDashTime))
             MSfileDialog.Filter = "文本文件(*.txt)".Mu + "|*.txt"
             Dim result = MSfileDialog.ShowDialog()
             ' A cancelled dialog writes nothing. Write errors reach the message box below.

@@ -145,7 +145,7 @@ Partial Public Class BaseTaske
         End If
 
         ' Only the first resolved address is used.
-        Dim VIpString As String = VIpHostEntry.AddressList.ToArray.Item(0).ToString
+        Dim VIpString As String = VIpHostEntry.AddressList(0).ToString
         VServerIpAddress = VIpString
 
         Return True

@@ -48,7 +48,7 @@ Partial Public Class CodeSynCach
 
     End Function
 
-    Public Sub AddItem(FullPath As String, SortFilePath As String)
+    Public Sub AddItem(FullPath As String, SortFilePath As String) Implements NetConfig.ICodeSynCach.AddItem
         Try
             If IO.File.Exists(FullPath) = False Then
                 Exit Sub
@@ -73,7 +73,7 @@ Partial Public Class CodeSynCach
         End Try
     End Sub
 
-    Public Function IsCach(FullPath As String, SortFilePath As String) As Boolean
+    Public Function IsCach(FullPath As String, SortFilePath As String) As Boolean Implements NetConfig.ICodeSynCach.IsCach
         Dim VSession1 As Session = Nothing
         ' Without a resx hash no lookup is made, and every file counts as not cached.
         If Me.CodeResxFileMd5 = String.Empty Then
@@ -119,7 +119,7 @@ Partial Public Class CodeSynCach
         Dim VFullPath As String = MConfig.GetLangDirPath & "\_FuncOther\DbData\x_code_resx.xml"
         Return VFullPath
     End Function
-    Public Sub Save()
+    Public Sub Save() Implements NetConfig.ICodeSynCach.Save
         If Me.NewList.Count <= 0 Then
             Exit Sub
         End If
@@ -158,6 +158,7 @@ Partial Public Class CodeSynCach
 
     End Sub
 
+    <Persistent("CodeSynData")>
     Public Class CodeSyncRecord
         Inherits XPLiteObject
         Sub New()
@@ -177,7 +178,7 @@ Partial Public Class CodeSynCach
     End Class
 
 
-    Public Sub Close()
+    Public Sub Close() Implements NetConfig.ICodeSynCach.Close
         Try
 
             Me.VSession.Disconnect()

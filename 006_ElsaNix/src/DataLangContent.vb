@@ -18,6 +18,7 @@ Public Class DataLangContent
     ''' ends.
     ''' </summary>
     <DevExpress.Xpo.Association("StudentClasses")>
+    <DevExpress.Xpo.Persistent("Lang")>
     Public ClassA As DataLang
     Private _SourcesContent As String
     Public Property SourcesContent As String

@@ -8,6 +8,7 @@ Partial Public Class FileCodeScan_ResultData
     ''' <summary>
     ''' One persisted code-scan result per row.
     ''' </summary>
+    <Persistent("FileCodeScan_ResultData")>
     Public Class ResultData : Inherits XPLiteObject
         Private _Id As Integer
         ''' <summary>

@@ -1,6 +1,6 @@
 Public Class MessageBoxHelper
 
-    Public Shared Function Show_(ByVal VContent As String, ByVal VType As MsgBoxStyle, ByVal vTitle As String, Optional ByVal Mef As Form = Nothing) As DialogResult
+    Public Shared Function Show_(ByVal VContent As String, Optional ByVal VType As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional ByVal vTitle As String = "", Optional ByVal Mef As Form = Nothing) As DialogResult
         Dim MMsgbox1 As New MessageBoxHelper
         MMsgbox1.LabelControl1.Text = VContent
         MMsgbox1.LabelControl1.ToolTip = MMsgbox1.LabelControl1.Text

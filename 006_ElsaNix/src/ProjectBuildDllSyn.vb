@@ -8,6 +8,7 @@ Partial Public Class ProjectBuildDllSyn
     Public NewList As New List(Of DllSynCach)
     Public UpdateList As New List(Of UpdateItem)
 
+    <DevExpress.Xpo.Persistent("Cach")>
     Public Class DllSynCach
         Inherits DevExpress.Xpo.XPLiteObject
         Public Sub New()

@@ -47,7 +47,7 @@ Public Class StartForm
     ''' invisible and only hosts the dialogs.
     ''' </summary>
     Private Sub StartForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        QT.Computer.AdministratorRun.Administrators()
+        QT.Computer.AdministratorRun.VAdministratorRun()
         QT.Computer.BaseUpdateVerification.CheckUpdataVerier()
 
         ' The arguments are joined with no separator, so the flag matches anywhere in the argument

@@ -125,20 +125,20 @@ Public Class ThCharCount
                                  Try
                                      Dim st As New SuperToolTip
                                      st.Items.Add("未汉化:".Mu() & VNoThAll.ToString & "字节".Mu() & vbCrLf & "总计:".Mu() & AllThAll.ToString & "字节".Mu())
-                                     MBaseFrom.VReImage.CurrentItem.SuperTip = st
+                                     MBaseFrom.VReImage.Vi.SuperTip = st
 
                                      If MConfig.Count_DefaultShowNoThCount Then
-                                         MBaseFrom.VReImage.CurrentItem.Text = "未汉化:".Mu() & BaseCommon.GetCountName(VNoThAll).ToString
+                                         MBaseFrom.VReImage.Vi.Text = "未汉化:".Mu() & BaseCommon.GetCountName(VNoThAll).ToString
                                      Else
-                                         MBaseFrom.VReImage.CurrentItem.Text = "总计:".Mu() & BaseCommon.GetCountName(AllThAll).ToString
+                                         MBaseFrom.VReImage.Vi.Text = "总计:".Mu() & BaseCommon.GetCountName(AllThAll).ToString
                                      End If
                                      ' This replaces the progress image set in StartCount.
                                      If MBaseFrom.VReImage.VPress Then
-                                         MBaseFrom.VReImage.CurrentItem.Image = BaseForm.ReImage.GetHoveredImage
+                                         MBaseFrom.VReImage.Vi.Image = BaseForm.ReImage.GetHoveredImage
                                      Else
-                                         MBaseFrom.VReImage.CurrentItem.Image = BaseForm.ReImage.GetNormalImage
+                                         MBaseFrom.VReImage.Vi.Image = BaseForm.ReImage.GetNormalImage
                                      End If
-                                     MBaseFrom.VReImage.CurrentItem.Enabled = True
+                                     MBaseFrom.VReImage.Vi.Enabled = True
                                  Catch ex As Exception
                                      Mlog.WriteLog($"计算汉化率M错误0", ex, Qt.Config.TextLog.ShowLogType.Normal)
                                  End Try
@@ -156,10 +156,10 @@ Public Class ThCharCount
         End If
 
         ' Disabling the item stops a second count until UpdateData re-enables it on the UI thread.
-        MBaseFrom.VReImage.CurrentItem.Enabled = False
-        MBaseFrom.VReImage.CurrentItem.ImageOptions.Image = BaseForm.ReImage.ProgressGif
-        MBaseFrom.VReImage.CurrentItem.Text = "计算中"
-        MBaseFrom.VReImage.CurrentItem.SuperTip = Nothing
+        MBaseFrom.VReImage.Vi.Enabled = False
+        MBaseFrom.VReImage.Vi.ImageOptions.Image = BaseForm.ReImage.ProgressGif
+        MBaseFrom.VReImage.Vi.Text = "计算中"
+        MBaseFrom.VReImage.Vi.SuperTip = Nothing
         ' Start() passes no argument, so IsOnlySynUserCodeResx arrives as False. The totals are
         ' shared fields, so only one count may run at a time.
         Dim ggg As New Thread(AddressOf CountHandler)

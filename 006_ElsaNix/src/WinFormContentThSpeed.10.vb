@@ -22,21 +22,21 @@ Partial Public Class WinFormContentThSpeed
             ' Lets pending window messages run between build steps, so event handlers can run
             ' while the page is only partly built.
             Application.DoEvents()
-            ProjectTh_Panel_Left = New DevExpress.XtraEditors.PanelControl()
-            ProjectTh_Panel_Left_User = New DevExpress.Utils.Layout.TablePanel()
-            ProjectTh_Panel_Left_FileList = New DevExpress.XtraEditors.XtraScrollableControl()
-            ProjectTh_Panel_Right = New DevExpress.XtraEditors.PanelControl()
-            ProjectTh_Panel_Right_GaugeControl = New DevExpress.XtraGauges.Win.GaugeControl()
-            ProjectTh_Panel_Right_ChartControl = New DevExpress.XtraCharts.ChartControl()
-            ProjectTh_Panel_Right_GridControl = New DevExpress.XtraGrid.GridControl()
-            ProjectTh_Panel_Right_GridControl_Gridview = New DevExpress.XtraGrid.Views.Grid.GridView()
-            ProjectTh_MasterGridControl = New DevExpress.XtraGrid.GridControl()
+            VBase.ProjectTh_Panel_Left = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Left_User = New DevExpress.Utils.Layout.TablePanel()
+            VBase.ProjectTh_Panel_Left_FileList = New DevExpress.XtraEditors.XtraScrollableControl()
+            VBase.ProjectTh_Panel_Right = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Right_GaugeControl = New DevExpress.XtraGauges.Win.GaugeControl()
+            VBase.ProjectTh_Panel_Right_ChartControl = New DevExpress.XtraCharts.ChartControl()
+            VBase.ProjectTh_Panel_Right_GridControl = New DevExpress.XtraGrid.GridControl()
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview = New DevExpress.XtraGrid.Views.Grid.GridView()
+            VBase.ProjectTh_MasterGridControl = New DevExpress.XtraGrid.GridControl()
             Dim ProjectTh_Panel_Top = New DevExpress.XtraEditors.PanelControl()
 
             ' WinForms docks controls in reverse z-order. After the master grid is brought to the
             ' front, the right and left panels take the full height first, and this top panel sits
             ' between them.
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Top)
+            VBase.ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Top)
             ProjectTh_Panel_Top.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
             ProjectTh_Panel_Top.Dock = DockStyle.Top
             ' With Dock Top, only the height of 200 applies; the width stretches to the page.
@@ -47,80 +47,80 @@ Partial Public Class WinFormContentThSpeed
             ' Elapsed is raised on a thread-pool thread because no SynchronizingObject is set, so
             ' the handler must marshal any control updates to the UI thread. The timer is created
             ' stopped and fires every 1000 ms once enabled.
-            ProjectTh_MasterTop_SpeedTimer = New System.Timers.Timer
+            VBase.ProjectTh_MasterTop_SpeedTimer = New System.Timers.Timer
             ' Starts with a Nothing key and a value of 0, so the handler must cope with a Nothing
             ' key before the first real value arrives.
-            ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)
-            ProjectTh_MasterTop_SpeedTimer.Interval = 1000
+            VBase.ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)
+            VBase.ProjectTh_MasterTop_SpeedTimer.Interval = 1000
 
-            AddHandler ProjectTh_MasterTop_SpeedTimer.Elapsed, AddressOf ProjectTh_MasterTop_SpeedTimerElapsed
+            AddHandler VBase.ProjectTh_MasterTop_SpeedTimer.Elapsed, AddressOf ProjectTh_MasterTop_SpeedTimerElapsed
             Application.DoEvents()
 
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Left)
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Right)
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_MasterGridControl)
-            ProjectTh_Panel_Left.MinimumSize = New Size(250, 100)
-            ProjectTh_Panel_Left.Dock = DockStyle.Left
-            ProjectTh_Panel_Left.Padding = New Padding(0, 25, 5, 0)
-            ProjectTh_Panel_Right.MinimumSize = New Size(250, 100)
-            ProjectTh_Panel_Right.Padding = New Padding(5, 0, 0, 0)
-            ProjectTh_Panel_Right.Dock = DockStyle.Right
-            ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_MasterGridControl.Dock = DockStyle.Fill
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_Panel_Left)
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_Panel_Right)
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_MasterGridControl)
+            VBase.ProjectTh_Panel_Left.MinimumSize = New Size(250, 100)
+            VBase.ProjectTh_Panel_Left.Dock = DockStyle.Left
+            VBase.ProjectTh_Panel_Left.Padding = New Padding(0, 25, 5, 0)
+            VBase.ProjectTh_Panel_Right.MinimumSize = New Size(250, 100)
+            VBase.ProjectTh_Panel_Right.Padding = New Padding(5, 0, 0, 0)
+            VBase.ProjectTh_Panel_Right.Dock = DockStyle.Right
+            VBase.ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_MasterGridControl.Dock = DockStyle.Fill
             ' The gauge is docked at the top of the left column. The file-list panel below fills
             ' the rest.
-            ProjectTh_Panel_Left.Controls.Add(ProjectTh_Panel_Right_GaugeControl)
-            ProjectTh_Panel_Right_GaugeControl.Dock = DockStyle.Top
+            VBase.ProjectTh_Panel_Left.Controls.Add(VBase.ProjectTh_Panel_Right_GaugeControl)
+            VBase.ProjectTh_Panel_Right_GaugeControl.Dock = DockStyle.Top
             Dim ProjectTh_Panel_Right_Left_Other = New DevExpress.XtraEditors.PanelControl()
             ProjectTh_Panel_Right_Left_Other.Padding = New Padding(0, 25, 0, 0)
             ProjectTh_Panel_Right_Left_Other.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Left.Controls.Add(ProjectTh_Panel_Right_Left_Other)
+            VBase.ProjectTh_Panel_Left.Controls.Add(ProjectTh_Panel_Right_Left_Other)
             ProjectTh_Panel_Right_Left_Other.Dock = DockStyle.Fill
             ' A Fill control must be at the front of the z-order so it docks last and takes only
             ' the space left by the gauge.
             ProjectTh_Panel_Right_Left_Other.BringToFront()
-            ProjectTh_Panel_Right_Left_Other.Controls.Add(ProjectTh_Panel_Left_FileList)
+            ProjectTh_Panel_Right_Left_Other.Controls.Add(VBase.ProjectTh_Panel_Left_FileList)
 
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Right_ChartControl)
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Right_GridControl)
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Left_User)
-            ProjectTh_Panel_Right_ChartControl.Dock = DockStyle.Top
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Right_ChartControl)
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Right_GridControl)
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Left_User)
+            VBase.ProjectTh_Panel_Right_ChartControl.Dock = DockStyle.Top
             ' Together with the next BringToFront, this sets the right column's docking order:
             ' user panel at the bottom first, then the chart at the top, then the grid in the
             ' remaining space.
-            ProjectTh_Panel_Right_ChartControl.BringToFront()
-            ProjectTh_Panel_Left_User.Dock = DockStyle.Bottom
-            ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
-            ProjectTh_Panel_Right_GridControl.BringToFront()
-            ProjectTh_Panel_Left.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Left_User.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right_GaugeControl.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right_GridControl_Gridview.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right_ChartControl.BringToFront()
+            VBase.ProjectTh_Panel_Left_User.Dock = DockStyle.Bottom
+            VBase.ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
+            VBase.ProjectTh_Panel_Right_GridControl.BringToFront()
+            VBase.ProjectTh_Panel_Left.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Left_User.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right_GaugeControl.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
 
             Application.DoEvents()
 
-            ProjectTh_VLeftUserButton = New DevExpress.XtraEditors.LabelControl
-            ProjectTh_VLeftUserButtonAllowUseCount = New DevExpress.XtraEditors.LabelControl
+            VBase.ProjectTh_VLeftUserButton = New DevExpress.XtraEditors.LabelControl
+            VBase.ProjectTh_VLeftUserButtonAllowUseCount = New DevExpress.XtraEditors.LabelControl
 
             ' Lets the bottom-docked user panel take its height from its contents.
-            ProjectTh_Panel_Left_User.AutoSize = True
-            ProjectTh_Panel_Left_User.Appearance.BackColor = Color.Transparent
+            VBase.ProjectTh_Panel_Left_User.AutoSize = True
+            VBase.ProjectTh_Panel_Left_User.Appearance.BackColor = Color.Transparent
 
-            ProjectTh_NavigationPageInitial_AddUser(ProjectTh_Panel_Left_User, ProjectTh_VLeftUserButton, ProjectTh_VLeftUserButtonAllowUseCount)
-
-            Application.DoEvents()
-
-            ProjectTh_Panel_Left_FileList.BackColor = Color.Black
-            ProjectTh_Panel_Left_FileList.RightToLeft = RightToLeft.No
-            ProjectTh_Panel_Left_FileList.Appearance.BackColor = Color.Transparent
-            ProjectTh_Panel_Left_FileList.Appearance.Options.UseBackColor = True
-
-            ProjectTh_DocumentManager_WidgetView_Sort_Th = New DocumentManager_WidgetView_Sort_Th(ProjectTh_Panel_Left_FileList)
+            ProjectTh_NavigationPageInitial_AddUser(VBase.ProjectTh_Panel_Left_User, VBase.ProjectTh_VLeftUserButton, VBase.ProjectTh_VLeftUserButtonAllowUseCount)
 
             Application.DoEvents()
 
-            With ProjectTh_Panel_Right_GaugeControl
+            VBase.ProjectTh_Panel_Left_FileList.BackColor = Color.Black
+            VBase.ProjectTh_Panel_Left_FileList.RightToLeft = RightToLeft.No
+            VBase.ProjectTh_Panel_Left_FileList.Appearance.BackColor = Color.Transparent
+            VBase.ProjectTh_Panel_Left_FileList.Appearance.Options.UseBackColor = True
+
+            VBase.ProjectTh_DocumentManager_WidgetView_Sort_Th = New DocumentManager_WidgetView_Sort_Th(VBase.ProjectTh_Panel_Left_FileList)
+
+            Application.DoEvents()
+
+            With VBase.ProjectTh_Panel_Right_GaugeControl
                 .BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
                 ' The flag mask clears only ForeColor, so the colour scheme tints every gauge
                 ' element except text.
@@ -185,7 +185,7 @@ Partial Public Class WinFormContentThSpeed
                 With label3
                     .Name = "label3"
                     .Size = New SizeF(140.0F, 60.0F)
-                    .Position = New PointF2D(ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, ProjectTh_Panel_Right_GaugeControl.Size.Height / 2)
+                    .Position = New PointF2D(VBase.ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, VBase.ProjectTh_Panel_Right_GaugeControl.Size.Height / 2)
                     ' In XtraGauges a lower ZOrder draws on top. At -1001 the label sits above the
                     ' bar (-10) and the scale (0).
                     .ZOrder = -1001
@@ -220,9 +220,9 @@ Partial Public Class WinFormContentThSpeed
 
                 ' These references are kept so later code can change the percentage text and the
                 ' bar value without searching the gauge collections.
-                ProjectTh_Panel_Right_LabelComponent1 = label3
-                ProjectTh_Panel_Right_ArcScaleRangeBarComponent1 = milligramRangeBar
-                ProjectTh_Panel_Right_ArcScaleComponent1 = arcScaleComponent4
+                VBase.ProjectTh_Panel_Right_LabelComponent1 = label3
+                VBase.ProjectTh_Panel_Right_ArcScaleRangeBarComponent1 = milligramRangeBar
+                VBase.ProjectTh_Panel_Right_ArcScaleComponent1 = arcScaleComponent4
 
             End With
 
@@ -230,7 +230,7 @@ Partial Public Class WinFormContentThSpeed
 
             Dim tmps As DataTable
 
-            With ProjectTh_Panel_Right_ChartControl
+            With VBase.ProjectTh_Panel_Right_ChartControl
                 .BorderOptions.Visibility = DevExpress.Utils.DefaultBoolean.False
                 .EmptyChartText.EnableAntialiasing = DevExpress.Utils.DefaultBoolean.False
                 .Legend.Name = "Legend 1"
@@ -260,9 +260,9 @@ Partial Public Class WinFormContentThSpeed
                 .BackColor = Color.Transparent
 
 
-                ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("List1", New DataTable))
+                VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("List1", New DataTable))
 
-                tmps = ProjectTh_InfoListGet("List1")
+                tmps = VBase.ProjectTh_InfoListGet("List1")
                 ' The series binds to these column names exactly as spelled, including
                 ' "ProccessCount". Renaming a column breaks the chart binding.
                 tmps.Columns.Add("TimeHH:mm:ss", GetType(String))
@@ -291,18 +291,18 @@ Partial Public Class WinFormContentThSpeed
 
             Application.DoEvents()
 
-            With ProjectTh_Panel_Right_GridControl
+            With VBase.ProjectTh_Panel_Right_GridControl
 
-                .ViewCollection.Add(ProjectTh_Panel_Right_GridControl_Gridview)
-                .FocusedView = ProjectTh_Panel_Right_GridControl_Gridview
-                .MainView = ProjectTh_Panel_Right_GridControl_Gridview
+                .ViewCollection.Add(VBase.ProjectTh_Panel_Right_GridControl_Gridview)
+                .FocusedView = VBase.ProjectTh_Panel_Right_GridControl_Gridview
+                .MainView = VBase.ProjectTh_Panel_Right_GridControl_Gridview
                 .BackColor = Color.Transparent
                 .Dock = DockStyle.Fill
                 .BringToFront()
 
             End With
 
-            With ProjectTh_Panel_Right_GridControl_Gridview
+            With VBase.ProjectTh_Panel_Right_GridControl_Gridview
                 ' Columns are cleared here and auto-populated from the data source, so columns
                 ' exist only after DataSource is assigned.
                 .Columns.Clear()
@@ -359,38 +359,38 @@ Partial Public Class WinFormContentThSpeed
 
             End With
 
-            ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("RightDetail", New DataTable))
+            VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("RightDetail", New DataTable))
 
-            tmps = ProjectTh_InfoListGet("RightDetail")
+            tmps = VBase.ProjectTh_InfoListGet("RightDetail")
             tmps.Columns.Add("Key", GetType(String))
             tmps.Columns.Add("SecondText", GetType(String))
 
             ' The vertical scroll bar is never shown, so rows beyond the grid's height are simply
             ' not visible.
-            ProjectTh_Panel_Right_GridControl_Gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Never
-            ProjectTh_Panel_Right_GridControl.DataSource = ProjectTh_InfoListGet("RightDetail").DefaultView
-            ProjectTh_Panel_Right_GridControl_Gridview.RefreshData()
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Never
+            VBase.ProjectTh_Panel_Right_GridControl.DataSource = VBase.ProjectTh_InfoListGet("RightDetail").DefaultView
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.RefreshData()
 
             ' This must follow the DataSource assignment, because Columns("SecondText") exists
             ' only after auto-population. Before that, the lookup finds no column.
-            ProjectTh_Panel_Right_GridControl_Gridview.Columns("SecondText").Visible = False
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.Columns("SecondText").Visible = False
             ' Columns(0) is "Key" because auto-populated columns follow the table's column order.
             ' The caption stays hidden while ShowColumnHeaders is False.
-            ProjectTh_Panel_Right_GridControl_Gridview.Columns(0).Caption = Mu("項目")
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.Columns(0).Caption = Mu("項目")
 
             Application.DoEvents()
 
-            ProjectTh_MasterGridcControl_Gridview = New GridView
-            ProjectTh_MasterGridControl.ViewCollection.Add(ProjectTh_MasterGridcControl_Gridview)
-            ProjectTh_MasterGridControl.FocusedView = ProjectTh_MasterGridcControl_Gridview
-            ProjectTh_MasterGridControl.MainView = ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridcControl_Gridview = New GridView
+            VBase.ProjectTh_MasterGridControl.ViewCollection.Add(VBase.ProjectTh_MasterGridcControl_Gridview)
+            VBase.ProjectTh_MasterGridControl.FocusedView = VBase.ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridControl.MainView = VBase.ProjectTh_MasterGridcControl_Gridview
 
             ' Moves the Fill-docked master grid to the front of the z-order so it docks last and
             ' takes the space between the side panels and the top panel.
-            ProjectTh_MasterGridControl.BringToFront()
-            ProjectTh_MasterGridControl.BackColor = Color.Transparent
+            VBase.ProjectTh_MasterGridControl.BringToFront()
+            VBase.ProjectTh_MasterGridControl.BackColor = Color.Transparent
 
-            With ProjectTh_MasterGridcControl_Gridview
+            With VBase.ProjectTh_MasterGridcControl_Gridview
                 .Columns.Clear()
                 .RowHeight = 30
                 .RowSeparatorHeight = 0
@@ -457,27 +457,27 @@ Partial Public Class WinFormContentThSpeed
                 End If
 
                 ' The RowStyle handler runs per row and can override the row appearance set above.
-                AddHandler ProjectTh_MasterGridcControl_Gridview.RowStyle, AddressOf ProjectTh_MasterGridcControl_Gridview_RowStyle
+                AddHandler VBase.ProjectTh_MasterGridcControl_Gridview.RowStyle, AddressOf ProjectTh_MasterGridcControl_Gridview_RowStyle
 
             End With
 
-            ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("MasterDetail", New DataTable))
-            tmps = ProjectTh_InfoListGet("MasterDetail")
+            VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("MasterDetail", New DataTable))
+            tmps = VBase.ProjectTh_InfoListGet("MasterDetail")
             tmps.Columns.Add("Key", GetType(String))
             tmps.Columns.Add("SecondText", GetType(String))
 
             ' Same ordering rule as the right grid: the columns, and so the Columns("SecondText")
             ' lookup below, exist only after this binding.
-            ProjectTh_MasterGridControl.DataSource = ProjectTh_InfoListGet("MasterDetail").DefaultView
-            ProjectTh_MasterGridcControl_Gridview.RefreshData()
+            VBase.ProjectTh_MasterGridControl.DataSource = VBase.ProjectTh_InfoListGet("MasterDetail").DefaultView
+            VBase.ProjectTh_MasterGridcControl_Gridview.RefreshData()
 
-            ProjectTh_MasterGridcControl_Gridview.Columns("SecondText").Visible = False
-            ProjectTh_MasterGridcControl_Gridview.Columns(0).Caption = Mu("項目")
+            VBase.ProjectTh_MasterGridcControl_Gridview.Columns("SecondText").Visible = False
+            VBase.ProjectTh_MasterGridcControl_Gridview.Columns(0).Caption = Mu("項目")
 
             Application.DoEvents()
             ' As with the right grid, the vertical scroll bar is never shown, so surplus rows are
             ' hidden.
-            ProjectTh_MasterGridcControl_Gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Never
+            VBase.ProjectTh_MasterGridcControl_Gridview.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Never
 
         Catch ex As Exception
 

@@ -35,18 +35,18 @@ Partial Public Class WinFormContentThSpeed
     Private Sub ProjectTh_NavigationPageInitialBak()
         Try
             MyBase.Padding = New System.Windows.Forms.Padding(2, 4, 2, 2)
-            ProjectTh_Panel_Left = New DevExpress.XtraEditors.PanelControl()
-            ProjectTh_Panel_Left_User = New DevExpress.XtraEditors.PanelControl()
-            ProjectTh_Panel_Left_FileList = New XtraScrollableControl()
-            ProjectTh_Panel_Right = New DevExpress.XtraEditors.PanelControl()
-            ProjectTh_Panel_Right_GaugeControl = New GaugeControl()
-            ProjectTh_Panel_Right_ChartControl = New ChartControl()
-            ProjectTh_Panel_Right_GridControl = New GridControl()
-            ProjectTh_Panel_Right_GridControl_Gridview = New GridView()
-            ProjectTh_MasterGridControl = New GridControl()
+            VBase.ProjectTh_Panel_Left = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Left_User = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Left_FileList = New XtraScrollableControl()
+            VBase.ProjectTh_Panel_Right = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Right_GaugeControl = New GaugeControl()
+            VBase.ProjectTh_Panel_Right_ChartControl = New ChartControl()
+            VBase.ProjectTh_Panel_Right_GridControl = New GridControl()
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview = New GridView()
+            VBase.ProjectTh_MasterGridControl = New GridControl()
 
             Dim Table As New DevExpress.XtraEditors.PanelControl
-            ProjectTh_NavigationPage.Controls.Add(Table)
+            VBase.ProjectTh_NavigationPage.Controls.Add(Table)
             Table.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
             Table.Dock = DockStyle.Top
             Table.Size = New Size(800, 200)
@@ -55,71 +55,71 @@ Partial Public Class WinFormContentThSpeed
             ' remaining panels are built.
             Application.DoEvents()
 
-            ProjectTh_MasterTop_SpeedTimer = New System.Timers.Timer()
-            ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)
-            ProjectTh_MasterTop_SpeedTimer.Interval = 1000
+            VBase.ProjectTh_MasterTop_SpeedTimer = New System.Timers.Timer()
+            VBase.ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)
+            VBase.ProjectTh_MasterTop_SpeedTimer.Interval = 1000
             ' No SynchronizingObject is set, so Elapsed is raised on a thread-pool thread rather
             ' than the UI thread. The handler must marshal any control update back to the UI
             ' thread. The timer is created but not started here.
-            AddHandler ProjectTh_MasterTop_SpeedTimer.Elapsed, New ElapsedEventHandler(AddressOf ProjectTh_MasterTop_SpeedTimerElapsed)
+            AddHandler VBase.ProjectTh_MasterTop_SpeedTimer.Elapsed, New ElapsedEventHandler(AddressOf ProjectTh_MasterTop_SpeedTimerElapsed)
 
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Left)
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_Panel_Right)
-            ProjectTh_NavigationPage.Controls.Add(ProjectTh_MasterGridControl)
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_Panel_Left)
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_Panel_Right)
+            VBase.ProjectTh_NavigationPage.Controls.Add(VBase.ProjectTh_MasterGridControl)
 
-            ProjectTh_Panel_Left.MinimumSize = New Size(250, 100)
-            ProjectTh_Panel_Left.Dock = DockStyle.Left
-            ProjectTh_Panel_Left.Padding = New System.Windows.Forms.Padding(0, 25, 5, 0)
+            VBase.ProjectTh_Panel_Left.MinimumSize = New Size(250, 100)
+            VBase.ProjectTh_Panel_Left.Dock = DockStyle.Left
+            VBase.ProjectTh_Panel_Left.Padding = New System.Windows.Forms.Padding(0, 25, 5, 0)
 
-            ProjectTh_Panel_Right.MinimumSize = New Size(250, 100)
-            ProjectTh_Panel_Right.Padding = New System.Windows.Forms.Padding(5, 0, 0, 0)
-            ProjectTh_Panel_Right.Dock = DockStyle.Right
+            VBase.ProjectTh_Panel_Right.MinimumSize = New Size(250, 100)
+            VBase.ProjectTh_Panel_Right.Padding = New System.Windows.Forms.Padding(5, 0, 0, 0)
+            VBase.ProjectTh_Panel_Right.Dock = DockStyle.Right
 
-            ProjectTh_MasterGridControl.Dock = DockStyle.Fill
+            VBase.ProjectTh_MasterGridControl.Dock = DockStyle.Fill
 
             ' The gauge is placed in the left panel, docked to the top above the scrollable list.
-            ProjectTh_Panel_Left.Controls.Add(ProjectTh_Panel_Right_GaugeControl)
-            ProjectTh_Panel_Right_GaugeControl.Dock = DockStyle.Top
+            VBase.ProjectTh_Panel_Left.Controls.Add(VBase.ProjectTh_Panel_Right_GaugeControl)
+            VBase.ProjectTh_Panel_Right_GaugeControl.Dock = DockStyle.Top
             Dim tempPanel As New DevExpress.XtraEditors.PanelControl
             tempPanel.Padding = New System.Windows.Forms.Padding(0, 25, 0, 0)
             tempPanel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Left.Controls.Add(tempPanel)
+            VBase.ProjectTh_Panel_Left.Controls.Add(tempPanel)
             tempPanel.Dock = DockStyle.Fill
             ' Brought to front so its Fill is laid out after the gauge's Top dock and takes the
             ' area below the gauge.
             tempPanel.BringToFront()
-            tempPanel.Controls.Add(ProjectTh_Panel_Left_FileList)
+            tempPanel.Controls.Add(VBase.ProjectTh_Panel_Left_FileList)
 
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Right_ChartControl)
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Right_GridControl)
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Right_ChartControl)
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Right_GridControl)
             ' ProjectTh_Panel_Left_User lives in the right panel, docked to its bottom.
-            ProjectTh_Panel_Right.Controls.Add(ProjectTh_Panel_Left_User)
-            ProjectTh_Panel_Right_ChartControl.Dock = DockStyle.Top
-            ProjectTh_Panel_Right_ChartControl.BringToFront()
-            ProjectTh_Panel_Left_User.Dock = DockStyle.Bottom
-            ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
+            VBase.ProjectTh_Panel_Right.Controls.Add(VBase.ProjectTh_Panel_Left_User)
+            VBase.ProjectTh_Panel_Right_ChartControl.Dock = DockStyle.Top
+            VBase.ProjectTh_Panel_Right_ChartControl.BringToFront()
+            VBase.ProjectTh_Panel_Left_User.Dock = DockStyle.Bottom
+            VBase.ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
             ' After this call the order is grid, chart, user panel. So the user panel docks to the
             ' bottom first, the chart to the top, and the grid fills the gap between them.
-            ProjectTh_Panel_Right_GridControl.BringToFront()
+            VBase.ProjectTh_Panel_Right_GridControl.BringToFront()
 
 
-            ProjectTh_Panel_Left.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Left_User.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right_GaugeControl.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-            ProjectTh_Panel_Right_GridControl_Gridview.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Left.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Left_User.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right_GaugeControl.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
 
-            ProjectTh_Panel_Left_FileList.BackColor = Color.Black
-            ProjectTh_Panel_Left_FileList.RightToLeft = RightToLeft.No
-            ProjectTh_Panel_Left_FileList.Appearance.BackColor = Color.Transparent
-            ProjectTh_Panel_Left_FileList.Appearance.Options.UseBackColor = True
+            VBase.ProjectTh_Panel_Left_FileList.BackColor = Color.Black
+            VBase.ProjectTh_Panel_Left_FileList.RightToLeft = RightToLeft.No
+            VBase.ProjectTh_Panel_Left_FileList.Appearance.BackColor = Color.Transparent
+            VBase.ProjectTh_Panel_Left_FileList.Appearance.Options.UseBackColor = True
 
 
-            ProjectTh_DocumentManager_WidgetView_Sort_Th = New ElsaNix.QT.DevExpress_.DocumentManager_WidgetView_Sort_Th(ProjectTh_Panel_Left_FileList)
+            VBase.ProjectTh_DocumentManager_WidgetView_Sort_Th = New ElsaNix.QT.DevExpress_.DocumentManager_WidgetView_Sort_Th(VBase.ProjectTh_Panel_Left_FileList)
 
 
             '监视器
-            With ProjectTh_Panel_Right_GaugeControl
+            With VBase.ProjectTh_Panel_Right_GaugeControl
 
                 .BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
                 ' The colour scheme is applied only to the range bar and labels, not to the scale.
@@ -129,7 +129,7 @@ Partial Public Class WinFormContentThSpeed
                 .Size = New Size(181, 150)
                 .BackColor = Color.Transparent
                 ' Create the circular gauge and add it to the gaugeControl.
-                Dim CircularGauge As CircularGauge = New CircularGauge() With {.Name = "styledGauge", .Bounds = New Rectangle(6, 6, ProjectTh_Panel_Right_GaugeControl.Size.Width - 12, ProjectTh_Panel_Right_GaugeControl.Size.Height - 12)}
+                Dim CircularGauge As CircularGauge = New CircularGauge() With {.Name = "styledGauge", .Bounds = New Rectangle(6, 6, VBase.ProjectTh_Panel_Right_GaugeControl.Size.Width - 12, VBase.ProjectTh_Panel_Right_GaugeControl.Size.Height - 12)}
 
                 ' AnchorValue 0 makes the bar grow from the start of the scale. It begins at Value
                 ' 1 with rounded caps.
@@ -138,24 +138,24 @@ Partial Public Class WinFormContentThSpeed
 
                 ' A fresh brush object is used for each of background, border and content.
                 ' EndPoint is set after the call, so it overrides any EndPoint the call assigns.
-                WinFormSpeedTh_ThLine(rangeBarBrush)
+                SkinCommon.WinFormSpeedTh_ThLine(rangeBarBrush)
                 rangeBarBrush.EndPoint = New PointF2D(10, 10)
                 rangeBar.AppearanceRangeBar.BackgroundBrush = rangeBarBrush
 
                 rangeBarBrush = New LinearGradientBrushObject()
 
-                WinFormSpeedTh_ThLine(rangeBarBrush)
+                SkinCommon.WinFormSpeedTh_ThLine(rangeBarBrush)
                 rangeBarBrush.EndPoint = New PointF2D(10, 10)
                 rangeBar.AppearanceRangeBar.BorderBrush = rangeBarBrush
 
                 rangeBarBrush = New LinearGradientBrushObject()
 
-                WinFormSpeedTh_ThLine(rangeBarBrush)
+                SkinCommon.WinFormSpeedTh_ThLine(rangeBarBrush)
                 rangeBarBrush.EndPoint = New PointF2D(10, 10)
                 rangeBar.AppearanceRangeBar.ContentBrush = rangeBarBrush
 
                 ' Create a circular arc scale, and add it to the circular gauge.
-                Dim scale As ArcScaleComponent = New ArcScaleComponent() With {.Name = "scale", .Center = New PointF2D(ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, ProjectTh_Panel_Right_GaugeControl.Size.Height / 2), .EndAngle = 360, .RadiusX = 100, .RadiusY = 100, .StartAngle = 0, .ZOrder = 0, .MajorTickCount = 0, .MinorTickCount = 0, .MaxValue = 100, .Value = 20}
+                Dim scale As ArcScaleComponent = New ArcScaleComponent() With {.Name = "scale", .Center = New PointF2D(VBase.ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, VBase.ProjectTh_Panel_Right_GaugeControl.Size.Height / 2), .EndAngle = 360, .RadiusX = 100, .RadiusY = 100, .StartAngle = 0, .ZOrder = 0, .MajorTickCount = 0, .MinorTickCount = 0, .MaxValue = 100, .Value = 20}
                 ' This binds the range bar to the scale, so the bar is drawn on the scale's arc
                 ' and range.
                 rangeBar.ArcScale = scale
@@ -167,7 +167,7 @@ Partial Public Class WinFormContentThSpeed
                     .Size = New SizeF(140, 60)
                     ' Placed at the same centre as the scale, so the speed text sits in the middle
                     ' of the ring.
-                    .Position = New PointF2D(ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, ProjectTh_Panel_Right_GaugeControl.Size.Height / 2)
+                    .Position = New PointF2D(VBase.ProjectTh_Panel_Right_GaugeControl.Size.Width / 2, VBase.ProjectTh_Panel_Right_GaugeControl.Size.Height / 2)
                     .ZOrder = -1001
                     .Text = ""
                     rangeBarBrush = New LinearGradientBrushObject()
@@ -199,13 +199,13 @@ Partial Public Class WinFormContentThSpeed
 
                 ' These fields hold the same instances just added to the gauge, so changing them
                 ' changes what is drawn.
-                ProjectTh_Panel_Right_LabelComponent1 = speedLabel
-                ProjectTh_Panel_Right_ArcScaleRangeBarComponent1 = rangeBar
-                ProjectTh_Panel_Right_ArcScaleComponent1 = scale
+                VBase.ProjectTh_Panel_Right_LabelComponent1 = speedLabel
+                VBase.ProjectTh_Panel_Right_ArcScaleRangeBarComponent1 = rangeBar
+                VBase.ProjectTh_Panel_Right_ArcScaleComponent1 = scale
 
             End With
 
-            With ProjectTh_Panel_Right_ChartControl
+            With VBase.ProjectTh_Panel_Right_ChartControl
 
                 ' Set various chart options.
                 .BorderOptions.Visibility = DefaultBoolean.False
@@ -237,19 +237,19 @@ Partial Public Class WinFormContentThSpeed
                 ' to speedRateSeries.
                 .SeriesSerializable = New Series() {speedRateSeries}
             End With
-            ProjectTh_Panel_Right_ChartControl.ToolTipEnabled = DevExpress.Utils.DefaultBoolean.True
-            ProjectTh_Panel_Right_ChartControl.ToolTipOptions.ShowForSeries = True
-            ProjectTh_Panel_Right_ChartControl.PaletteName = "Retro"
-            ProjectTh_Panel_Right_ChartControl.SelectionMode = ElementSelectionMode.None
+            VBase.ProjectTh_Panel_Right_ChartControl.ToolTipEnabled = DevExpress.Utils.DefaultBoolean.True
+            VBase.ProjectTh_Panel_Right_ChartControl.ToolTipOptions.ShowForSeries = True
+            VBase.ProjectTh_Panel_Right_ChartControl.PaletteName = "Retro"
+            VBase.ProjectTh_Panel_Right_ChartControl.SelectionMode = ElementSelectionMode.None
 
-            ProjectTh_Panel_Right_ChartControl.BackColor = Color.Transparent
+            VBase.ProjectTh_Panel_Right_ChartControl.BackColor = Color.Transparent
 
 
             ' Each run of this method appends another pair under the same key rather than
             ' replacing one.
-            ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("SystemInfo", New DataTable))
+            VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("SystemInfo", New DataTable))
 
-            Dim _Data = ProjectTh_InfoListGet("SystemInfo")
+            Dim _Data = VBase.ProjectTh_InfoListGet("SystemInfo")
 
             _Data.Columns.Add("Key", GetType(String))            '信息
             _Data.Columns.Add("Arg", GetType(String))            '信息
@@ -261,24 +261,24 @@ Partial Public Class WinFormContentThSpeed
             ' The chart is bound to the DefaultView, so any Sort or RowFilter set on that view
             ' changes which points appear. Only Arg, Val and Color are bound; Sort and Active are
             ' not read by the chart.
-            ProjectTh_Panel_Right_ChartControl.DataSource = _Data.DefaultView
-            ProjectTh_Panel_Right_ChartControl.Series(0).ArgumentDataMember = "Arg"
-            ProjectTh_Panel_Right_ChartControl.Series(0).ValueScaleType = DevExpress.XtraCharts.ScaleType.Numerical
-            ProjectTh_Panel_Right_ChartControl.Series(0).ValueDataMembers.AddRange(New String() {"Val"})
-            ProjectTh_Panel_Right_ChartControl.Series(0).ColorDataMember = "Color"
+            VBase.ProjectTh_Panel_Right_ChartControl.DataSource = _Data.DefaultView
+            VBase.ProjectTh_Panel_Right_ChartControl.Series(0).ArgumentDataMember = "Arg"
+            VBase.ProjectTh_Panel_Right_ChartControl.Series(0).ValueScaleType = DevExpress.XtraCharts.ScaleType.Numerical
+            VBase.ProjectTh_Panel_Right_ChartControl.Series(0).ValueDataMembers.AddRange(New String() {"Val"})
+            VBase.ProjectTh_Panel_Right_ChartControl.Series(0).ColorDataMember = "Color"
 
-            ProjectTh_Panel_Right_ChartControl.ToolTipOptions.ShowForPoints = False
-            ProjectTh_Panel_Right_ChartControl.RefreshData()
+            VBase.ProjectTh_Panel_Right_ChartControl.ToolTipOptions.ShowForPoints = False
+            VBase.ProjectTh_Panel_Right_ChartControl.RefreshData()
 
 
-            ProjectTh_Panel_Right_GridControl.ViewCollection.Add(ProjectTh_Panel_Right_GridControl_Gridview)
-            ProjectTh_Panel_Right_GridControl.FocusedView = ProjectTh_Panel_Right_GridControl_Gridview
-            ProjectTh_Panel_Right_GridControl.MainView = ProjectTh_Panel_Right_GridControl_Gridview
-            ProjectTh_Panel_Right_GridControl.BackColor = Color.Transparent
+            VBase.ProjectTh_Panel_Right_GridControl.ViewCollection.Add(VBase.ProjectTh_Panel_Right_GridControl_Gridview)
+            VBase.ProjectTh_Panel_Right_GridControl.FocusedView = VBase.ProjectTh_Panel_Right_GridControl_Gridview
+            VBase.ProjectTh_Panel_Right_GridControl.MainView = VBase.ProjectTh_Panel_Right_GridControl_Gridview
+            VBase.ProjectTh_Panel_Right_GridControl.BackColor = Color.Transparent
 
-            ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
-            ProjectTh_Panel_Right_GridControl.BringToFront()
-            With ProjectTh_Panel_Right_GridControl_Gridview
+            VBase.ProjectTh_Panel_Right_GridControl.Dock = DockStyle.Fill
+            VBase.ProjectTh_Panel_Right_GridControl.BringToFront()
+            With VBase.ProjectTh_Panel_Right_GridControl_Gridview
                 .Columns.Clear()
                 .RowHeight = 30
                 .RowSeparatorHeight = 0
@@ -329,37 +329,37 @@ Partial Public Class WinFormContentThSpeed
 
             End With
 
-            ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("SystemList", New DataTable))
+            VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("SystemList", New DataTable))
 
-            _Data = ProjectTh_InfoListGet("SystemList")
+            _Data = VBase.ProjectTh_InfoListGet("SystemList")
 
             _Data.Columns.Add("XU_LABEL", GetType(String))            '信息
             _Data.Columns.Add("XU_PDB", GetType(String))            '信息
 
 
             ' With the bar hidden, rows beyond the panel height cannot be reached by a scrollbar.
-            ProjectTh_Panel_Right_GridControl_Gridview.VertScrollVisibility = ScrollVisibility.Never
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.VertScrollVisibility = ScrollVisibility.Never
 
-            ProjectTh_Panel_Right_GridControl.DataSource = ProjectTh_InfoListGet("SystemList").DefaultView
-            ProjectTh_Panel_Right_GridControl_Gridview.RefreshData()
+            VBase.ProjectTh_Panel_Right_GridControl.DataSource = VBase.ProjectTh_InfoListGet("SystemList").DefaultView
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.RefreshData()
             ' Columns("XU_PDB") exists only because AutoPopulateColumns built the columns when
             ' DataSource was set. If that order changes, the lookup returns Nothing and the whole
             ' method drops into the Catch.
-            ProjectTh_Panel_Right_GridControl_Gridview.Columns("XU_PDB").Visible = False
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.Columns("XU_PDB").Visible = False
             ' Columns(0) is XU_LABEL only because it was the first column added to the table.
-            ProjectTh_Panel_Right_GridControl_Gridview.Columns(0).Caption = "主机名".Mu
+            VBase.ProjectTh_Panel_Right_GridControl_Gridview.Columns(0).Caption = "主机名".Mu
 
-            ProjectTh_MasterGridcControl_Gridview = New GridView()
-            ProjectTh_MasterGridControl.ViewCollection.Add(ProjectTh_MasterGridcControl_Gridview)
-            ProjectTh_MasterGridControl.FocusedView = ProjectTh_MasterGridcControl_Gridview
-            ProjectTh_MasterGridControl.MainView = ProjectTh_MasterGridcControl_Gridview
-            ProjectTh_MasterGridcControl_Gridview = ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridcControl_Gridview = New GridView()
+            VBase.ProjectTh_MasterGridControl.ViewCollection.Add(VBase.ProjectTh_MasterGridcControl_Gridview)
+            VBase.ProjectTh_MasterGridControl.FocusedView = VBase.ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridControl.MainView = VBase.ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridcControl_Gridview = VBase.ProjectTh_MasterGridcControl_Gridview
             ' WinForms docks controls from the back of the z-order forward. Bringing the Fill grid
             ' to the front makes it the last one laid out, so it takes only the space the side
             ' panels and top table leave.
-            ProjectTh_MasterGridControl.BringToFront()
-            ProjectTh_MasterGridControl.BackColor = Color.Transparent
-            With ProjectTh_MasterGridcControl_Gridview
+            VBase.ProjectTh_MasterGridControl.BringToFront()
+            VBase.ProjectTh_MasterGridControl.BackColor = Color.Transparent
+            With VBase.ProjectTh_MasterGridcControl_Gridview
                 .Columns.Clear()
                 .RowHeight = 30
                 .RowSeparatorHeight = 0
@@ -423,22 +423,22 @@ Partial Public Class WinFormContentThSpeed
             End With
 
 
-            ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("MasterList", New DataTable))
+            VBase.ProjectTh_InfoList.Add(New KeyValuePair(Of String, DataTable)("MasterList", New DataTable))
 
-            _Data = ProjectTh_InfoListGet("MasterList")
+            _Data = VBase.ProjectTh_InfoListGet("MasterList")
 
             _Data.Columns.Add("XU_LABEL", GetType(String))            '信息
             _Data.Columns.Add("XU_PDB", GetType(String))            '信息
 
 
-            ProjectTh_MasterGridControl.DataSource = ProjectTh_InfoListGet("MasterList").DefaultView
-            ProjectTh_MasterGridcControl_Gridview.RefreshData()
+            VBase.ProjectTh_MasterGridControl.DataSource = VBase.ProjectTh_InfoListGet("MasterList").DefaultView
+            VBase.ProjectTh_MasterGridcControl_Gridview.RefreshData()
             ' As with the host grid, this lookup relies on columns generated by the binding on the
             ' line before.
-            ProjectTh_MasterGridcControl_Gridview.Columns("XU_PDB").Visible = False
-            ProjectTh_MasterGridcControl_Gridview.Columns(0).Caption = "主机名".Mu
+            VBase.ProjectTh_MasterGridcControl_Gridview.Columns("XU_PDB").Visible = False
+            VBase.ProjectTh_MasterGridcControl_Gridview.Columns(0).Caption = "主机名".Mu
 
-            ProjectTh_MasterGridcControl_Gridview.VertScrollVisibility = ScrollVisibility.Never
+            VBase.ProjectTh_MasterGridcControl_Gridview.VertScrollVisibility = ScrollVisibility.Never
         Catch ex As Exception
             ' Any failure ends setup at that step and is only logged. Controls created before it
             ' stay in place half-configured, and the caller sees no error.

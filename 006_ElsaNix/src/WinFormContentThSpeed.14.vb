@@ -189,7 +189,7 @@ Partial Public Class WinFormContentThSpeed
             Dim VCopy = New Tasks.BaseTask.DirCopy
             ' The handler is attached before Start, so events raised while the copy runs are
             ' received.
-            AddHandler VCopy.HandlerEvent, AddressOf FileSyn_NavigationPageEvent
+            AddHandler VCopy.HandlerEvent, AddressOf ProjectResoucesFileSyn_NavigationPageEvent
             ' The operation type and history are set up before the copy starts.
             MData.VOpertionType = BaseDatabase.OpertionType_.ResoucesFileSyn
             MData.StratHisAddInitail()

@@ -109,7 +109,7 @@ Partial Public Class WinFormContentThSpeed
             mSuperTip.Items.Add(Tooltip)
             item.SuperTip = mSuperTip
             ' WinFormSpeedTh_CreateTile receives the tile before any elements are attached.
-            WinFormSpeedTh_CreateTile(item)
+            SkinCommon.WinFormSpeedTh_CreateTile(item)
             Dim Tilement As New TileItemElement
             For Each vline As TileItemElement In vTElment
                 item.Elements.Add(vline)
@@ -322,7 +322,7 @@ Partial Public Class WinFormContentThSpeed
 
             For i = 1 To 7
                 tileGroup1_Child_item2_ei_List = New List(Of TileItemElement)
-                tileGroup1_Child_item2_ei_List.Add(ProjectScan_CreateTileElemnt(TextIn0(i - 1), My.Resources.apply2_32x32))
+                tileGroup1_Child_item2_ei_List.Add(ProjectInfo_CreateTileElemnt(TextIn0(i - 1), My.Resources.apply2_32x32))
 
                 ' The fourth argument pairs the tile key at index 0 with its note at index 1.
                 tileGroup1_Child_item2 = ProjectScan_CreateTile(TextIn1(i - 1), TileItemSize.Wide, tileGroup1_Child_item2_ei_List, New String() {TextIn2(i - 1), TextAcer(i - 1)})

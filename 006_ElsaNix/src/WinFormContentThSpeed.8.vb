@@ -63,7 +63,7 @@ Partial Public Class WinFormContentThSpeed
 			Dim _TileFileSaveContentToopTip = New SuperToolTip()
 			_TileFileSaveContentToopTip.Items.Add(Tooltip)
 			_TileFileSaveContent.SuperTip = _TileFileSaveContentToopTip
-			WinFormSpeedTh_CreateTile(_TileFileSaveContent)
+			SkinCommon.WinFormSpeedTh_CreateTile(_TileFileSaveContent)
 			Dim _TileFileSaveContentElement01 = New TileItemElement
 			For Each _TileFileSaveContentElement In vTElment
 				_TileFileSaveContent.Elements.Add(_TileFileSaveContentElement)
@@ -207,7 +207,7 @@ Partial Public Class WinFormContentThSpeed
 			Dim _TileFileSaveContentToopTip = New SuperToolTip()
 			_TileFileSaveContentToopTip.Items.Add(Tooltip)
 			_TileFileSaveContent.SuperTip = _TileFileSaveContentToopTip
-			WinFormSpeedTh_CreateTile(_TileFileSaveContent)
+			SkinCommon.WinFormSpeedTh_CreateTile(_TileFileSaveContent)
 			Dim _TileFileSaveContentElement01 = New TileItemElement
 			For Each _TileFileSaveContentElement In vTElment
 				_TileFileSaveContent.Elements.Add(_TileFileSaveContentElement)
@@ -231,7 +231,7 @@ Partial Public Class WinFormContentThSpeed
 				.BaseProjectFilePath = MConfig.GetNewTragetProjectFilePath()
 			End With
 			MBuildServer.InfoEvent = New ElsaNix.BNServer.BuildServer.InofEventDelegate(AddressOf VGetSoucesProjectInfoOpertionInofEvent)
-			StartGetProjectInfo()
+			TaskCommon.StartGetProjectInfo()
 		Catch ex As Exception
 			Mlog.WriteLog(StringDecoder.ProjectInfoLogKey(), ex, TextLog.ShowLogType.Normal)
 			' Any failure here is both logged and reported to the user.

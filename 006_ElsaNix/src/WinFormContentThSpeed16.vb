@@ -113,7 +113,7 @@ Partial Public Class WinFormContentThSpeed
             vSper.Items.Add(Tooltip)
             VTile.SuperTip = vSper
 
-            WinFormSpeedTh_CreateTile(VTile)
+            SkinCommon.WinFormSpeedTh_CreateTile(VTile)
 
             Dim Vte As New TileItemElement
             ' The supplied elements are added to the tile in list order. The list itself is

@@ -314,7 +314,7 @@ Public Class WinFormFileBak
                 If VResult2 = Windows.Forms.DialogResult.Yes Then
                     Try
                         Dim VTempFilePath As String = My.Computer.FileSystem.GetTempFileName & ".txt"
-                        IO.File.WriteAllText(VTempFilePath, VMsg, Text.Encoding.UTF8)
+                        IO.File.WriteAllText(VTempFilePath, VMsg, System.Text.Encoding.UTF8)
                         Process.Start(VTempFilePath)
                     Catch ex As Exception
                         Mlog.WriteLog("打开文件还原日志出现异常", ex, Qt.Config.TextLog.ShowLogType.Normal)
@@ -836,7 +836,7 @@ Public Class WinFormFileBak
                 If VResult2 = DialogResult.Yes Then
                     Try
                         Dim VTempFilePath As String = My.Computer.FileSystem.GetTempFileName & ".txt"
-                        IO.File.WriteAllText(VTempFilePath, VMsg, Text.Encoding.UTF8)
+                        IO.File.WriteAllText(VTempFilePath, VMsg, System.Text.Encoding.UTF8)
                         Process.Start(VTempFilePath)
                     Catch ex As Exception
                         Mlog.WriteLog("打开文件还原日志出现异常", ex, Qt.Config.TextLog.ShowLogType.Normal)

@@ -95,9 +95,6 @@ Partial Public Class WinFormProjectSysSet
         End Try
     End Sub
 
-    Private Sub CheckEdit57_CheckedChanged(sender As Object, e As EventArgs) Handles CheckEdit57.CheckedChanged
-    End Sub
-
     Private Sub PictureEdit8_EditValueChanged(sender As Object, e As EventArgs) Handles PictureEdit8.EditValueChanged
     End Sub
 

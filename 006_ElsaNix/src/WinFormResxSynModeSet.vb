@@ -61,7 +61,7 @@ Public Class WinFormResxSynModeSet
         ' the mode was not changed.
         VDataBinda.SaveDataBind()
         If VIsUpdate Then
-            MConfig.ResoucesSynType = My.Computer.Enum_.GetValue(GetType(ResoucesSynMode_), CStr(ComboBoxEdit1.EditValue))
+            MConfig.ResoucesSynType = QT.Computer.Enum_.GetValue(GetType(ResoucesSynMode_), CStr(ComboBoxEdit1.EditValue))
         End If
         MConfig.SaveConfig()
         Me.Close()

@@ -64,7 +64,7 @@ Public Class WinFormSynResuces
             ' Hooked after VIsRun and VCurrentList are set, because InfoEvent drops everything
             ' while VIsRun is False and AddInfo writes into VCurrentList.
             MBuildServer.InfoEvent = AddressOf InfoEvent
-            StartGetProjectInfo()
+            TaskCommon.StartGetProjectInfo()
         Catch ex As Exception
             Mlog.WriteLog(StringDecoder._3296, ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
@@ -338,7 +338,7 @@ Public Class WinFormSynResuces
                             ' The task is switched before the next stage starts, so that stage's
                             ' Exit event matches the next Case.
                             VCurrentTask = StringDecoder.DecodeText045
-                            StartScanDllCodeToResxFile()
+                            TaskCommon.StartScanDllCodeToResxFile()
                         ElseIf MConfig.ResoucesSynType = ResoucesSynMode_.RICH2017 Then
                             VCurrentTask = StringDecoder._3299
                             VRepLabel.ContextImageOptions.Image = My.Resources.richtext_16x16

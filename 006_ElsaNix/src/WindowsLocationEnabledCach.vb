@@ -9,7 +9,7 @@ Partial Public Class WindowsLocationEnabledCach
     Public VSession As Session
 
     Public NewList As New List(Of WinLocalCach)
-    Public Sub Save()
+    Public Sub Save() Implements ILocationWindCach.Save
         ' An empty queue skips the database round trip.
         If NewList.Count <= 0 Then
             Return

@@ -566,7 +566,7 @@ Namespace Tasks.BaseTask
                                 CachHastList.TryAdd(info.VResxSaveFile, 0)
                             End SyncLock
                         Else
-                            If Not GenResourcesFile(info.VResxPath, info.VResxSaveFile, info.VErrorInfo) Then MBaseFrom.Invoke(d, TaskEnum.ResxFileBuildFail, info) : Exit Sub
+                            If Not Qt.Computer.LanguageGen.GenResourcesFile(info.VResxPath, info.VResxSaveFile) Then MBaseFrom.Invoke(d, TaskEnum.ResxFileBuildFail, info) : Exit Sub
                             ' Only output that was generated successfully is added to the cache.
                             If MConfig.CachSet_EnabledLangBuild Then CachList.AddItem(info.VResxPath, info.VResxSaveFile)
                         End If
@@ -584,7 +584,7 @@ Namespace Tasks.BaseTask
                         If MConfig.CachSet_EnabledLangBuild AndAlso VFileAllHash AndAlso CachList.DllIsCach(info.VDllSaveFile) Then
                             info.VDllCachHandler = True
                         Else
-                            If Not GenAtttachResourcesDll(info.VResourcesFileFile, info.VLang, info.VDllSaveFile, MConfig.LangGenVersion, VSignFilePath, info.VErrorInfo) Then MBaseFrom.Invoke(d, TaskEnum.LangDllBuildFail, info) : Exit Sub
+                            If Not Qt.Computer.LanguageGen.GenAtttachResourcesDll(info.VResourcesFileFile, info.VLang, info.VDllSaveFile, MConfig.LangGenVersion, VSignFilePath) Then MBaseFrom.Invoke(d, TaskEnum.LangDllBuildFail, info) : Exit Sub
                             If MConfig.CachSet_EnabledLangBuild Then CachList.AddItemDll(info.VDllSaveFile)
                         End If
 
