@@ -1,4 +1,4 @@
-using System;
+﻿using System;
 
 namespace NetConfig
 {
@@ -325,6 +325,28 @@ namespace NetConfig
         NewYSHO = 12,
         ProjectQuoteScanBuild = 13,
         GenResoucesBase = 14
+    }
+
+    /// <summary>
+    /// The .NET Framework versions the language DLL is shipped for; Value is the project file's
+    /// TargetFrameworkVersion.
+    /// </summary>
+    public sealed class SupportedNetTargetFramework
+    {
+        public string Value { get; }
+        private SupportedNetTargetFramework(string value) { Value = value; }
+        public static readonly SupportedNetTargetFramework Net_v20 = new SupportedNetTargetFramework("v2.0");
+        public static readonly SupportedNetTargetFramework Net_v35 = new SupportedNetTargetFramework("v3.5");
+        public static readonly SupportedNetTargetFramework Net_v40 = new SupportedNetTargetFramework("v4.0");
+        public static readonly SupportedNetTargetFramework Net_v45 = new SupportedNetTargetFramework("v4.5");
+        public static readonly SupportedNetTargetFramework Net_v451 = new SupportedNetTargetFramework("v4.5.1");
+        public static readonly SupportedNetTargetFramework Net_v452 = new SupportedNetTargetFramework("v4.5.2");
+        public static readonly SupportedNetTargetFramework Net_v46 = new SupportedNetTargetFramework("v4.6");
+        public static readonly SupportedNetTargetFramework Net_v461 = new SupportedNetTargetFramework("v4.6.1");
+        public static readonly SupportedNetTargetFramework Net_v462 = new SupportedNetTargetFramework("v4.6.2");
+        public static readonly SupportedNetTargetFramework Net_v47 = new SupportedNetTargetFramework("v4.7");
+        public static readonly SupportedNetTargetFramework Net_v471 = new SupportedNetTargetFramework("v4.7.1");
+        public static readonly SupportedNetTargetFramework Net_v472 = new SupportedNetTargetFramework("v4.7.2");
     }
 
     /// <summary>

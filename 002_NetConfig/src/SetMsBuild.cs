@@ -13,7 +13,7 @@ namespace NetConfig
         /// file can be saved there. Each Write call saves the file again, so a failure partway
         /// leaves the earlier keys stored.
         /// </summary>
-        public static void SetFrameworkBuild(string VPath, bool IsCustom, string VSNameOrDotNetVersion, string CustomMsBuildPath, string CustomMsBuildVersion)
+        public static void SetFrameworkBuild(string VPath, bool IsCustom, string VSNameOrDotNetVersion, string CustomMsBuildPath = "", string CustomMsBuildVersion = "")
         {
             string vAssemblyPath = Assembly.GetExecutingAssembly().Location;
             string currDir = Path.GetDirectoryName(vAssemblyPath);

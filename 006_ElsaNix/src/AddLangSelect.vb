@@ -78,7 +78,7 @@ Public Class AddLangSelect
 	''' </summary>
 	''' <param name="VControl"></param>
 	''' <param name="AddLang"></param>
-	Public Sub AddLangShow(ByRef VControl As ImageComboBoxEdit, AddLang() As String)
+	Public Sub AddLangShow(ByRef VControl As ImageComboBoxEdit, ParamArray AddLang() As String)
 		Try
 			' Every icon is shown at 22x14, the same width as the icon column used by the
 			' LookUpEdit overload.

@@ -5,6 +5,13 @@ Imports ElsaNix.Qt.Config
 Module StringExtensions
 
     ''' <summary>
+    ''' StringExtensions.Mu(...) calls in this project find this module first; it hands on to MultiLangDll's Mu.
+    ''' </summary>
+    Public Function Mu(ByVal aString As String) As String
+        Return MultiLangDll.StringExtensions.Mu(aString)
+    End Function
+
+    ''' <summary>
     ''' 替换 多语言路径
     ''' </summary>
     ''' <param name="aString"></param>

@@ -19,7 +19,7 @@ Public Class WinLangBulidClassSetMouseRightMent
             If e.Item.Enabled = False Then
                 Exit Sub
             End If
-            Dim VTileControlHitInfo As DevExpress.XtraEditors.TileControlHitInfo = VTileBar1.CalcHitInfo(VTileBar1.PointToClient(MousePosition))
+            Dim VTileControlHitInfo As DevExpress.XtraEditors.TileControlHitInfo = VTileBar1.CalcHitInfo(VTileBar1.PointToClient(Control.MousePosition))
             Dim VMemoStrip As New ContextMenuStrip
             VMemoStrip.Tag = e.Item
             Dim TItem As ToolStripMenuItem = Nothing
@@ -37,7 +37,7 @@ Public Class WinLangBulidClassSetMouseRightMent
             AddHandler TItem.Click, AddressOf GrupMentMoveClick
             ' The cursor position is converted to tile-control coordinates so the menu opens where
             ' the click happened.
-            VMemoStrip.Show(VTileBar1, VTileBar1.PointToClient(MousePosition))
+            VMemoStrip.Show(VTileBar1, VTileBar1.PointToClient(Control.MousePosition))
         Catch ex As Exception
             ' Errors are logged and not rethrown, so a failed menu never ends the program.
             Mlog.WriteLog(StringDecoder.DecodeRightClickLogText(), ex, Qt.Config.TextLog.ShowLogType.Normal)

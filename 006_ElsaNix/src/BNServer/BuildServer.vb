@@ -111,9 +111,9 @@ Namespace BNServer
                 Dim VVsPath As String = String.Empty
                 VVsPath = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\Debug\BN.exe"
                 If MSystemConfig.Build_UseCustomNetBuildIndex = 0 Then
-                    SetMsBuild.SetFrameworkBuild(VVsPath, False, MSystemConfig.VS_VisualStudioVersuibValue)
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, False, MSystemConfig.VS_VisualStudioVersuibValue)
                 Else
-                    SetMsBuild.SetFrameworkBuild(VVsPath, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomBuildPath), StringDecoder.DecodeText25())
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomBuildPath), StringDecoder.DecodeText25())
                 End If
 
                 Dim VVsDotnet_Path As String = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\Debug\Klogger64.exe"
@@ -132,9 +132,9 @@ Namespace BNServer
                         If Not IsNothing(VTarget) Then
                             Dim v As String = BaseSdkTool.GetSdkMajorMax(VTarget)
                             If Not IsNothing(v) Then
-                                SetMsBuild.SetFrameworkBuild(VVsPath, False, v)
-                                SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, v)
-                                Mlog.WriteLog("自动获取目标项目dotnetSDK匹配版本：".Mu() & v, ShowLogType.Normal)
+                                NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, False, v)
+                                NetConfig.SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, v)
+                                Mlog.WriteLog("自动获取目标项目dotnetSDK匹配版本：".Mu() & v, TextLog.ShowLogType.Normal)
                                 ' Return skips the explicit-version lines below.
                                 Return
                             End If
@@ -142,23 +142,23 @@ Namespace BNServer
 
                         ' This is reached when no installed SDK matches the target major version.
                         Dim VMax As String = BaseSdkTool.GetMaxSdkVersion()
-                        SetMsBuild.SetFrameworkBuild(VVsPath, False, VMax)
-                        SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, VMax)
-                        Mlog.WriteLog("自动获取最新版本的dotnetSDK：".Mu() & VMax, ShowLogType.Normal)
+                        NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, False, VMax)
+                        NetConfig.SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, VMax)
+                        Mlog.WriteLog("自动获取最新版本的dotnetSDK：".Mu() & VMax, TextLog.ShowLogType.Normal)
                         Return
                     End If
-                    SetMsBuild.SetFrameworkBuild(VVsPath, False, MSystemConfig.VS_DotNetVersionValue)
-                    SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, MSystemConfig.VS_DotNetVersionValue)
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, False, MSystemConfig.VS_DotNetVersionValue)
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, False, MSystemConfig.VS_DotNetVersionValue)
                 Else
                     ' The version is the name of the folder that holds the custom tool. For
                     ' C:\sdk\6.0.100\dotnet.exe the folder is C:\sdk\6.0.100 and the version is
                     ' 6.0.100.
-                    SetMsBuild.SetFrameworkBuild(VVsPath, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath), IO.Path.GetFileName(IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath)))
-                    SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath), IO.Path.GetFileName(IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath)))
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsPath, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath), IO.Path.GetFileName(IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath)))
+                    NetConfig.SetMsBuild.SetFrameworkBuild(VVsDotnet_Path, True, "Build", IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath), IO.Path.GetFileName(IO.Path.GetDirectoryName(MSystemConfig.CustomNetCoreBuildPath)))
                 End If
 
             Catch ex As Exception
-                Mlog.WriteLog("设置输出流出错.".Mu(), ex, ShowLogType.Min)
+                Mlog.WriteLog("设置输出流出错.".Mu(), ex, TextLog.ShowLogType.Min)
             End Try
         End Sub
         ''' <summary>
@@ -168,7 +168,7 @@ Namespace BNServer
         Public Sub CoreFrameWorkHandler(Optional VIsEnabledServiceSouces As Boolean = False)
             Dim VIServerMan As New IServerMan(VWorkConfig)
             AddHandler VIServerMan.OpertionInofEvent, AddressOf OpertionInfo
-            Mlog.WriteLog("开始创建process.", ShowLogType.Normal)
+            Mlog.WriteLog("开始创建process.", TextLog.ShowLogType.Normal)
             Dim VServerName As String = "NetService" & Environment.TickCount.ToString()
             Debug.WriteLine("net.pipe://localhost/" & VServerName)
             VServicehost = New ServiceHost(VIServerMan, New Uri() {New Uri("net.pipe://localhost/" & VServerName)})
@@ -188,7 +188,7 @@ Namespace BNServer
             Dim VCurrentPath As String = IO.Path.GetDirectoryName(Application.ExecutablePath)
             Try
                 VServicehost.Open()
-                Mlog.WriteLog("服务主机创建成功.", ShowLogType.Normal)
+                Mlog.WriteLog("服务主机创建成功.", TextLog.ShowLogType.Normal)
                 If VIsEnabledServiceSouces Then
                     Return
                 End If
@@ -235,7 +235,7 @@ Namespace BNServer
                         aa.Start()
                         VRunProgressIdList.Add(aa.Id)
                     End If
-                    Mlog.WriteLog("创建dll运行进程成功.", ShowLogType.Normal)
+                    Mlog.WriteLog("创建dll运行进程成功.", TextLog.ShowLogType.Normal)
                 Else
                     OpertionInfo(InfoType.RunInfo, "无法找到组件（".Mu() & "\BNNet\BNNet\bin\x64\Debug\" & a & "）.".Mu())
                 End If
@@ -252,7 +252,7 @@ Namespace BNServer
                 If VWorkConfig.Mode = WorkConfigMode.Dll Then
                     If IsNothing(ProjectInfo) Then
                         ProjectInfo = New BaseProjectInfo
-                        Mlog.WriteLog("创建BaseProjectInfo实例.".Mu(), ShowLogType.Normal)
+                        Mlog.WriteLog("创建BaseProjectInfo实例.".Mu(), TextLog.ShowLogType.Normal)
                     End If
                     Select Case OpertionToke
                         Case InfoType.InputItemFile
@@ -263,7 +263,7 @@ Namespace BNServer
                                 Case "InputItemFileToDll"
                                     ProjectInfo.VResxList.Add(Vvalue)
                             End Select
-                            Mlog.WriteLog("BaseProjectInfo->添加项目：" & Vkey & "->" & Vvalue & "->" & Attr & "->" & StringExtensions.ArrayToStr(vOther, StringDecoder.DecodeText32()), ShowLogType.AllLog)
+                            Mlog.WriteLog("BaseProjectInfo->添加项目：" & Vkey & "->" & Vvalue & "->" & Attr & "->" & StringExtensions.ArrayToStr(vOther, StringDecoder.DecodeText32()), TextLog.ShowLogType.AllLog)
                         Case InfoType.ProjectType
                             ProjectInfo.UpdateInfo()
                             ProjectInfo = ProjectInfo
@@ -347,7 +347,7 @@ Namespace BNServer
                 ' This line is skipped when Close throws, so the reference then stays set.
                 VServicehost = Nothing
             Catch ex As Exception
-                Mlog.WriteLog("servicehost关闭出错:", "关闭出错.".Mu(), ex, ShowLogType.Normal)
+                Mlog.WriteLog("servicehost关闭出错:", "关闭出错.".Mu(), ex, TextLog.ShowLogType.Normal)
             End Try
         End Sub
         ''' <summary>
@@ -425,7 +425,7 @@ Namespace BNServer
                     End Try
                 End SyncLock
             Catch ex As Exception
-                Mlog.WriteLog("杀死进程列表失败.", ex, ShowLogType.Normal)
+                Mlog.WriteLog("杀死进程列表失败.", ex, TextLog.ShowLogType.Normal)
             End Try
         End Sub
     End Class

@@ -58,7 +58,7 @@ Public Class Computer_info
                 .Start()
                 ' ReadToEnd blocks until the process closes its output.
                 result = .StandardOutput.ReadToEnd()
-            Catch ex As ComponentModel.Win32Exception
+            Catch ex As System.ComponentModel.Win32Exception
                 ' Only a start failure is caught. Its exception text is returned in place of the
                 ' output, so XML parsing by callers will fail.
                 result = ex.ToString()
