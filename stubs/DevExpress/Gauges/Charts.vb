@@ -196,7 +196,24 @@ Namespace DevExpress.XtraCharts
         End Sub
 
         Public ReadOnly Property Series As SeriesCollection
+        Private VDataSource As Object
+        ' A bound list (a DataTable's view, a binding list) redraws the chart when its rows change.
         Public Property DataSource As Object
+            Get
+                Return VDataSource
+            End Get
+            Set(value As Object)
+                Dim list = TryCast(If(TypeOf VDataSource Is DataTable, DirectCast(VDataSource, DataTable).DefaultView, VDataSource), IBindingList)
+                If list IsNot Nothing Then RemoveHandler list.ListChanged, AddressOf DataSourceChanged
+                VDataSource = value
+                list = TryCast(If(TypeOf value Is DataTable, DirectCast(value, DataTable).DefaultView, value), IBindingList)
+                If list IsNot Nothing Then AddHandler list.ListChanged, AddressOf DataSourceChanged
+                RefreshData()
+            End Set
+        End Property
+        Private Sub DataSourceChanged(sender As Object, e As ListChangedEventArgs)
+            RefreshData()
+        End Sub
         Public ReadOnly Property Diagram As New XYDiagram
         Public ReadOnly Property BorderOptions As New DefaultBooleanOption
         Public ReadOnly Property EmptyChartText As New DefaultBooleanOption
