@@ -79,6 +79,22 @@ Partial Public Class WinFormContentThSpeed
     End Sub
 
     ''' <summary>
+    ''' Appends a message row to the file-sync grid: no lookup key, progress 0, the flag as given
+    ''' (False paints the row red) and the text in the display column.
+    ''' </summary>
+    Private Sub ProjectResoucesFileSyn_AddGridShowInfo(VContent As String, IsSucceed As Boolean)
+        Try
+            VBase.ProjectResoucesFileSyn_InfoListGet(StringDecoder.DecodeString160()).Rows.Add(String.Empty, 0, IsSucceed, VContent)
+            VBase.ProjectResoucesFileSyn_Gridview.RefreshData()
+            VBase.ProjectResoucesFileSyn_Gridview.TopRowIndex = VBase.ProjectResoucesFileSyn_Gridview.RowCount - 1
+            VBase.ProjectResoucesFileSyn_Gridview.FocusedRowHandle = VBase.ProjectResoucesFileSyn_Gridview.RowCount - 1
+            Application.DoEvents()
+        Catch ex As Exception
+            Mlog.WriteLog($"ProjectResoucesFileSyn_AddGridShowInfo", ex, TextLog.ShowLogType.Normal)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Returns Nothing on any failure without logging, so callers must check for Nothing. The
     ''' element instances in the list are added as they are, not recreated.
     ''' </summary>
@@ -312,6 +328,26 @@ Partial Public Class WinFormContentThSpeed
             If RemowRowInde <> -1 Then vTable.Rows.RemoveAt(RemowRowInde)
         Catch ex As Exception
             Mlog.WriteLog(StringDecoder._3231(), ex, TextLog.ShowLogType.Normal)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Once 10 or more rows are flagged, removes the flagged row with the smallest count, so the
+    ''' pie keeps room for files still running. Ties keep the earliest row.
+    ''' </summary>
+    Public Sub ProjectTh_UpdateChar(ByRef vTable As DataTable)
+        Try
+            Dim VMinIndex As Integer = -1
+            Dim VFlagCount As Integer = 0
+            For vX As Integer = 0 To vTable.Rows.Count - 1
+                If vTable.Rows(vX)(StringDecoder._2583()) = True Then
+                    VFlagCount += 1
+                    If VMinIndex = -1 OrElse vTable.Rows(vX)(StringDecoder._1354()) < vTable.Rows(VMinIndex)(StringDecoder._1354()) Then VMinIndex = vX
+                End If
+            Next
+            If VFlagCount >= 10 Then vTable.Rows.RemoveAt(VMinIndex)
+        Catch ex As Exception
+            Mlog.WriteLog($"ProjectTh_UpdateChar", ex, TextLog.ShowLogType.Normal)
         End Try
     End Sub
 

@@ -36,7 +36,7 @@ Partial Public Class WinFormContentThSpeed
         Try
             MyBase.Padding = New System.Windows.Forms.Padding(2, 4, 2, 2)
             VBase.ProjectTh_Panel_Left = New DevExpress.XtraEditors.PanelControl()
-            VBase.ProjectTh_Panel_Left_User = New DevExpress.XtraEditors.PanelControl()
+            VBase.ProjectTh_Panel_Left_User = New DevExpress.Utils.Layout.TablePanel()
             VBase.ProjectTh_Panel_Left_FileList = New XtraScrollableControl()
             VBase.ProjectTh_Panel_Right = New DevExpress.XtraEditors.PanelControl()
             VBase.ProjectTh_Panel_Right_GaugeControl = New GaugeControl()

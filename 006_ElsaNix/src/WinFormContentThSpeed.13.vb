@@ -38,7 +38,7 @@ Partial Public Class WinFormContentThSpeed
 
             End If
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResoucesFileSyn_NavigationPageGridView1_CustomRowCellEdit", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResoucesFileSyn_NavigationPageGridView1_CustomRowCellEdit", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
     End Sub
 
@@ -68,7 +68,7 @@ Partial Public Class WinFormContentThSpeed
             AddHandler VLangResoucesBuild.HandlerEvent, AddressOf ProjectResoucesBuild_OpertionInofEvent
             VLangResoucesBuild.Start(vTaskInfo)
         Catch ex As Exception
-            Mlog.WriteLog($" ProjectResoucesBuild_NavigationPage 异常", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($" ProjectResoucesBuild_NavigationPage 异常", ex, Qt.Config.TextLog.ShowLogType.Normal)
             MessageBoxHelper.Show_("资源文件构建 异常".Mu, MsgBoxStyle.OkOnly, String.Empty, Nothing)
         End Try
     End Sub
@@ -115,7 +115,7 @@ Partial Public Class WinFormContentThSpeed
             End Select
 
         Catch ex As Exception
-            Mlog.WriteLog(StringDecoder.DecodedText107(), ex, TextLog.ShowLogType.AllLog)
+            Mlog.WriteLog(StringDecoder.DecodedText107(), ex, Qt.Config.TextLog.ShowLogType.AllLog)
         End Try
     End Sub
 
@@ -135,7 +135,7 @@ Partial Public Class WinFormContentThSpeed
             VBase.ProjectResoucesBuild_Gridview.RefreshData()
             Application.DoEvents()
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResoucesBuild_OpertionInofEvent", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResoucesBuild_OpertionInofEvent", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
     End Sub
 
@@ -192,7 +192,7 @@ Partial Public Class WinFormContentThSpeed
             End Select
 
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResoucesFileSyn_UpdateTablePanelState", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResoucesFileSyn_UpdateTablePanelState", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
     End Sub
 
@@ -212,7 +212,7 @@ Partial Public Class WinFormContentThSpeed
                 e.DisplayText = "源码文件: " & (dt.Rows(e.ListSourceRowIndex)(NameOf(SourceItem.VCount)).ToString & StringDecoder.DecodeText087()).PadLeft(5, " ") & StringDecoder.DecodedText156() & e.Value.ToString
             End If
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResoucesFileSyn_NavigationPageGridView1_CustomColumnDisplayText", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResoucesFileSyn_NavigationPageGridView1_CustomColumnDisplayText", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
     End Sub
 #End Region
@@ -278,7 +278,7 @@ Partial Public Class WinFormContentThSpeed
             End If
 
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResxFileSyn_WindowsForms_ShowInfoEvent_", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResxFileSyn_WindowsForms_ShowInfoEvent_", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
     End Sub
 
@@ -299,7 +299,7 @@ Partial Public Class WinFormContentThSpeed
             Return element
 
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResoucesFileSyn_CreateTileElemnt", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResoucesFileSyn_CreateTileElemnt", ex, Qt.Config.TextLog.ShowLogType.Normal)
             Return Nothing
         End Try
     End Function
@@ -331,7 +331,7 @@ Partial Public Class WinFormContentThSpeed
             Return element
 
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectResxFileSyn_CreateTileElemnt", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectResxFileSyn_CreateTileElemnt", ex, Qt.Config.TextLog.ShowLogType.Normal)
             Return Nothing
         End Try
     End Function
@@ -361,7 +361,7 @@ Partial Public Class WinFormContentThSpeed
 
                     End Select
                     ' Every TypeInfo event is logged here, including keys not handled above.
-                    Mlog.WriteLog("[ProjectInfo_ProjectThShowFile]: " & Vkey & ": " & Vvalue & ": " & Attr & ": " & StringExtensions.ArrayToStr(vOther, StringDecoder.DecodeText32()), TextLog.ShowLogType.AllLog)
+                    Mlog.WriteLog("[ProjectInfo_ProjectThShowFile]: " & Vkey & ": " & Vvalue & ": " & Attr & ": " & StringExtensions.ArrayToStr(vOther, StringDecoder.DecodeText32()), Qt.Config.TextLog.ShowLogType.AllLog)
 
                 Case InfoType.GetProjectClassByInterfaceComplete
 
@@ -385,7 +385,7 @@ Partial Public Class WinFormContentThSpeed
 
             End Select
         Catch ex As Exception
-            Mlog.WriteLog($"VGetSoucesProjectInfoOpertionInofEvent", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"VGetSoucesProjectInfoOpertionInofEvent", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
 
     End Sub
@@ -414,7 +414,7 @@ Partial Public Class WinFormContentThSpeed
             Return item
 
         Catch ex As Exception
-            Mlog.WriteLog($"ProjectScan_CreateTile", ex, TextLog.ShowLogType.Normal)
+            Mlog.WriteLog($"ProjectScan_CreateTile", ex, Qt.Config.TextLog.ShowLogType.Normal)
             Return Nothing
         End Try
     End Function

@@ -419,6 +419,77 @@ Partial Public Class WinFormContentThSpeed
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Paints a project-information row red when its hidden error flag is False. Handle -1 has no
+    ''' table row and is skipped.
+    ''' </summary>
+    Private Sub ProjectInfo_NavigationPage_RowStyle(sender As Object, e As RowStyleEventArgs)
+        Try
+            If e.RowHandle = -1 Then Exit Sub
+            If VBase.ProjectInfo_InfoListGet(StringDecoder.DecodeString160()).Rows(e.RowHandle)(StringDecoder.ErrorColumnName()) = False Then
+                e.HighPriority = True
+                e.Appearance.BackColor = Color.FromArgb(222, 97, 120)
+                e.Appearance.BackColor2 = Color.FromArgb(222, 97, 120)
+                e.Appearance.ForeColor = Color.White
+            End If
+        Catch ex As Exception
+            Mlog.WriteLog($"ProjectInfo_NavigationPage_RowStyle", ex, TextLog.ShowLogType.AllLog)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Builds the scan page: a tile bar on top, whose tiles ProjectScan_SetTileMentContent fills by
+    ''' key, and a log grid. The grid's second column holds the row status as text, which
+    ''' ProjectScan_NavigationPage_RowStyle colours.
+    ''' </summary>
+    Private Sub ProjectScan_NavigationPageInitial()
+        Try
+            Dim NewTilesBar As New TileBar
+            VBase.ProjectScan_TileBar = NewTilesBar
+            NewTilesBar.Dock = DockStyle.Top
+            NewTilesBar.ShowGroupText = False
+            NewTilesBar.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+            NewTilesBar.Padding = New Padding(0, 2, 0, 2)
+            NewTilesBar.Size = New Size(VBase.Master_TileBar.Size.Width, 80)
+            NewTilesBar.IndentBetweenItems = 3
+            NewTilesBar.Groups.Add(New TileGroup())
+            VBase.ProjectScan_NavigationPage.Controls.Add(NewTilesBar)
+
+            Dim ProjectScan_GridControl As New GridControl
+            VBase.ProjectScan_GridControl = ProjectScan_GridControl
+            VBase.ProjectScan_NavigationPage.Controls.Add(ProjectScan_GridControl)
+            ProjectScan_GridControl.Dock = DockStyle.Fill
+            ProjectScan_GridControl.BringToFront()
+            ProjectScan_GridControl.ViewCollection.Clear()
+            Dim ProjectScan_Gridview As New GridView()
+            ProjectScan_GridControl.ViewCollection.Add(ProjectScan_Gridview)
+            ProjectScan_GridControl.FocusedView = ProjectScan_Gridview
+            ProjectScan_GridControl.MainView = ProjectScan_Gridview
+            VBase.ProjectScan_Gridview = ProjectScan_Gridview
+            ProjectScan_Gridview.RowHeight = 30
+            ProjectScan_Gridview.FocusRectStyle = DrawFocusRectStyle.None
+            ProjectScan_Gridview.OptionsBehavior.AutoPopulateColumns = True
+            ProjectScan_Gridview.OptionsBehavior.Editable = False
+            ProjectScan_Gridview.OptionsCustomization.AllowFilter = False
+            ProjectScan_Gridview.OptionsCustomization.AllowGroup = False
+            ProjectScan_Gridview.OptionsView.ShowGroupPanel = False
+            ProjectScan_Gridview.OptionsView.ShowIndicator = False
+            ProjectScan_Gridview.OptionsView.ShowColumnHeaders = False
+            AddHandler ProjectScan_Gridview.RowStyle, New RowStyleEventHandler(AddressOf ProjectScan_NavigationPage_RowStyle)
+            ' Same key and column order as ProjectScan_VGetSoucesProjectAddinfo: text, then status.
+            VBase.ProjectScan_InfoList.Add(New KeyValuePair(Of String, DataTable)(StringDecoder.DecodeString160(), New DataTable))
+            Dim mProjectScan_Table As DataTable = VBase.ProjectScan_InfoListGet(StringDecoder.DecodeString160())
+            mProjectScan_Table.Columns.Add(StringDecoder.ContentColumnName(), GetType(String))
+            mProjectScan_Table.Columns.Add(StringDecoder._1199(), GetType(String))
+            VBase.ProjectScan_GridControl.DataSource = mProjectScan_Table.DefaultView
+            ProjectScan_Gridview.RefreshData()
+            ProjectScan_Gridview.Columns(StringDecoder._1199()).Visible = False
+            VBase.ProjectScan_Gridview.Columns(0).Caption = Mu(StringDecoder.ContentCaption())
+        Catch ex As Exception
+            Mlog.WriteLog(StringDecoder.LogSourceScanPage(), ex, TextLog.ShowLogType.Normal)
+        End Try
+    End Sub
+
 #End Region
 
 

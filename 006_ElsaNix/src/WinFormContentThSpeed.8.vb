@@ -109,6 +109,42 @@ Partial Public Class WinFormContentThSpeed
 		End Try
 	End Sub
 
+	''' <summary>
+	''' Starts the task of the page now selected in the frame. Pages are matched by object, so a
+	''' page that is not one of VBase's starts nothing.
+	''' </summary>
+	Private Sub FrameNextPageTranSelectedPageChanged(ByVal VFrame As DevExpress.XtraBars.Navigation.NavigationFrame)
+		Try
+			Dim VPage = VFrame.SelectedPage
+			If VPage Is Nothing Then Exit Sub
+			If VPage Is VBase.FileSyn_NavigationPage Then
+				FileSyn_NavigationPage()
+			ElseIf VPage Is VBase.ProjectInfo_NavigationPage Then
+				ProjectInfo_NavigationPage()
+			ElseIf VPage Is VBase.ProjectBuild_NavigationPage Then
+				ProjectBuild_NavigationPage()
+			ElseIf VPage Is VBase.ProjectScan_NavigationPage Then
+				ProjectScan_NavigationPage()
+			ElseIf VPage Is VBase.ProjectScanASP_NavigationPage Then
+				ProjectScanASP_NavigationPage()
+			ElseIf VPage Is VBase.ProjectScanWPF_NavigationPage Then
+				ProjectScanWPF_NavigationPage()
+			ElseIf VPage Is VBase.ProjectBuildB_NavigationPage Then
+				ProjectBuildB_NavigationPage()
+			ElseIf VPage Is VBase.ProjectResxFileSyn_NavigationPage Then
+				ProjectResxFileSyn_NavigationPage()
+			ElseIf VPage Is VBase.ProjectTh_NavigationPage Then
+				ProjectTh_NavigationPage()
+			ElseIf VPage Is VBase.ProjectResoucesBuild_NavigationPage Then
+				ProjectResoucesBuild_NavigationPage()
+			ElseIf VPage Is VBase.ProjectResoucesFileSyn_NavigationPage Then
+				ProjectResoucesFileSyn_NavigationPage()
+			End If
+		Catch ex As Exception
+			Mlog.WriteLog($"FrameNextPageTranSelectedPageChanged", ex, TextLog.ShowLogType.Normal)
+		End Try
+	End Sub
+
 	Private Sub WinFormSpeedTh_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 		' Showing the form and pumping messages first gets it painted before the task list and the
 		' optional page set-up run.
