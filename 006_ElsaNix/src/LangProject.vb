@@ -33,7 +33,7 @@ Public Class LangProject
                 .LangDirName = LangDirName
                 .CreateDate = Now
                 Dim VConfigDir = IO.Path.GetDirectoryName(ConfigFilePath)
-                If ProjectFilePath.StartsWith(VConfigDir & "\", StringComparison.OrdinalIgnoreCase) Then
+                If ProjectFilePath.StartsWith(VConfigDir & IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase) Then
                     .GetProjectConfigFilePath = ProjectFilePath.Substring(VConfigDir.Length + 1)
                 Else
                     .GetProjectConfigFilePath = ProjectFilePath
@@ -43,7 +43,8 @@ Public Class LangProject
             MConfig = VConfig
             VConfig.VersionSynTableFramWork()
             VConfig.SaveConfig()
-            Return IO.File.Exists(ConfigFilePath)
+            ' 与打开项目相同：MConfig 与默认会话指向新项目
+            Return IO.File.Exists(ConfigFilePath) AndAlso BaseCommon.ReadConfigFile(ConfigFilePath)
         Catch ex As Exception
             Mlog.WriteLog("LangProject.CreateLangProject", ex, Qt.Config.TextLog.ShowLogType.Normal)
             MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("创建多语言项目失败") & ":" & ex.Message, MsgBoxStyle.OkOnly, String.Empty, Nothing)
