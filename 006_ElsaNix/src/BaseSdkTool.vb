@@ -311,14 +311,14 @@ Public Class BaseSdkTool
             ' started is found without a restart. User-level PATH entries are dropped from the
             ' process from then on.
             Dim vSystemPath As String = Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.Machine)
-            Environment.SetEnvironmentVariable("PATH", vSystemPath, EnvironmentVariableTarget.Process)
+            If Not IsNothing(vSystemPath) Then Environment.SetEnvironmentVariable("PATH", vSystemPath, EnvironmentVariableTarget.Process)
             Dim psi As New ProcessStartInfo With {.FileName = "dotnet",
             .Arguments = "--list-sdks",
             .UseShellExecute = False,
             .RedirectStandardOutput = True,
             .CreateNoWindow = True}
             ' 加载最新的系统 PATH（适用于刚安装后自动更新）
-            psi.Environment("PATH") = Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.Machine)
+            If Not IsNothing(vSystemPath) Then psi.Environment("PATH") = Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.Machine)
             Using proc As Process = Process.Start(psi)
                 Dim output As String = proc.StandardOutput.ReadToEnd()
                 proc.WaitForExit()

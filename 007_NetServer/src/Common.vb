@@ -30,6 +30,13 @@ audoreclunm: ReClunaa += 1
                 MConfig = MClient.GetOptionInof()
             End If
 
+            ' The window writes Windows paths; where the separator is "/" they are turned to it.
+            If IO.Path.DirectorySeparatorChar <> "\"c Then
+                For Each VField In {NameOf(MConfig.BaseProjectFilePath), NameOf(MConfig.BaseSaveResxFilePath), NameOf(MConfig.FileBackPath), NameOf(MConfig.BaseProjectLangDllPath), NameOf(MConfig.LogSaveDir)}
+                    Dim VInfo = GetType(WorkConfigItem).GetField(VField)
+                    If Not IsNothing(VInfo) AndAlso Not IsNothing(VInfo.GetValue(MConfig)) Then VInfo.SetValue(MConfig, CStr(VInfo.GetValue(MConfig)).Replace("\"c, IO.Path.DirectorySeparatorChar))
+                Next
+            End If
             Dim vv = GetType(Microsoft.CodeAnalysis.CSharp.Formatting.CSharpFormattingOptions)
             Dim IsEnabledCach = MConfig.FileCodeScan_CodeFile_EnabledCachSet
             Dim CodeCach As CodeSynCach = Nothing
@@ -47,7 +54,7 @@ audoreclunm: ReClunaa += 1
             If Not MIsDebug Then
                 ' The completion notice must go out before the channel is closed. The End that
                 ' follows terminates the process.
-                MClient.OpertionInofEvent(NetConfig.InfoType.d, MultiLangDll.StringExtensions.Mu("进程处理任务结束"), String.Empty, String.Empty, Nothing)
+                MClient.OpertionInofEvent(NetConfig.InfoType.ProjectType, MultiLangDll.StringExtensions.Mu("进程处理任务结束"), String.Empty, String.Empty, Nothing)
                 MClient.Close()
             End If
             End
@@ -56,7 +63,7 @@ audoreclunm: ReClunaa += 1
                 ' The failure may be the channel itself, so reporting has its own guard and falls
                 ' back to the local log with the original exception.
                 Try
-                    MClient.OpertionInofEvent(NetConfig.InfoType.error, MultiLangDll.StringExtensions.Mu("进程处理过程出现错误") & ex.Message, String.Empty, String.Empty, Nothing)
+                    MClient.OpertionInofEvent(NetConfig.InfoType.RunInfo, MultiLangDll.StringExtensions.Mu("进程处理过程出现错误") & ex.Message, String.Empty, String.Empty, Nothing)
                     MClient.Close()
                 Catch exx As Exception
                     MLog.WriteLog("客户端回调函数无法调用", ex)
@@ -221,7 +228,7 @@ RunDef:
             Binding.Security.Mode = SecurityMode.None
             Dim callback As New ClientCallback_
             Dim context As New InstanceContext(callback)
-            MClient = New NetConnClient(context, Binding, New System.ServiceModel.EndpointAddress(New System.Uri("net.tcp://localhost/" + MPipName.ToString + "/pipe")))
+            MClient = New NetConnClient(context, Binding, New System.ServiceModel.EndpointAddress(New System.Uri("net.tcp://localhost:" + MPipName.ToString + "/ConnService")))
             MClient.Open()
             Return MClient
         Catch ex As Exception

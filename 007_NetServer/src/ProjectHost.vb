@@ -137,6 +137,8 @@ Public Module ProjectHost
             Select Case MConfig.Mode
                 Case WorkConfigMode.ProjectInfo, WorkConfigMode.NewYSHO, WorkConfigMode.GetProjectConfigInfo
                     SendProjectInfo()
+                    ' The screens that asked go on at these: the project-info page and the build form.
+                    MInfo.Send(If(MConfig.Mode = WorkConfigMode.NewYSHO, InfoType.AddIsStart, InfoType.GetProjectClassByInterfaceComplete), Mproject.Name, ShowLogType.Debug)
                 Case WorkConfigMode.ProjectQuoteScanBuild, WorkConfigMode.ProjectBuild, WorkConfigMode.Release
                     ProjectBuild.BuildProject()
                 Case WorkConfigMode.CodeScan, WorkConfigMode.CodeScanUpdate, WorkConfigMode.FileCodeScan, WorkConfigMode.GenResoucesBase
@@ -145,6 +147,7 @@ Public Module ProjectHost
                     If MConfig.FileCodeScan_AddGlNameSpan Then AddGlobalNamespace.AddGlobalNamespaceSmart(MConfig.BaseProjectFilePath)
                     If MConfig.FileCodeScan_AssemblyAttr Then AddProjectLangAttr.UpdateProjectDocuments(Mproject, MCompilation)
                     If MConfig.FileCodeScan_IsEnabledWindowsLocation Then WinLocal.WinResxHandler.StartHandler()
+                    MInfo.Send(InfoType.Succeed, "Documents: ".Mu() & MList.Count.ToString(), ShowLogType.Debug)
                 Case WorkConfigMode.all_go, WorkConfigMode.AddDllReferenced
                     Await RunProjectSyn()
                 Case Else
@@ -205,10 +208,16 @@ Public Module ProjectHost
         ''' </summary>
         Private Sub SendProjectInfo()
             Dim VFramework = System.Text.RegularExpressions.Regex.Match(IO.File.ReadAllText(Mproject.FilePath), "<TargetFrameworks?(Version)?>([^<;]*)").Groups(2).Value
-            MInfo.Send(InfoType.Data, "ProjectInfo", Mproject.Name, Mproject.Language, {Mproject.DefaultNamespace, Mproject.AssemblyName, VFramework, GetCurrentRunFramewrok.GetFrame(VFramework).ToString(), Common.GetTargetFramework(MConfig.BaseProjectLangDllPath)}, ShowLogType.Debug)
+            Dim VNameSpace = If(Mproject.DefaultNamespace, TryCast(Mproject.CompilationOptions, Microsoft.CodeAnalysis.VisualBasic.VisualBasicCompilationOptions)?.RootNamespace)
+            ' The window keeps these in its settings (ProjectRunInfo) and in BaseProjectInfo (InputItemFile).
+            MInfo.Send(InfoType.InputItemFile, "FormCreateItem", "ProjectRunInfo", String.Empty, {VNameSpace, Mproject.AssemblyName}, ShowLogType.Debug)
+            For Each VProp As String() In New String()() {New String() {"TargetFrameworkVersion", VFramework}, New String() {"AssemblyName", Mproject.AssemblyName}, New String() {"RootNamespace", VNameSpace}, New String() {"TargetDir", IO.Path.GetDirectoryName(Mproject.OutputFilePath)}}
+                MInfo.Send(InfoType.InputItemFile, "InputItemFile", VProp(0), VProp(1), ShowLogType.Debug)
+            Next
             Dim VToke = Now.ToString("yyyyMMddHHmmss")
             For Each VDoc In Mproject.Documents.Where(Function(i) i.Name.Contains(".Designer."))
                 If VIsStop Then Exit For
+                MInfo.Send(InfoType.InputItemFile, "InputItemFileToDll", IO.Path.ChangeExtension(VDoc.FilePath.Replace(".Designer.", "."), ".resx"), ShowLogType.Debug)
                 WinLocal.WinResxHandler.StartSynHandler(Mproject, VDoc, VDoc.GetSyntaxTreeAsync().Result, Mproject.Language = LanguageNames.VisualBasic, VToke)
             Next
         End Sub

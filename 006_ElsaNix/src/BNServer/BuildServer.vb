@@ -169,11 +169,12 @@ Namespace BNServer
             Dim VIServerMan As New IServerMan(VWorkConfig)
             AddHandler VIServerMan.OpertionInofEvent, AddressOf OpertionInfo
             Mlog.WriteLog("开始创建process.", TextLog.ShowLogType.Normal)
-            Dim VServerName As String = "NetService" & Environment.TickCount.ToString()
-            Debug.WriteLine("net.pipe://localhost/" & VServerName)
-            VServicehost = New ServiceHost(VIServerMan, New Uri() {New Uri("net.pipe://localhost/" & VServerName)})
-            Dim VNetBindings As New ServiceModel.NetNamedPipeBinding
-            VNetBindings.Security.Mode = NetNamedPipeSecurityMode.None
+            ' The name handed to the helper carries a free port; both ends build net.tcp://localhost:<name>/ConnService.
+            Dim VServerName As String = GetNoUsePort().ToString() & "/NetService" & Environment.TickCount.ToString()
+            Debug.WriteLine("net.tcp://localhost:" & VServerName)
+            VServicehost = New ServiceHost(VIServerMan, New Uri() {New Uri("net.tcp://localhost:" & VServerName)})
+            Dim VNetBindings As New ServiceModel.NetTcpBinding
+            VNetBindings.Security.Mode = SecurityMode.None
             VServicehost.AddServiceEndpoint(GetType(BNServer.IServer.NetConn), VNetBindings, "ConnService")
             If VIsEnabledServiceSouces Then
                 Dim smb As ServiceMetadataBehavior = VServicehost.Description.Behaviors.Find(Of ServiceMetadataBehavior)()
@@ -181,7 +182,7 @@ Namespace BNServer
                     smb = New ServiceMetadataBehavior
                     VServicehost.Description.Behaviors.Add(smb)
                 End If
-                VServicehost.AddServiceEndpoint("IMetadataExchange", MetadataExchangeBindings.CreateMexNamedPipeBinding(), "MEX")
+                VServicehost.AddServiceEndpoint("IMetadataExchange", MetadataExchangeBindings.CreateMexTcpBinding(), "MEX")
             End If
             ' Build tools are configured before the host opens and before the helper starts.
             SetMsbuild()
@@ -192,7 +193,7 @@ Namespace BNServer
                 If VIsEnabledServiceSouces Then
                     Return
                 End If
-                Dim a As String = "BNNet64.exe"
+                Dim a As String = "NetServer.dll"
                 Dim b As String = VCurrentPath & "\BNNet\BNNet\bin\x64\Debug\" & a
                 ' This is kept unquoted, and the quotes are added to b further down.
                 VCodeAppExecutePath = b '临时存一下，后面使用
@@ -207,30 +208,30 @@ Namespace BNServer
                         Return
                     End If
 
-                    VBaseBJVersionFileName &= ".dll"
-                    b = """" & b & """"
-                    Dim VconfigPath As String = """" & VBaseBJVersionFileName & """"
+                    ' The SDK folder's parent holds this machine's dotnet, which runs the helper's dll.
+                    VBaseBJVersionFileName = IO.Path.Combine(IO.Path.GetDirectoryName(VBaseBJVersionFileName), If(IO.Path.DirectorySeparatorChar = "\"c, "dotnet.exe", "dotnet"))
+                    b = """" & b.Replace("\"c, IO.Path.DirectorySeparatorChar) & """"
+                    Dim VconfigPath As String = VBaseBJVersionFileName
                     If Not IO.File.Exists(VBaseBJVersionFileName) Then
                         OpertionInfo(InfoType.RunInfo, "无法找到组件（".Mu() & VBaseBJVersionFileName & "）.".Mu())
                         Return
                     End If
                     Dim VString As String = QtLang.SysReadLang()
-                    If a.ToLower.EndsWith(".exe") Then
+                    If a.ToLower.EndsWith(".dll") Then
                         Dim aa As New Process()
                         aa.StartInfo.FileName = VconfigPath
-                        ' The helper gets three quoted values in this order: its own path, the
-                        ' pipe service name and the interface language. They are joined by the
-                        ' literal """ """, so changing the quoting changes how the arguments
-                        ' split.
-                        aa.StartInfo.Arguments = b & """ """ & VServerName.ToString() & """ """ & VString
+                        ' dotnet gets three quoted values in this order: the helper's dll, the
+                        ' service name and the interface language (the helper's args 1 and 2).
+                        aa.StartInfo.Arguments = b & " """ & VServerName.ToString() & """ """ & VString & """"
                         aa.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                        aa.StartInfo.UseShellExecute = False
                         aa.Start()
                         ' The id is recorded so that Close can end this helper later.
                         VRunProgressIdList.Add(aa.Id)
                     Else
                         Dim aa As New Process()
                         aa.StartInfo.FileName = b
-                        aa.StartInfo.Arguments = VServerName.ToString() & """ """ & VString
+                        aa.StartInfo.Arguments = """" & VServerName.ToString() & """ """ & VString & """"
                         aa.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                         aa.Start()
                         VRunProgressIdList.Add(aa.Id)
@@ -247,9 +248,9 @@ Namespace BNServer
             ' Any message counts as activity and postpones the timeout in vElapsed.
             VOutTimerDate = Now
             If Not IsNothing(VWorkConfig) Then
-                ' In Dll mode the reported files are collected into ProjectInfo, which is created
-                ' on the first message.
-                If VWorkConfig.Mode = WorkConfigMode.Dll Then
+                ' In Dll and ProjectInfo mode the reported files are collected into ProjectInfo,
+                ' which is created on the first message.
+                If VWorkConfig.Mode = WorkConfigMode.Dll OrElse VWorkConfig.Mode = WorkConfigMode.ProjectInfo Then
                     If IsNothing(ProjectInfo) Then
                         ProjectInfo = New BaseProjectInfo
                         Mlog.WriteLog("创建BaseProjectInfo实例.".Mu(), TextLog.ShowLogType.Normal)

@@ -87,7 +87,7 @@ Namespace WinLocal
                     ' Sent for every form or component before the skip checks below, so the host's
                     ' list of expected resx files does not depend on whether the designer file is
                     ' later changed.
-                    MInfo.Send(InfoType.Data, "Local", "计算RESX", String.Empty, {VFullPath, VfullName, VnameSpace, VClass, VTimerToke}, ShowLogType.Debug)
+                    MInfo.Send(InfoType.InputItemFile, "FormCreateItem", "AddItem", String.Empty, {VFullPath, VfullName, VnameSpace, VClass, VTimerToke}, ShowLogType.Debug)
 
                     If IsNothing(symbol.DeclaringSyntaxReferences) Then StringExtensions.WriteLog("获取空白的语法符号" & obj_Doc.FilePath, ShowLogType.Debug) : Continue While
                     ' Skips the class when any of its declarations contains an identifier named
@@ -366,7 +366,7 @@ Namespace WinLocal
                     VFullName = VFullName & ClassName
                 End If
                 Dim VfullFilePath As String = IO.Path.GetDirectoryName(VDocTree.FilePath) & IO.Path.DirectorySeparatorChar & VrestxNmae
-                MInfo.Send(InfoType.Data, "Local", "计算RESX", String.Empty, {VfullFilePath, VFullName, VnameSpace, ClassName, VTimerToke}, ShowLogType.Debug)
+                MInfo.Send(InfoType.InputItemFile, "FormCreateItem", "AddItem", String.Empty, {VfullFilePath, VFullName, VnameSpace, ClassName, VTimerToke}, ShowLogType.Debug)
             Catch ex As Exception
                 StringExtensions.WriteLog("生成线程出现错误" & VCurrentName, ex, ShowLogType.Error)
             End Try
