@@ -228,7 +228,10 @@ RunDef:
             Binding.Security.Mode = SecurityMode.None
             Dim callback As New ClientCallback_
             Dim context As New InstanceContext(callback)
-            MClient = New NetConnClient(context, Binding, New System.ServiceModel.EndpointAddress(New System.Uri("net.tcp://localhost:" + MPipName.ToString + "/ConnService")))
+            ' The window's settings fill the binary encoder's session dictionary past its 2048-byte default.
+            Dim VBinding As New CustomBinding(Binding)
+            VBinding.Elements.Find(Of BinaryMessageEncodingBindingElement)().MaxSessionSize = Integer.MaxValue
+            MClient = New NetConnClient(context, VBinding, New System.ServiceModel.EndpointAddress(New System.Uri("net.tcp://localhost:" + MPipName.ToString + "/ConnService")))
             MClient.Open()
             Return MClient
         Catch ex As Exception

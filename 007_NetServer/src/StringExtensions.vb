@@ -197,8 +197,10 @@ Module Module1
                 MOptions.AllowAllDotnetLocations = True
                 MOptions.AllowAllRuntimeVersions = True
                 MOptions.DiscoveryTypes = Microsoft.Build.Locator.DiscoveryType.DotNetSdk
-                If Not SetMsBuild.GetIsCustom(String.Empty) Then
-                    Dim MsBuildVsName As String = SetMsBuild.GetVSNameOrDotNetVersion(String.Empty)
+                ' The window writes the build settings to Set.xml beside this program.
+                Dim VSetPath As String = IO.Path.Combine(AppContext.BaseDirectory, "Set.xml")
+                If Not SetMsBuild.GetIsCustom(VSetPath) Then
+                    Dim MsBuildVsName As String = SetMsBuild.GetVSNameOrDotNetVersion(VSetPath)
                     For Each MIns In Microsoft.Build.Locator.MSBuildLocator.QueryVisualStudioInstances(MOptions)
                         ' The match is an exact string comparison against the configured version.
                         If MIns.Version.ToString() = MsBuildVsName Then
@@ -213,7 +215,7 @@ Module Module1
                         End If
                     Next
                 Else
-                    Dim CustomPath As String = SetMsBuild.GetCustomMsBuildPath(String.Empty)
+                    Dim CustomPath As String = SetMsBuild.GetCustomMsBuildPath(VSetPath)
                     Microsoft.Build.Locator.MSBuildLocator.RegisterMSBuildPath(CustomPath)
                     If MIPiPDebug AndAlso Not MIsDebug Then MClient.OpertionInofEvent(InfoType.Info, MessageTexts._482() & CustomPath, String.Empty, String.Empty, New String() {})
                     MLog.WriteLog(MessageTexts._482() & CustomPath)

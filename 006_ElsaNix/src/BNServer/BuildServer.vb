@@ -103,7 +103,7 @@ Namespace BNServer
 
         ''' <summary>
         ''' This points the bundled build helpers at a build tool. BN.exe gets the .NET Framework
-        ''' setting, and Klogger.exe and Klogger64.exe both get the same .NET Core setting. Any
+        ''' setting, and the helper's Set.xml and Klogger64.exe both get the same .NET Core setting. Any
         ''' exception is only logged and the start goes on.
         ''' </summary>
         Shared Sub SetMsbuild()
@@ -117,11 +117,10 @@ Namespace BNServer
                 End If
 
                 Dim VVsDotnet_Path As String = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\Debug\Klogger64.exe"
-                VVsPath = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\x64\Debug\Klogger.exe"
+                VVsPath = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\x64\Debug\Set.xml"
                 If MSystemConfig.Build_UseCustomNetCoreBuildindex = 0 Then
-                    ' A setting that is not all digits starts automatic detection. The pattern
-                    ' also matches an empty string, which is passed on unchanged.
-                    If Not System.Text.RegularExpressions.Regex.IsMatch(MSystemConfig.VS_DotNetVersionValue, "^[0-9]*$") Then
+                    ' A setting that is empty or not all digits starts automatic detection.
+                    If Not System.Text.RegularExpressions.Regex.IsMatch(MSystemConfig.VS_DotNetVersionValue, "^[0-9]+$") Then
                         ' This is the SDK major version used when the target project is not .NET
                         ' Core.
                         Dim VTarget As Integer = 10
