@@ -437,6 +437,8 @@ Public Class BaseCommon
 
     Public Shared Function GetFilePath(VStr As String) As String
         If VStr.IndexOf(cp) > -1 Then Return VStr
+        ' A full path (a drive path, or one from the root where the system's separator is "/") is kept as it is.
+        If IO.Path.IsPathRooted(VStr) AndAlso Not VStr.StartsWith("\") Then Return VStr
         If String.IsNullOrEmpty(VStr) Then Return Path.GetDirectoryName(MConfigFilePath)
         Dim dirrootpath As String = Path.GetDirectoryName(MConfigFilePath)
         Dim c As String = VStr

@@ -372,9 +372,9 @@ Public Class BaseConfig
         TragetProjectFilePath_ = String.Empty
         ' Empty means the language folder resolves to the config file's own folder.
         LangDirName = String.Empty
-        LangSourcesLang = "zh-CN"
+        LangSourcesLang = "zh"
         LangGenVersion = "1.0"
-        LangGenLang = "en-US"
+        LangGenLang = "en"
         FileCodeScan_EnabledBaseContentAss = True
         FileCodeScan_CellectionShow = True
         FileCodeScan_NameSpaceAddLastRow = True

@@ -25,6 +25,8 @@ Public Class LangProject
     Public Shared Function CreateLangProject(ProjectFilePath As String, ConfigFilePath As String, LangDirName As String,
                                              ProjectType As BaseConfig.ProjectTypeEnum, ProjectLang As BaseConfig.ProjectLangEnum) As Boolean
         Try
+            ' 创建过程显示在明细窗口中，StartNewProject 在创建成功后关闭它
+            MShowInfo.ShowMinModeForm()
             MConfigFilePath = ConfigFilePath
             Dim VConfig As New BaseConfig
             With VConfig

@@ -5,7 +5,7 @@ Imports Xunit
 ' The window keeps one project open at a time in Module1 (MConfig, MConfigFilePath), so these tests run one by one.
 <Collection("Project")>
 Public Class ProjectDataTests
-    Private Shared Function NewProject() As String
+    Friend Shared Function NewProject() As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim proj As String = Path.Combine(dir, "App.vbproj")

@@ -409,7 +409,7 @@ Namespace DevExpress.XtraEditors
             BeginUpdate()
             Items.Clear()
             For Each i In _props.Items
-                Items.Add(i)
+                Items.Add(If(i, String.Empty))
             Next
             EndUpdate()
             If keep IsNot Nothing AndAlso _props.Items.Contains(keep) Then SelectedIndex = _props.Items.IndexOf(keep)
@@ -737,6 +737,9 @@ Namespace DevExpress.XtraEditors
     Public Class XtraScrollableControl
         Inherits ScrollableControl
         Public ReadOnly Property Appearance As New AppearanceObject
+        Public Sub New()
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+        End Sub
         Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
             Apply(Me, Appearance)
             MyBase.OnPaintBackground(e)

@@ -109,7 +109,7 @@ Namespace DevExpress.XtraEditors
                 Dim cp = MyBase.CreateParams
                 If _viewInfo Is Nothing Then _viewInfo = CreateViewInfo()
                 Dim vi = TryCast(_viewInfo, BaseListBoxViewInfo)
-                If vi IsNot Nothing AndAlso Not vi.ShowsVScroll(New Rectangle(0, 0, Width, Height)) Then cp.Style = cp.Style And Not &H200000
+                If vi IsNot Nothing AndAlso Items IsNot Nothing AndAlso Not vi.ShowsVScroll(New Rectangle(0, 0, Width, Height)) Then cp.Style = cp.Style And Not &H200000
                 Return cp
             End Get
         End Property
