@@ -75,7 +75,7 @@ Public Class UseLangType_Can
             Dim VExe As String = IO.Path.GetDirectoryName(MConfig.GetProjectConfigFilePath)
             Dim VRetHs As New HashSet(Of String)
             Dim VUseLangList = MConfig.LangGenLang.Split(New String() {";"}, StringSplitOptions.RemoveEmptyEntries)
-            Dim VFileList = IO.Directory.GetFiles(VExe, "*.xml", IO.SearchOption.AllDirectories)
+            Dim VFileList = IO.Directory.GetFiles(VExe, "*.resx", IO.SearchOption.AllDirectories)
             Dim VRetT As New Xml.XmlDocument
             For Each VFile As String In VFileList
                 ProgressPanel1.Description = IO.Path.GetFileName(VFile)

@@ -7,11 +7,11 @@ Imports Xunit
 ' leaves the state a sign-in leaves (Module1.MUser, a plain unpaid user) by its own call.
 <Collection("Project")>
 Public Class ScreenTests
-    Private ReadOnly Shown As New List(Of String)
-    Private ReadOnly Errors As New List(Of Exception)
+    Friend ReadOnly Shown As New List(Of String)
+    Friend ReadOnly Errors As New List(Of Exception)
 
     ' Does act, then runs the message loop; a modal message box is answered No as a user would, and its text kept.
-    Private Sub Pump(act As Action, ms As Integer, Optional done As Func(Of Boolean) = Nothing, Optional onForm As Action(Of Form) = Nothing)
+    Friend Sub Pump(act As Action, ms As Integer, Optional done As Func(Of Boolean) = Nothing, Optional onForm As Action(Of Form) = Nothing)
         Dim start As Integer = Environment.TickCount
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -33,7 +33,7 @@ Public Class ScreenTests
         End Using
     End Sub
 
-    Private Sub SignedInWithProject()
+    Friend Sub SignedInWithProject()
         ProjectDataTests.NewProject()
         MUser = New Client.UserInfo With {.Result = Client.ReturnResultEnum.Souceed, ._UserNmae = "user", ._UserVipType = 0}
         ' BaseForm's constructor fills the language names the screens show.
