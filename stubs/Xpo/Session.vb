@@ -138,13 +138,6 @@ Namespace DevExpress.Xpo
             Disconnect()
         End Sub
 
-        ' Creates the classes' tables and missing columns when AutoCreateOption allows it.
-        Public Sub UpdateSchema(ParamArray types As Type())
-            For Each t In types
-                Info(t)
-            Next
-        End Sub
-
         Friend Function Info(t As Type) As ClassInfo
             Dim ci = ClassInfo.Get(t)
             If AutoCreateOption = AutoCreateOption.None OrElse Not mChecked.Add(t) Then Return ci
