@@ -412,7 +412,7 @@ Public Class WinFormEditRes
             VAttr.Value = VItem.VMuUserCode '设置属性值
             VElement.Attributes.Append(VAttr) '添加到元素上
         End If
-        VAttr = VXmlDoc.CreateAttribute("xml", "space")
+        VAttr = VXmlDoc.CreateAttribute("xml:space")
         VAttr.Value = "preserve"
         VElement.Attributes.Append(VAttr) '添加到元素上
 
@@ -695,7 +695,7 @@ Public Class WinFormEditRes
 
                 ' The display text is the number plus the path relative to the language folder.
                 ' FullPath receives the language folder itself.
-                ListBoxControl1.Items.Add(New ResxInfoItem(VcountNowIndex.ToString & "、" & File.Replace(VPath, String.Empty), File.Replace(VPath, String.Empty), VPath))
+                ListBoxControl1.Items.Add(New ResxInfoItem(VcountNowIndex.ToString & "、" & File.Replace(VPath, String.Empty).TrimStart("/"c), File.Replace(VPath, String.Empty).TrimStart("/"c), VPath))
 
             Next
 

@@ -27,8 +27,8 @@ Public Class WinFormEditRes_EditValue
             ' Only the first selected row is used. With no selection, indexing the empty array
             ' throws and the catch shows the error, leaving VRosHandler unchanged.
             VRosHandler = VParent.GridView1.GetSelectedRows(0)
-            Me.MemoEdit1.Text = VParent.GridView1.GetRowCellValue(VRosHandler, "Value")
-            Me.MemoEdit2.Text = VParent.GridView1.GetRowCellValue(VRosHandler, "EditValue")
+            Me.MemoEdit1.Text = VParent.GridView1.GetRowCellValue(VRosHandler, "VSoures")
+            Me.MemoEdit2.Text = VParent.GridView1.GetRowCellValue(VRosHandler, "Value")
             Me.MemoEdit2.Focus()
             Me.MemoEdit2.SelectionStart = Me.MemoEdit2.Text.Length
         Catch ex As Exception
@@ -51,7 +51,7 @@ Public Class WinFormEditRes_EditValue
         If VRosHandler < 0 Then Exit Sub
         Try
 
-            VParent.GridView1.SetRowCellValue(VRosHandler, "EditValue", Me.MemoEdit2.Text)
+            VParent.GridView1.SetRowCellValue(VRosHandler, "Value", Me.MemoEdit2.Text)
             VParent.VIsEdit = True
             LabelControl3.ForeColor = System.Drawing.ColorTranslator.FromHtml("#00A65A") : LabelControl3.Text = "Lưu thành công lúc: ".Mu & Now.ToString("dd/MM/yyyy hh:mm:ss") : LabelControl3.ToolTip = LabelControl3.Text
         Catch ex As Exception

@@ -334,7 +334,7 @@ Namespace Tasks.BaseTask
                 Select Case TaskInfo.VOpertionType
                     Case ResoucesBuild.TaskInfo.OutTpyeEnum.MainBuild '主生成
                         If String.IsNullOrWhiteSpace(MConfig.BuildPath_SavePath) Then
-                            ShowHandlerEvent(1, New RetInfo("结果：", "设置了Lang生成地址为自定义的，但是自定义生成文件保存文件夹，本次启动不能生成。".Mu()))
+                            ShowHandlerEvent(1, New RetInfo("设置了Lang生成地址为自定义的，但是自定义生成文件保存文件夹，本次启动不能生成。".Mu()))
                             Exit Sub
                         Else
                             VDllSavePath = MConfig.BuildPath_SavePath
@@ -344,7 +344,7 @@ Namespace Tasks.BaseTask
                     Case ResoucesBuild.TaskInfo.OutTpyeEnum.ThBuild
                         If MConfig.BuildPath_IsTh Then
                             If String.IsNullOrWhiteSpace(MConfig.BuildPath_SavePath) Then
-                                ShowHandlerEvent(1, New RetInfo("结果：", "设置了TH中生成时Lang生成地址为自定义的，但是自定义生成文件保存文件夹，本次启动不能生成。".Mu()))
+                                ShowHandlerEvent(1, New RetInfo("设置了TH中生成时Lang生成地址为自定义的，但是自定义生成文件保存文件夹，本次启动不能生成。".Mu()))
                                 Exit Sub
                             Else
                                 VDllSavePath = MConfig.BuildPath_SavePath
