@@ -173,7 +173,7 @@ RunDef:
             End If
             ' The folder is LocalApplicationData\<app name><app version>\<project file name
             ' without extension>.
-            Dim l = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\" & MConfig.MuLangAppName & MConfig.MuLangAppVersion & "\" & Path.GetFileNameWithoutExtension(MConfig.BaseProjectFilePath)
+            Dim l = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), MConfig.MuLangAppName & MConfig.MuLangAppVersion, Path.GetFileNameWithoutExtension(MConfig.BaseProjectFilePath))
             If Not Directory.Exists(l) Then Directory.CreateDirectory(l)
             ' The timestamp goes down to hundredths of a second, so two backups of the same file
             ' rarely collide.
@@ -181,12 +181,12 @@ RunDef:
             Dim i As Integer = 0
             ' File.Copy does not overwrite, so a counter is appended until the name is free. The
             ' timestamp is read again on each pass.
-            While IO.File.Exists(l & "\" & t)
+            While IO.File.Exists(Path.Combine(l, t))
                 i += 1
                 t = Path.GetFileName(FilePath) & "[MuLangBak]" & Now.ToString("yy-MM-dd-HH-mm-ss-ff") & "[MuLangBak]" & i.ToString & Path.GetExtension(FilePath)
             End While
-            IO.File.Copy(FilePath, l & "\" & t)
-            Dim LogText = "备份用户文件：" & FilePath & " 到 " & l & "\" & t
+            IO.File.Copy(FilePath, Path.Combine(l, t))
+            Dim LogText = "备份用户文件：" & FilePath & " 到 " & Path.Combine(l, t)
             WriteLog(LogText, ShowLogType.debug)
         Catch ex As Exception
             MLog.WriteLog("备份文件", ex)

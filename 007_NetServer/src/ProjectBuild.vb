@@ -32,8 +32,8 @@ Public Class ProjectBuild
                             MInfo.Send(NetConfig.InfoType.Info, MItem.Value, NetConfig.ShowLogType.Lable)
                         Case NetConfig.InfoType.Error_
                             MInfo.Send(NetConfig.InfoType.Error_, MItem.Value, NetConfig.ShowLogType.Lable)
-                        Case NetConfig.InfoType.Success
-                            MInfo.Send(NetConfig.InfoType.Success, MItem.Value, NetConfig.ShowLogType.Lable)
+                        Case NetConfig.InfoType.Succeed
+                            MInfo.Send(NetConfig.InfoType.Succeed, MItem.Value, NetConfig.ShowLogType.Lable)
                     End Select
 
                 End If
@@ -78,7 +78,7 @@ Public Class ProjectBuild
         If buildSuccessful Then
 
             VWriteInfo.AddInfo(NetConfig.InfoType.Info, VOutput.ToString)
-            VWriteInfo.AddInfo(NetConfig.InfoType.Success, MessageTexts._343().Mu())
+            VWriteInfo.AddInfo(NetConfig.InfoType.Succeed, MessageTexts._343().Mu())
         Else
 
             If Not String.IsNullOrWhiteSpace(errorOutput.ToString) Then

@@ -143,11 +143,15 @@ Public Module ProjectHost
                     ProjectBuild.BuildProject()
                 Case WorkConfigMode.CodeScan, WorkConfigMode.CodeScanUpdate, WorkConfigMode.FileCodeScan, WorkConfigMode.GenResoucesBase
                     FillDocList()
+                    If Not String.IsNullOrWhiteSpace(MConfig.BaseSaveResxFilePath) Then GenBaseResx()
                     If MConfig.FileCodeScan_AddDll Then AddDllReference.AddDllReferenceIfMissing(MConfig.BaseProjectFilePath)
                     If MConfig.FileCodeScan_AddGlNameSpan Then AddGlobalNamespace.AddGlobalNamespaceSmart(MConfig.BaseProjectFilePath)
                     If MConfig.FileCodeScan_AssemblyAttr Then AddProjectLangAttr.UpdateProjectDocuments(Mproject, MCompilation)
                     If MConfig.FileCodeScan_IsEnabledWindowsLocation Then WinLocal.WinResxHandler.StartHandler()
                     MInfo.Send(InfoType.Succeed, "Documents: ".Mu() & MList.Count.ToString(), ShowLogType.Debug)
+                Case WorkConfigMode.FileContentScan_解密
+                    FillDocList()
+                    SendFileContent()
                 Case WorkConfigMode.all_go, WorkConfigMode.AddDllReferenced
                     Await RunProjectSyn()
                 Case Else
@@ -204,6 +208,69 @@ Public Module ProjectHost
         End Sub
 
         ''' <summary>
+        ''' The project's string literals, each with the text a marked one is looked up by: a literal
+        ''' wrapped as "text".Mu(), Mu("text") or Forms.FN("text") gives its text, one starting with
+        ''' StringLangToke gives the text after it; other literals give Nothing.
+        ''' </summary>
+        Private Function GetLiterals(VItem As DocItem) As IEnumerable(Of KeyValuePair(Of SyntaxNode, String))
+            Dim VIsVB = Mproject.Language = LanguageNames.VisualBasic
+            Return VItem.DocCodeTree.GetRoot().DescendantNodes().Where(Function(i) i.RawKind = If(VIsVB, CInt(VisualBasic.SyntaxKind.StringLiteralExpression), CInt(CSharp.SyntaxKind.StringLiteralExpression))).Select(Function(i)
+                Dim VText = i.GetFirstToken().ValueText
+                Dim VCall = If(i.Parent?.Parent?.Parent, i.Parent)
+                Dim VName = VCall.ChildNodes().FirstOrDefault()?.ToString().Split("."c).Last().Trim()
+                If i.Parent.ToString().EndsWith(".Mu") OrElse (i.Parent.Parent?.Parent Is VCall AndAlso (VName = "Mu" OrElse VName = "FN")) Then Return New KeyValuePair(Of SyntaxNode, String)(i, VText)
+                If Not String.IsNullOrEmpty(MConfig.StringLangToke) AndAlso VText.StartsWith(MConfig.StringLangToke) Then Return New KeyValuePair(Of SyntaxNode, String)(i, VText.Substring(MConfig.StringLangToke.Length))
+                Return New KeyValuePair(Of SyntaxNode, String)(i, Nothing)
+            End Function)
+        End Function
+
+        ''' <summary>
+        ''' Gathers the marked strings into the base resx (BaseSaveResxFilePath), keyed as the
+        ''' language DLL looks them up: the upper-case MD5 of the text. Entries already there stay.
+        ''' </summary>
+        Private Sub GenBaseResx()
+            Dim VPairs As New List(Of KeyValuePair(Of String, String))
+            If IO.File.Exists(MConfig.BaseSaveResxFilePath) Then
+                VPairs.AddRange(XDocument.Load(MConfig.BaseSaveResxFilePath).Root.Elements("data").Select(Function(i) New KeyValuePair(Of String, String)(i.@name, i.Element("value")?.Value)))
+            End If
+            Using VMd5 = Security.Cryptography.MD5.Create()
+                For Each VItem In MList
+                    For Each VLiteral In GetLiterals(VItem).Where(Function(i) Not String.IsNullOrEmpty(i.Value))
+                        VPairs.Add(New KeyValuePair(Of String, String)(String.Concat(VMd5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(VLiteral.Value)).Select(Function(b) b.ToString("X2"))), VLiteral.Value))
+                    Next
+                Next
+            End Using
+            StringExtensions.DirRemoveFileNameCreateDir(MConfig.BaseSaveResxFilePath)
+            GenResx(VPairs.ToArray(), MConfig.BaseSaveResxFilePath)
+            MInfo.Send(InfoType.Info, "Base resx: ".Mu() & MConfig.BaseSaveResxFilePath, VPairs.Count.ToString(), ShowLogType.Debug)
+        End Sub
+
+        ''' <summary>
+        ''' For the window's review grid: each unmarked literal whose text matches the scan pattern
+        ''' (FileCodeScan_RgexStr when regex scanning is on, else Chinese text), as FileContent
+        ''' "FileContentInfo" {count, path, start, length, literal, statement, end of the imports,
+        ''' line start, line length, line, code page}; then Stop.
+        ''' </summary>
+        Private Sub SendFileContent()
+            Dim VRegex = If(MConfig.FileCodeScan_EnabledRegexScan AndAlso Not String.IsNullOrWhiteSpace(MConfig.FileCodeScan_RgexStr), MConfig.FileCodeScan_RgexStr, "[\u4e00-\u9fa5]")
+            Dim VCount = 0
+            For Each VItem In MList
+                If VIsStop Then Exit For
+                Dim VRoot = VItem.DocCodeTree.GetRoot()
+                Dim VImports = VRoot.DescendantNodes().LastOrDefault(Function(i) i.GetType().Name = "ImportsStatementSyntax" OrElse i.GetType().Name = "UsingDirectiveSyntax")
+                Dim VCodePage = If(VItem.DocCodeTree.Encoding?.CodePage, 65001)
+                For Each VLiteral In GetLiterals(VItem).Where(Function(i) i.Value Is Nothing AndAlso System.Text.RegularExpressions.Regex.IsMatch(i.Key.GetFirstToken().ValueText, VRegex))
+                    Dim VNode = VLiteral.Key
+                    Dim VLine = VItem.DocCodeTree.GetText().Lines.GetLineFromPosition(VNode.SpanStart)
+                    Dim VStatement = VNode.Ancestors().FirstOrDefault(Function(i) i.GetType().Name.EndsWith("StatementSyntax") OrElse i.GetType().Name.EndsWith("DeclarationSyntax"))
+                    VCount += 1
+                    MInfo.Send(InfoType.FileContent, "FileContentInfo", String.Empty, String.Empty, {VCount.ToString(), VItem.FilePath, VNode.SpanStart.ToString(), VNode.Span.Length.ToString(), VNode.ToString(), If(VStatement, VNode).ToString(), If(VImports?.Span.End, 0).ToString(), VLine.Start.ToString(), VLine.Span.Length.ToString(), VLine.ToString(), VCodePage.ToString()}, ShowLogType.Debug)
+                Next
+            Next
+            MInfo.Send(InfoType.Stop, VCount.ToString(), ShowLogType.Debug)
+        End Sub
+
+        ''' <summary>
         ''' Reports the project's names and target framework, then each form's resource file.
         ''' </summary>
         Private Sub SendProjectInfo()
@@ -217,7 +284,7 @@ Public Module ProjectHost
             Dim VToke = Now.ToString("yyyyMMddHHmmss")
             For Each VDoc In Mproject.Documents.Where(Function(i) i.Name.Contains(".Designer."))
                 If VIsStop Then Exit For
-                MInfo.Send(InfoType.InputItemFile, "InputItemFileToDll", IO.Path.ChangeExtension(VDoc.FilePath.Replace(".Designer.", "."), ".resx"), ShowLogType.Debug)
+                MInfo.Send(InfoType.InputItemFile, "InputItemFileToDll", WinLocal.WinResxHandler.GetResxPath(VDoc.FilePath), ShowLogType.Debug)
                 WinLocal.WinResxHandler.StartSynHandler(Mproject, VDoc, VDoc.GetSyntaxTreeAsync().Result, Mproject.Language = LanguageNames.VisualBasic, VToke)
             Next
         End Sub

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Xml.Linq
 Imports ElsaNix
 Imports NetConfig
 Imports Xunit
@@ -12,17 +13,25 @@ Public Module Program
     Private ReadOnly VModule As Type = GetType(TaskCommon).Assembly.GetType("ElsaNix.Module1")
 
     Public Sub Main(args As String())
+        ' The project is opened as the window opens one (its config file read back, the databases set).
         VModule.GetField("MConfigFilePath").SetValue(Nothing, Path.Combine(args(1), "sample.cfg"))
-        Dim VConfig = New BaseConfig With {.GetProjectConfigFilePath = Path.GetFileName(Directory.GetFiles(args(1), "*.*proj").Single())}
-        VModule.GetField("MConfig").SetValue(Nothing, VConfig)
+        VModule.GetField("MConfig").SetValue(Nothing, New BaseConfig With {.GetProjectConfigFilePath = Path.GetFileName(Directory.GetFiles(args(1), "*.*proj").Single())})
+        CType(VModule.GetField("MConfig").GetValue(Nothing), BaseConfig).SaveConfig()
+        BaseCommon.ReadConfigFile(Path.Combine(args(1), "sample.cfg"))
+        Dim VConfig = CType(VModule.GetField("MConfig").GetValue(Nothing), BaseConfig)
         Dim VServer = CType(VModule.GetField("MBuildServer").GetValue(Nothing), BNServer.BuildServer)
-        Dim VWork As New WorkConfigItem With {.Mode = CType([Enum].Parse(GetType(WorkConfigMode), args(0)), WorkConfigMode), .BaseProjectFilePath = VConfig.GetNewTragetProjectFilePath, .BaseCurrentVersionLang = "zh-CN", .FileBackPath = Path.Combine(args(1), "FileBack")}
+        Dim VMode = CType([Enum].Parse(GetType(WorkConfigMode), args(0)), WorkConfigMode)
         Dim VLines As New List(Of String)
         Dim VDone As New Threading.ManualResetEventSlim
-        Select Case VWork.Mode
+        Select Case VMode
             Case WorkConfigMode.ProjectInfo : TaskCommon.StartGetProjectInfo()
             Case WorkConfigMode.CodeScan : TaskCommon.StartScanDllCodeToResxFile()
-            Case Else : VServer.Strat(VWork, False)
+            Case WorkConfigMode.FileContentScan_解密 : TaskCommon.StartScanFileContent()
+            Case Else
+                ' Built as the window's scan page (WinFormContentThSpeed.5.vb) builds its job.
+                VServer.Strat(New WorkConfigItem With {.Mode = VMode, .ResoucesSynMode = VConfig.ResoucesSynType, .BaseProjectFilePath = VConfig.GetNewTragetProjectFilePath,
+                    .BaseSaveResxFilePath = VConfig.GetLangDirPath & "LangResx\" & VConfig.ScanCustom_ResourcesName & ".resx", .BaseCurrentMasterDefaultLang = VConfig.LangSourcesLang,
+                    .BaseCurrentVersionLang = VConfig.LangGenVersion, .IsEnabledFileBack = True, .FileBackPath = VConfig.GetLangDirPath & "FileBack", .IsProjDelteMuLangResxFile = VConfig.FastTh_IsProjDelteMuLangResxFile}, False)
         End Select
         If VServer.VServicehost Is Nothing Then File.WriteAllLines(args(2), {"not started"}) : Return
         AddHandler CType(VServer.VServicehost.SingletonInstance, BNServer.IServerMan).OpertionInofEvent,
@@ -37,8 +46,8 @@ Public Module Program
         File.WriteAllLines(args(2), VLines)
     End Sub
 
-    Public Function RunJob(VMode As WorkConfigMode, VSample As String) As String()
-        Dim VDir = Path.Combine(Path.GetTempPath(), "join-" & Guid.NewGuid().ToString("N"))
+    Public Function RunJob(VMode As WorkConfigMode, VSample As String, Optional ByRef VDir As String = Nothing) As String()
+        VDir = Path.Combine(Path.GetTempPath(), "join-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(VDir)
         Dim exe As String = New Uri(GetType(Program).Assembly.CodeBase).LocalPath ' the runner may run a shadow copy
         For Each VFile In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(exe), "Samples", VSample))
@@ -50,14 +59,18 @@ Public Module Program
         End Using
         Dim result As String = Path.GetTempFileName()
         ' The program's output is read off, not shared with the test host's (sharing it can end the program).
-        Using VRun = Process.Start(New ProcessStartInfo("mono", String.Join(" ", {exe, VMode.ToString(), VDir, result}.Select(Function(i) """" & i & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim VStart = New ProcessStartInfo("mono", String.Join(" ", {exe, VMode.ToString(), VDir, result}.Select(Function(i) """" & i & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        ' The user's-data backups (LocalApplicationData) go into the sample's folder.
+        VStart.EnvironmentVariables("XDG_DATA_HOME") = VDir
+        Using VRun = Process.Start(VStart)
             VRun.BeginOutputReadLine()
             VRun.BeginErrorReadLine()
             If Not VRun.WaitForExit(150000) Then VRun.Kill()
         End Using
         Dim VLines = File.ReadAllLines(result)
         Assert.Contains(VLines, Function(i) i.StartsWith("ProjectType|"))
-        Return VLines.Select(Function(i) i.Replace(VDir, "<dir>")).ToArray()
+        Dim VDirText = VDir
+        Return VLines.Select(Function(i) i.Replace(VDirText, "<dir>")).ToArray()
     End Function
 End Module
 
@@ -72,20 +85,43 @@ Public Class JoinTests
     End Sub
 
     <Fact>
-    Public Sub CodeScanRuns()
-        Dim VLines = RunJob(WorkConfigMode.CodeScan, "CsApp")
+    Public Sub CodeScanWritesTheBaseResx()
+        Dim VDir As String = Nothing
+        Dim VLines = RunJob(WorkConfigMode.CodeScan, "CsApp", VDir)
         Assert.Contains(VLines, Function(i) i.StartsWith("Succeed|"))
+        ' The marked string, keyed by the MD5 the language DLL looks it up by.
+        Dim VResx = XDocument.Load(Directory.GetFiles(Path.Combine(VDir, "LangResx"), "*.resx").Single())
+        Assert.Contains(VResx.Root.Elements("data"), Function(i) i.@name = "BE5FBBE34CE9979BFB6576D9EDDC5612" AndAlso i.Element("value").Value = "保存")
+    End Sub
+
+    <Fact>
+    Public Sub FileContentScanFillsTheReviewGrid()
+        Dim VLines = RunJob(WorkConfigMode.FileContentScan_解密, "VbApp")
+        Assert.Contains(VLines, Function(i) i.StartsWith("FileContent|FileContentInfo|||") AndAlso i.Contains("<dir>/Program.vb") AndAlso i.Contains("""你好"""))
+        Assert.Contains(VLines, Function(i) i.StartsWith("Stop|"))
     End Sub
 
     <Fact>
     Public Sub ProjectBuildBuildsTheSample()
         Dim VLines = RunJob(WorkConfigMode.ProjectQuoteScanBuild, "CsApp")
-        Assert.Contains(VLines, Function(i) i.StartsWith("Success|"))
+        Assert.Contains(VLines, Function(i) i.StartsWith("Succeed|"))
     End Sub
 
-    <Fact(Skip:="The follow-up steps are not finished yet (issue 11).")>
+    <Fact>
     Public Sub FollowUpStepsChangeTheProject()
-        Dim VLines = RunJob(WorkConfigMode.all_go, "VbApp")
-        Assert.Contains(VLines, Function(i) i.StartsWith("Info|") AndAlso i.Contains("Form1"))
+        Dim VDir As String = Nothing
+        Dim VLines = RunJob(WorkConfigMode.all_go, "VbApp", VDir)
+        Dim VSample = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Program).Assembly.CodeBase).LocalPath), "Samples", "VbApp")
+        ' Backups first: the copies hold the files as they were.
+        Assert.Equal(File.ReadAllText(Path.Combine(VSample, "Program.vb")), File.ReadAllText(Path.Combine(VDir, "FileBack", "Program.vb")))
+        Assert.Equal(File.ReadAllText(Path.Combine(VSample, "Form1.Designer.vb")), File.ReadAllText(Path.Combine(VDir, "FileBack", "Form1.Designer.vb")))
+        Assert.NotEmpty(Directory.GetFiles(VDir, "Program.vb*MuLangBak*", SearchOption.AllDirectories))
+        ' Mu wrapping of the message text; the form made localizable, its texts moved to the resx it reports.
+        Assert.Contains("Forms.FN(""你好"")", File.ReadAllText(Path.Combine(VDir, "Program.vb")))
+        Dim VDesigner = File.ReadAllText(Path.Combine(VDir, "Form1.Designer.vb"))
+        Assert.Contains("resources.ApplyResources(Me.Button1, ""Button1"")", VDesigner)
+        Assert.DoesNotContain("""确定""", VDesigner)
+        Assert.Contains("InputItemFile|FormCreateItem|AddItem||<dir>/form1.Designer.resx,VbApp.Form1,VbApp,Form1,", String.Join(vbLf, VLines))
+        Assert.Contains("确定", File.ReadAllText(Path.Combine(VDir, "form1.Designer.resx")))
     End Sub
 End Class

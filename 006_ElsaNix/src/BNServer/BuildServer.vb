@@ -52,10 +52,8 @@ Namespace BNServer
         ''' </summary>
         Private Sub InitConfigSet(ByRef WorkConfig As WorkConfigItem)
             WorkConfig.IsDebug = MIsDebug
-            If WorkConfig.Mode = WorkConfigMode.Release Then
-                '处理会话
-                WindowsLocationInfo.GetIniSession()
-            End If
+            ' 处理会话: any job may report forms (AddItem), which WindowsLocationInfo stores in its database.
+            WindowsLocationInfo.GetIniSession()
             WorkConfig.ProjectType = MConfig.ProjectType
             WorkConfig.ProjectLang = MConfig.ProjectLang
             WorkConfig.IsWriteLog = MSystemConfig.SaveRunInfoLogFile
@@ -299,11 +297,13 @@ Namespace BNServer
                 Case InfoType.FileBak
                     FileBak.AddFileBakDataItem(Vkey, Vvalue, False, vDevSession, Attr, Attr)
                 ' A ProjectType or RunInfo message ends the run. The host and helpers are shut
-                ' down before InfoEvent is raised.
-                Case InfoType.ProjectType
-                    Close()
-                Case InfoType.RunInfo
-                    Close()
+                ' down once this call has sent its reply (a host closed inside the call cannot
+                ' send it), unless a new run has replaced the host by then.
+                Case InfoType.ProjectType, InfoType.RunInfo
+                    Dim VHost = VServicehost
+                    System.Threading.Tasks.Task.Delay(1000).ContinueWith(Sub(t)
+                                                                             If VHost Is VServicehost Then Close()
+                                                                         End Sub)
             End Select
             ' Control.Invoke blocks until the UI thread has handled the event. vElapsed calls this
             ' method from a timer thread.

@@ -17,6 +17,13 @@ Imports NetConfig
 
 Namespace WinLocal
     Public Class WinResxHandler
+        ''' <summary>
+        ''' The resx a form's code or designer file gets: "Form1.vb" and "Form1.Designer.vb" both give
+        ''' "form1.Designer.resx" beside them. What is reported for a form is this file.
+        ''' </summary>
+        Public Shared Function GetResxPath(VCodeFilePath As String) As String
+            Return IO.Path.GetDirectoryName(VCodeFilePath) & IO.Path.DirectorySeparatorChar & IO.Path.GetFileNameWithoutExtension(VCodeFilePath).ToLower.Replace(".designer", String.Empty) & ".Designer.resx"
+        End Function
 
         Public Shared VTimerToke As String
         Public Shared WindowsLocalCach As WindowsLocationEnabledCach
@@ -81,9 +88,8 @@ Namespace WinLocal
                     Dim VfullName As String = symbol.ToDisplayString().ToString
                     Dim VnameSpace As String = symbol.ContainingNamespace.ToString
                     Dim VClass As String = symbol.Name
-                    ' Built from the code file, not the designer file: C:\p\Form1.vb gives
-                    ' C:\p\Form1.Designer.resx.
-                    Dim VFullPath As String = IO.Path.GetDirectoryName(obj_Doc.FilePath) & IO.Path.DirectorySeparatorChar & IO.Path.GetFileNameWithoutExtension(obj_Doc.FilePath) & ".Designer.resx"
+                    ' Built from the code file, the same file EnabledLocaliable writes from the designer file.
+                    Dim VFullPath As String = GetResxPath(obj_Doc.FilePath)
                     ' Sent for every form or component before the skip checks below, so the host's
                     ' list of expected resx files does not depend on whether the designer file is
                     ' later changed.
@@ -160,9 +166,8 @@ Namespace WinLocal
                     ClassName = VFieldWalker.ClassName
                     VFieldType = VFieldWalker.VFieldType
                 End If
-                ' Same stem as above, so "Form1.Designer.vb" gives "form1.Designer.resx" next to
-                ' the designer file.
-                VrestxNmae = IO.Path.GetFileNameWithoutExtension(syntaxTree.FilePath).ToLower.Replace(".designer", String.Empty) & ".Designer.resx"
+                ' "Form1.Designer.vb" gives "form1.Designer.resx" next to the designer file.
+                VrestxNmae = IO.Path.GetFileName(GetResxPath(syntaxTree.FilePath))
                 Dim RootNamespace As String = Mproject.DefaultNamespace '获取项目命名空间
                 ' In VB the project root namespace is prepended because source namespaces are
                 ' relative to it. Root "App", namespace "UI", class "Form1" gives "App.UI.Form1".
@@ -354,7 +359,7 @@ Namespace WinLocal
                     ClassName = VFieldWalker.ClassName
                 End If
 
-                VrestxNmae = IO.Path.GetFileNameWithoutExtension(VDocTree.FilePath).ToLower.Replace(".designer", String.Empty) & ".Designer.resx"
+                VrestxNmae = IO.Path.GetFileName(GetResxPath(VDocTree.FilePath))
                 Dim RootNamespace As String = project.DefaultNamespace '获取项目命名空间
                 VFullName = String.Empty  '这里生成的是设计窗体类的全名，注意了
                 If IsVB Then

@@ -182,7 +182,7 @@ Public Class WindowsVisitVB
         VInitializeComponentMethodBlock = node.Parent
         VIsExistsInitializeComponent = True
 
-        Dim VIsExistsInitializeComponentInsertStr As String = Space(8) & String.Format("Dim {0} As New System.ComponentModel.ComponentResourceManager(GetType({0}))", ClassName) & BaseCommon.GetFileCodeScan_NewRowStr()
+        Dim VIsExistsInitializeComponentInsertStr As String = Space(8) & String.Format("Dim resources As New System.ComponentModel.ComponentResourceManager(GetType({0}))", ClassName) & BaseCommon.GetFileCodeScan_NewRowStr()
         VOpertion.Add(New FileTextEidt.ContentItem(FileTextEidt.ModeEnum.Add, VInitializeComponentMethodStatement.FullSpan.Start + VInitializeComponentMethodStatement.FullSpan.Length,
                                         VIsExistsInitializeComponentInsertStr))
 
@@ -425,7 +425,7 @@ Public Class WindowsVisitVB
                 If item.Key = "System.Windows.Forms.Form" Then
                     ' The form gets an AutoScaleDimensions line instead of ApplyResources. The
                     ' leading line break keeps the insert on its own line.
-                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "Me.AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
                 Else
                     ' Example for Button1: resources.ApplyResources(Me.Button1, "Button1").
                     IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & BaseCommon.GetFileCodeScan_NewRowStr()
@@ -487,7 +487,7 @@ Public Class WindowsVisitVB
                 End If
 
                 If item.Key = "System.Windows.Forms.Form" Then
-                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & ".AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
+                    IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "Me.AutoScaleDimensions = New System.Drawing.SizeF(144, 144)" & BaseCommon.GetFileCodeScan_NewRowStr()
                 Else
                     IscludeCode = BaseCommon.GetFileCodeScan_NewRowStr() & Space(8) & "resources.ApplyResources(Me." & item.Key & ", " & """" & item.Key & """" & ")" & BaseCommon.GetFileCodeScan_NewRowStr()
                 End If
