@@ -87,7 +87,7 @@ Public Class FileBak
             If SoucesFileIsLandMuDir = False Then
                 ' Stores the path relative to the base that GetSouFilePath adds back, so both must
                 ' use the same base for a given flag.
-                vFileBakData.SoucesFilePath = VSouces.Replace(IO.Path.GetDirectoryName(MConfig.GetProjectConfigFilePath) & "\", String.Empty)
+                vFileBakData.SoucesFilePath = VSouces.Replace(IO.Path.GetDirectoryName(MConfig.GetProjectConfigFilePath), String.Empty).TrimStart("\"c, "/"c)
             Else
                 vFileBakData.SoucesFilePath = VSouces.Replace(MConfig.GetLangDirPath & "\", String.Empty)
 

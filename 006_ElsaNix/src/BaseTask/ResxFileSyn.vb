@@ -68,8 +68,8 @@ Partial Public Class ResxFileSyn
         Dim ResxFileList As New List(Of KeyValuePair(Of String, String))
         If IsOnlySynUserCodeResx = True Then
             _ProjectPath = MConfig.GetLangDirPath
-            ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_ResourcesName & ".resx", MConfig.GetLangDirPath & "\"))
-            ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_WpfResourcesName & ".resx", MConfig.GetLangDirPath & "\"))
+            ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_ResourcesName & ".resx", MConfig.GetLangDirPath))
+            ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_WpfResourcesName & ".resx", MConfig.GetLangDirPath))
         Else
             _ProjectPath = Path.GetDirectoryName(MConfig.GetProjectConfigFilePath)
             Dim idx1 As Integer = MBuildServer.ProjectInfo.VResxList.Count
@@ -77,17 +77,19 @@ Partial Public Class ResxFileSyn
             For Each Item As String In MBuildServer.ProjectInfo.VResxList
                 index = index + 1
                 Me.InfoEvent.Invoke(InfoType.Detail, "正在查询资源文件".Mu() & index.ToString & "/" & idx1.ToString & "：" & Item, "", "", Nothing)
+                ' The helper reports full paths; the key is kept relative to the project folder.
+                Dim VRelative As String = Item.Replace(_ProjectPath, String.Empty).TrimStart("\"c, "/"c)
                 ' Resource files already listed in BaseAssData are excluded.
-                If BaseAssData.ResxAssItemIsExistsVerfiy(Item) = True Then Continue For
-                ResxFileList.Add(New KeyValuePair(Of String, String)(Item, _ProjectPath))
+                If BaseAssData.ResxAssItemIsExistsVerfiy(VRelative) = True Then Continue For
+                ResxFileList.Add(New KeyValuePair(Of String, String)(VRelative, _ProjectPath))
                 Application.DoEvents()
             Next
             If TaskCommon.IsEnabledUseUserCustomResx = True Then
                 If File.Exists(MConfig.GetLangDirPath & "\" & MConfig.ScanCustom_ResourcesName & ".resx") = True Then
-                    ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_ResourcesName & ".resx", MConfig.GetLangDirPath & "\"))
+                    ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_ResourcesName & ".resx", MConfig.GetLangDirPath))
                 End If
                 If File.Exists(MConfig.GetLangDirPath & "\" & MConfig.ScanCustom_WpfResourcesName & ".resx") = True Then
-                    ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_WpfResourcesName & ".resx", MConfig.GetLangDirPath & "\"))
+                    ResxFileList.Add(New KeyValuePair(Of String, String)(MConfig.ScanCustom_WpfResourcesName & ".resx", MConfig.GetLangDirPath))
                 End If
             End If
         End If
@@ -150,9 +152,8 @@ Partial Public Class ResxFileSyn
         Try
             Dim LangDirPath As String = MConfig.GetLangDirPath
             If Directory.Exists(LangDirPath) = False Then Directory.CreateDirectory(LangDirPath)
-            ' The separator is exactly ", ". Example: "zh-CN, en-US" gives two codes, while
-            ' "zh-CN,en-US" stays one.
-            Dim LangCodeList() As String = MConfig.LangGenLang.Split(New String() {", "}, StringSplitOptions.RemoveEmptyEntries)
+            ' The codes are comma-separated, as the project settings save them: "zh-CN,en-US".
+            Dim LangCodeList() As String = MConfig.LangGenLang.Split(New String() {","}, StringSplitOptions.RemoveEmptyEntries)
             Dim _NewLangResxFileOutputPath As String = String.Empty
             Me.InfoEvent.Invoke(InfoType.Detail, "正在指定语言资源: ".Mu(), "", "", Nothing)
             Dim ResxFileAllList As List(Of GetProjectAllResxXmlFileName_Info) = GetProjectAllResxXmlFileName(IsOnlySynUserCodeResx)
