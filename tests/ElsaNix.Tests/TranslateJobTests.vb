@@ -1,0 +1,24 @@
+Imports System.Reflection
+Imports ElsaNix
+Imports ElsaNix.BaseTranslateTask
+Imports Xunit
+Imports MultiLangDll
+
+' The translate run's request, begun behind sign-in as ScreenTests begins it.
+<Collection("Project")>
+Public Class TranslateJobTests
+    Private ReadOnly S As New ScreenTests
+
+    <Fact>
+    Public Sub TranslationRequestFailsWithTheCodesOwnMessage()
+        S.SignedInWithProject()
+        ' A worker's request as ItemTaskStart makes it: a client from BaseClient, then ThHandler. The vendor's
+        ' server is unreachable here (its address and certificates are the vendor's), so no client is made.
+        Dim client As Object = BaseClient.GetClient_(30)
+        Assert.Null(client)
+        Dim args As Object() = {client, New ResxFileElmentItem With {.SContent = "Hello", .SLang = "en", .TragetLang = "de"}, 0UL, False, String.Empty}
+        Dim ok = GetType(TranslateTask).GetMethod("ThHandler", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New TranslateTask(New TaskConfig), args)
+        Assert.False(CBool(ok))
+        Assert.Equal(StringDecoder._343.Mu(), args(4))
+    End Sub
+End Class
