@@ -210,7 +210,7 @@ Public Class WpfShowMainSet
         Else
             ' The same document object passed in is returned, and VIsChanged is never assigned in
             ' this function.
-            SetDefaultShowLang.MethodAddOrSetShowLang(MConfig.ProjectSyn_IsSetShowLoangValue, constructor)
+            SetDefaultShowLang.MethodAddOrSetShowLang(MConfig.ProjectSyn_IsSetShowLoangValue, constructor).Wait()
             Return document
         End If
     End Function

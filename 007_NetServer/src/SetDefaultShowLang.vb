@@ -69,7 +69,7 @@ Public Class SetDefaultShowLang
             WriteLog("无法解析窗体的 InitializeComponent 调用。", ShowLogType.Error)
             Return
         End If
-        MethodAddOrSetShowLang(VShwoLang, aa)
+        MethodAddOrSetShowLang(VShwoLang, aa).Wait()
     End Sub
 
 
@@ -135,7 +135,7 @@ Public Class SetDefaultShowLang
                 Dim methodName = csMethodDecl.Identifier.Text
                 Console.WriteLine("方法名: " & methodName)
 
-                MethodAddOrSetShowLang(ShowLang, csMethodDecl)
+                MethodAddOrSetShowLang(ShowLang, csMethodDecl).Wait()
             End If
 
         ElseIf mSxyn.Language = "Visual Basic" Then
@@ -145,7 +145,7 @@ Public Class SetDefaultShowLang
 
                 Dim methodName = vbMethodBlock.SubOrFunctionStatement.Identifier.Text()
                 Console.WriteLine("方法名: " & methodName)
-                MethodAddOrSetShowLang(ShowLang, vbMethodBlock)
+                MethodAddOrSetShowLang(ShowLang, vbMethodBlock).Wait()
 
             ElseIf TypeOf mSxyn Is Microsoft.CodeAnalysis.VisualBasic.Syntax.MethodStatementSyntax Then
 
@@ -159,7 +159,7 @@ Public Class SetDefaultShowLang
 
                 If vbMethodBlock.IsKind(Microsoft.CodeAnalysis.VisualBasic.SyntaxKind.SubBlock) Or
                   vbMethodBlock.IsKind(Microsoft.CodeAnalysis.VisualBasic.SyntaxKind.FunctionBlock) Then
-                    MethodAddOrSetShowLang(ShowLang, vbMethodBlock)
+                    MethodAddOrSetShowLang(ShowLang, vbMethodBlock).Wait()
                 End If
             End If
 
@@ -168,10 +168,10 @@ Public Class SetDefaultShowLang
     End Sub
 
     ''' <summary>
-    ''' Async Sub: callers cannot await it, so the file may still be written after the caller has
-    ''' returned. TargetNode must come from a syntax tree of Mproject.
+    ''' Callers wait for the task, so the file is written before the next step runs. TargetNode
+    ''' must come from a syntax tree of Mproject.
     ''' </summary>
-    Public Shared Async Sub MethodAddOrSetShowLang(ByVal ShowLang As String, TargetNode As SyntaxNode)
+    Public Shared Async Function MethodAddOrSetShowLang(ByVal ShowLang As String, TargetNode As SyntaxNode) As Task
 
         Dim IsCSharp = TargetNode.Language = "C#"
 
@@ -227,7 +227,7 @@ Public Class SetDefaultShowLang
                 Editor.InsertAfter(LastImport, NewImport)
             Else
                 PrependImports = True
-                If Root.Language = "C#" Then ImportPrefix = "using NetConfig" & vbCrLf Else ImportPrefix = "Imports NetConfig" & vbCrLf
+                If Root.Language = "C#" Then ImportPrefix = "using NetConfig;" & vbCrLf Else ImportPrefix = "Imports NetConfig" & vbCrLf
             End If
         End If
 
@@ -311,7 +311,7 @@ Public Class SetDefaultShowLang
                 Editor.InsertBefore(InsertAnchor, NewStatement)
                 WriteLog("已在构造函数中添加默认 ShowLang 赋值 : " & Document.FilePath, ShowLogType.Success)
             ElseIf IsCSharp Then
-                Exit Sub
+                Exit Function
             End If
 
         End If
@@ -344,7 +344,7 @@ Public Class SetDefaultShowLang
             MLog.WriteLog("在MethodAddOrSetShowLang发生错误:", [Error])
         End Try
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' The target is always the class "&lt;namespace&gt;.Form1". VB uses DefaultNamespace and C#

@@ -15,7 +15,11 @@ Public Module Program
     Public Sub Main(args As String())
         ' The project is opened as the window opens one (its config file read back, the databases set).
         VModule.GetField("MConfigFilePath").SetValue(Nothing, Path.Combine(args(1), "sample.cfg"))
-        VModule.GetField("MConfig").SetValue(Nothing, New BaseConfig With {.GetProjectConfigFilePath = Path.GetFileName(Directory.GetFiles(args(1), "*.*proj").Single())})
+        ' A WPF sample is set up as the project-settings page sets a WPF project: its type and its XAML steps.
+        Dim VIsWpf = File.Exists(Path.Combine(args(1), "App.xaml"))
+        VModule.GetField("MConfig").SetValue(Nothing, New BaseConfig With {.GetProjectConfigFilePath = Path.GetFileName(Directory.GetFiles(args(1), "*.*proj").Single()),
+            .ProjectType = If(VIsWpf, BaseConfig.ProjectTypeEnum.WpfForm, BaseConfig.ProjectTypeEnum.WinForms), .ProjectLang = If(VIsWpf, BaseConfig.ProjectLangEnum.Charp, BaseConfig.ProjectLangEnum.VB),
+            .ProjectSyn_IsEanbleWpfMuAdd = VIsWpf, .ProjectSyn_IsEanbleWpfMuContentGet = VIsWpf})
         CType(VModule.GetField("MConfig").GetValue(Nothing), BaseConfig).SaveConfig()
         BaseCommon.ReadConfigFile(Path.Combine(args(1), "sample.cfg"))
         Dim VConfig = CType(VModule.GetField("MConfig").GetValue(Nothing), BaseConfig)

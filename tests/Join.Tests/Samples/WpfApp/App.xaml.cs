@@ -1,0 +1,9 @@
+using System.Windows;
+
+namespace WpfApp
+{
+    // Culture："Lang.cs"
+    public partial class App : Application
+    {
+    }
+}
