@@ -34,6 +34,7 @@ Public Class LangProject
                 .ProjectLang = ProjectLang
                 .LangDirName = LangDirName
                 .CreateDate = Now
+                .ConfigVersion = MVersion
                 Dim VConfigDir = IO.Path.GetDirectoryName(ConfigFilePath)
                 If ProjectFilePath.StartsWith(VConfigDir & IO.Path.DirectorySeparatorChar, StringComparison.OrdinalIgnoreCase) Then
                     .GetProjectConfigFilePath = ProjectFilePath.Substring(VConfigDir.Length + 1)

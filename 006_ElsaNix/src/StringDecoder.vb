@@ -1,6 +1,14 @@
-' Stand-in for the missing StringDecoder, whose texts are hidden: every member returns its own name; nothing is decoded.
+' Stand-in for the missing StringDecoder, whose texts are hidden: every member returns its own name (hidden colours excepted, below); nothing is decoded.
 Namespace Global
 Public NotInheritable Class StringDecoder
+    ' Used only as ColorTranslator.FromHtml arguments (hidden colours): a blank placeholder colour, Color.Empty.
+    Public Shared ReadOnly Property _1163 As String = String.Empty
+    Public Shared ReadOnly Property _1624 As String = String.Empty
+    Public Shared ReadOnly Property _1625 As String = String.Empty
+    Public Shared ReadOnly Property _1626 As String = String.Empty
+    Public Shared ReadOnly Property _1627 As String = String.Empty
+    Public Shared ReadOnly Property _1628 As String = String.Empty
+    Public Shared ReadOnly Property DecodedText037 As String = String.Empty
     Public Shared ReadOnly Property _06 As String = NameOf(_06)
     Public Shared ReadOnly Property _07 As String = NameOf(_07)
     Public Shared ReadOnly Property _08 As String = NameOf(_08)
@@ -399,7 +407,6 @@ Public NotInheritable Class StringDecoder
     Public Shared ReadOnly Property _788 As String = NameOf(_788)
     Public Shared ReadOnly Property _1019 As String = NameOf(_1019)
     Public Shared ReadOnly Property _1033 As String = NameOf(_1033)
-    Public Shared ReadOnly Property _1163 As String = NameOf(_1163)
     Public Shared ReadOnly Property _1186 As String = NameOf(_1186)
     Public Shared ReadOnly Property _1199 As String = NameOf(_1199)
     Public Shared ReadOnly Property _1247 As String = NameOf(_1247)
@@ -428,11 +435,6 @@ Public NotInheritable Class StringDecoder
     Public Shared ReadOnly Property _1621 As String = NameOf(_1621)
     Public Shared ReadOnly Property _1622 As String = NameOf(_1622)
     Public Shared ReadOnly Property _1623 As String = NameOf(_1623)
-    Public Shared ReadOnly Property _1624 As String = NameOf(_1624)
-    Public Shared ReadOnly Property _1625 As String = NameOf(_1625)
-    Public Shared ReadOnly Property _1626 As String = NameOf(_1626)
-    Public Shared ReadOnly Property _1627 As String = NameOf(_1627)
-    Public Shared ReadOnly Property _1628 As String = NameOf(_1628)
     Public Shared ReadOnly Property _1629 As String = NameOf(_1629)
     Public Shared ReadOnly Property _1630 As String = NameOf(_1630)
     Public Shared ReadOnly Property _1632 As String = NameOf(_1632)
@@ -1160,7 +1162,6 @@ Public NotInheritable Class StringDecoder
     Public Shared ReadOnly Property DecodedText031 As String = NameOf(DecodedText031)
     Public Shared ReadOnly Property DecodedText035 As String = NameOf(DecodedText035)
     Public Shared ReadOnly Property DecodedText036 As String = NameOf(DecodedText036)
-    Public Shared ReadOnly Property DecodedText037 As String = NameOf(DecodedText037)
     Public Shared ReadOnly Property DecodedText042 As String = NameOf(DecodedText042)
     Public Shared ReadOnly Property DecodedText045 As String = NameOf(DecodedText045)
     Public Shared ReadOnly Property DecodedText047 As String = NameOf(DecodedText047)
