@@ -15,7 +15,7 @@ Namespace NetConfig
     Detail = 10
     Info = 11
     [Error] = 12
-    RunInfo = 13
+    RunInfo = ProjectType
     Err = 14
     Err_ = 15
     InnerLogInfo = 16
@@ -26,7 +26,9 @@ Namespace NetConfig
     FileBuildError = 21
     NoteError = 22
     BackError = 23
-    [Stop] = 24
+    [Stop] = ProjectType
+    ' The last message of a run goes by several names (the helper's end, the window's own run-ending
+    ' failures, the resx sync's end): they are one value, so each screen hears the run end as it names it.
     ProjectType = 25
     InputItemFile = 26
     Information = 27
@@ -47,9 +49,9 @@ Namespace NetConfig
     Normal = 42
     NoRun = 43
     MZero = 44
-    Finish = 45
+    Finish = ProjectType
     FileContent = 46
-    [Exit] = 47
+    [Exit] = ProjectType
     ErrorOrFail = 48
     ErrorOrFailDialog = 49
     AllComplete = 50

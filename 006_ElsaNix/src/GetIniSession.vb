@@ -51,11 +51,13 @@ Partial Public Class FileCodeScan_ResultData
 End Class
 
 Partial Public Class ResxCountCach
-    Public Shared Sub GetIniSession()
+    ' Also loads the cached per-file counts that IsCach and SaveAddNewCachList go through.
+    Public Sub GetIniSession()
         IniDb(MConfig.GetLangDirPath & "_CountCach.db", Sub(s)
                                                              s.Query(Of CountCach).Count()
                                                              s.Query(Of SourceFileEntry).Count()
                                                          End Sub)
+        Countlist = New XPCollection(VSession, GetType(SourceFileEntry))
     End Sub
 End Class
 

@@ -899,7 +899,7 @@ Public Class WinFormFileCodeScan
             VConfigBind.SaveDataBind()
         End If
         ' New token for this run; every Result_Add in it carries the same value.
-        VResultToke = Now.ToString("yyyyMMdd_HHmmss")
+        VResultToke = Now
         vResultList.Clear()
         Try
             ' Selected matches are grouped per file path. vFilterList keeps the paths for the
@@ -1198,7 +1198,7 @@ Public Class WinFormFileCodeScan
     Dim VCurrentMode As String = String.Empty
 
     Private Sub SimpleButton4_Click(sender As Object, e As EventArgs) Handles SimpleButton4.Click
-        VResultToke = Now.ToString("yyyyMMdd_HHmmss")
+        VResultToke = Now
         vResultList.Clear()
         If PopupContainerControl1.Visible Then
             PopupContainerControl1.Hide()

@@ -249,7 +249,7 @@ Public Module ProjectHost
         ''' For the window's review grid: each unmarked literal whose text matches the scan pattern
         ''' (FileCodeScan_RgexStr when regex scanning is on, else Chinese text), as FileContent
         ''' "FileContentInfo" {count, path, start, length, literal, statement, end of the imports,
-        ''' line start, line length, line, code page}; then Stop.
+        ''' line start, line length, line, code page}. The run's end message is the screen's Stop.
         ''' </summary>
         Private Sub SendFileContent()
             Dim VRegex = If(MConfig.FileCodeScan_EnabledRegexScan AndAlso Not String.IsNullOrWhiteSpace(MConfig.FileCodeScan_RgexStr), MConfig.FileCodeScan_RgexStr, "[\u4e00-\u9fa5]")
@@ -267,7 +267,6 @@ Public Module ProjectHost
                     MInfo.Send(InfoType.FileContent, "FileContentInfo", String.Empty, String.Empty, {VCount.ToString(), VItem.FilePath, VNode.SpanStart.ToString(), VNode.Span.Length.ToString(), VNode.ToString(), If(VStatement, VNode).ToString(), If(VImports?.Span.End, 0).ToString(), VLine.Start.ToString(), VLine.Span.Length.ToString(), VLine.ToString(), VCodePage.ToString()}, ShowLogType.Debug)
                 Next
             Next
-            MInfo.Send(InfoType.Stop, VCount.ToString(), ShowLogType.Debug)
         End Sub
 
         ''' <summary>

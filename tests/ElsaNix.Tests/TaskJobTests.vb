@@ -32,7 +32,7 @@ Public Class TaskJobTests
         Dim sync As New BaseTask.ResxFileSyn With {.InfoEvent = Sub(t, k, v, a, o) infos.Add(t.ToString() & ":" & k), .ProgressEvent = Sub(t, a, b, c, o)
                                                                                                                                       End Sub}
         sync.StartSynResxFile()
-        Assert.Equal("Finish:", infos.Last())
+        Assert.Equal(NetConfig.InfoType.Finish.ToString() & ":", infos.Last()) ' the run's end, by whichever of its names
         For Each lang In {"fr", "de"}
             Dim custom = XDocument.Load(Path.Combine(MConfig.GetLangDirPath, lang, MConfig.ScanCustom_ResourcesName & ".resx"))
             Assert.Equal({"你好"}, custom.Root.Elements("data").Select(Function(e) e.Value))

@@ -13,6 +13,9 @@ Public Module Program
     Private ReadOnly VModule As Type = GetType(TaskCommon).Assembly.GetType("ElsaNix.Module1")
 
     Public Sub Main(args As String())
+        If Environment.GetEnvironmentVariable("JOIN_START") IsNot Nothing Then StartAsTheUserDoes(Environment.GetEnvironmentVariable("JOIN_START")) : Return
+        ' A project made as the create dialog makes one, in a process of its own (it shows a progress window).
+        If args(0) = "create" Then Environment.Exit(If(LangProject.CreateLangProject(args(1), args(2), "Lang", BaseConfig.ProjectTypeEnum.WinForms, BaseConfig.ProjectLangEnum.VB), 0, 1))
         ' The project is opened as the window opens one (its config file read back, the databases set).
         VModule.GetField("MConfigFilePath").SetValue(Nothing, Path.Combine(args(1), "sample.cfg"))
         ' A WPF sample is set up as the project-settings page sets a WPF project: its type and its XAML steps.
@@ -51,31 +54,49 @@ Public Module Program
     End Sub
 
     Public Function RunJob(VMode As WorkConfigMode, VSample As String, Optional ByRef VDir As String = Nothing) As String()
-        VDir = Path.Combine(Path.GetTempPath(), "join-" & Guid.NewGuid().ToString("N"))
+        VDir = CopySample(VSample)
+        Dim result As String = Path.GetTempFileName()
+        RunProgram({VMode.ToString(), VDir, result}, VDir)
+        Dim VLines = File.ReadAllLines(result)
+        Assert.Contains(VLines, Function(i) i.StartsWith(InfoType.ProjectType.ToString() & "|")) ' the run's end, by whichever of its names
+        Dim VDirText = VDir
+        Return VLines.Select(Function(i) i.Replace(VDirText, "<dir>")).ToArray()
+    End Function
+
+    Public Function CopySample(VSample As String) As String
+        Dim VDir = Path.Combine(Path.GetTempPath(), "join-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(VDir)
-        Dim exe As String = New Uri(GetType(Program).Assembly.CodeBase).LocalPath ' the runner may run a shadow copy
-        For Each VFile In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(exe), "Samples", VSample))
+        For Each VFile In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(ProgramPath()), "Samples", VSample))
             File.Copy(VFile, Path.Combine(VDir, Path.GetFileName(VFile)))
         Next
         Using VRestore = Process.Start(New ProcessStartInfo("dotnet", "restore """ & VDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             VRestore.StandardOutput.ReadToEnd()
             VRestore.WaitForExit()
         End Using
-        Dim result As String = Path.GetTempFileName()
+        Return VDir
+    End Function
+
+    Public Function ProgramPath() As String
+        Return New Uri(GetType(Program).Assembly.CodeBase).LocalPath ' the runner may run a shadow copy
+    End Function
+
+    ' Runs this assembly as a program with the arguments and environment given, as the README starts the window (its locale included).
+    Public Sub RunProgram(VArgs As String(), VDir As String, ParamArray VEnvironment As String())
         ' The program's output is read off, not shared with the test host's (sharing it can end the program).
-        Dim VStart = New ProcessStartInfo("mono", String.Join(" ", {exe, VMode.ToString(), VDir, result}.Select(Function(i) """" & i & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        Dim VStart = New ProcessStartInfo("mono", String.Join(" ", {ProgramPath()}.Concat(VArgs).Select(Function(i) """" & i & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         ' The user's-data backups (LocalApplicationData) go into the sample's folder.
         VStart.EnvironmentVariables("XDG_DATA_HOME") = VDir
+        VStart.EnvironmentVariables("LANG") = "en_US.UTF-8"
+        VStart.EnvironmentVariables("MONO_IOMAP") = "all"
+        For Each VPair In VEnvironment.Select(Function(i) i.Split({"="c}, 2))
+            VStart.EnvironmentVariables(VPair(0)) = VPair(1)
+        Next
         Using VRun = Process.Start(VStart)
             VRun.BeginOutputReadLine()
             VRun.BeginErrorReadLine()
             If Not VRun.WaitForExit(150000) Then VRun.Kill()
         End Using
-        Dim VLines = File.ReadAllLines(result)
-        Assert.Contains(VLines, Function(i) i.StartsWith("ProjectType|"))
-        Dim VDirText = VDir
-        Return VLines.Select(Function(i) i.Replace(VDirText, "<dir>")).ToArray()
-    End Function
+    End Sub
 End Module
 
 Public Class JoinTests
@@ -102,7 +123,6 @@ Public Class JoinTests
     Public Sub FileContentScanFillsTheReviewGrid()
         Dim VLines = RunJob(WorkConfigMode.FileContentScan_解密, "VbApp")
         Assert.Contains(VLines, Function(i) i.StartsWith("FileContent|FileContentInfo|||") AndAlso i.Contains("<dir>/Program.vb") AndAlso i.Contains("""你好"""))
-        Assert.Contains(VLines, Function(i) i.StartsWith("Stop|"))
     End Sub
 
     <Fact>

@@ -15,7 +15,7 @@ Partial Public Class JoinTests
         For Each VName In {"LangLanguage.cs", "App.xaml", "MainWindow.xaml", "MainWindow.xaml.cs"}
             Assert.Equal(File.ReadAllText(Path.Combine(VSample, VName)), File.ReadAllText(Path.Combine(VDir, "FileBack", VName)))
             Dim VBak = Array.FindIndex(VLines, Function(i) i.StartsWith("FileBak|<dir>/" & VName & "|"))
-            Assert.InRange(VBak, 0, Array.FindIndex(VLines, Function(i) i.StartsWith("ProjectType|")))
+            Assert.InRange(VBak, 0, Array.FindIndex(VLines, Function(i) i.StartsWith(InfoType.ProjectType.ToString() & "|")))
         Next
         Assert.Contains("ShowLang = ""zh-CN"";", File.ReadAllText(Path.Combine(VDir, "LangLanguage.cs")))
         Dim VWindow = File.ReadAllText(Path.Combine(VDir, "MainWindow.xaml"))
