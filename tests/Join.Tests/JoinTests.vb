@@ -67,7 +67,7 @@ Public Module Program
         Dim VDir = Path.Combine(Path.GetTempPath(), "join-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(VDir)
         For Each VFile In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(ProgramPath()), "Samples", VSample))
-            File.Copy(VFile, Path.Combine(VDir, Path.GetFileName(VFile)))
+            File.WriteAllBytes(Path.Combine(VDir, Path.GetFileName(VFile)), File.ReadAllBytes(VFile)) ' Mono's File.Copy can loop on sendfile here
         Next
         Using VRestore = Process.Start(New ProcessStartInfo("dotnet", "restore """ & VDir & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             VRestore.StandardOutput.ReadToEnd()

@@ -22,6 +22,13 @@ Public Module StartProgram
                     VLines.Add("shown|" & MConfigFilePath)
                     MUser = New Client.UserInfo With {.Result = Client.ReturnResultEnum.Souceed, ._UserNmae = "user", ._UserVipType = 0}
                 ElseIf VTiles.Count = 0 Then
+                    If MBuildServer.VServicehost IsNot Nothing Then Return ' the last helper run's host is closed
+                    If MConfigFilePath <> "" Then
+                        ' A backup recorded as code scan's update records one, read back from its session.
+                        Dim VSession = FileBak.GetSession()
+                        BaseCommon.FileBakHeandler(Path.Combine(Path.GetDirectoryName(MConfigFilePath), "Program.vb"), "bak", VSession)
+                        VLines.AddRange(VSession.Query(Of FileBak.FileBakData)().Select(Function(i) "bak|" & i.SoucesFilePath))
+                    End If
                     File.WriteAllLines(VResult, VLines)
                     Environment.Exit(0)
                 ElseIf VScreen Is Nothing Then
@@ -61,15 +68,15 @@ Public Module StartProgram
 End Module
 
 Partial Public Class JoinTests
-    Private Function StartTheWindow(VDir As String, ParamArray VArgs As String()) As String()
+    Private Function StartTheWindow(VDir As String, VTiles As String, ParamArray VArgs As String()) As String()
         Dim VResult As String = Path.GetTempFileName()
-        RunProgram(VArgs, VDir, "JOIN_START=" & VResult, "JOIN_TILES=" & If(VArgs.Length = 0, "", "_1635:WinFormSynResuces,_1657:WinFormFileBak,_1655:WinFormFileCodeScan"))
+        RunProgram(VArgs, VDir, "JOIN_START=" & VResult, "JOIN_TILES=" & VTiles)
         Return File.ReadAllLines(VResult).Select(Function(i) i.Replace(VDir, "<dir>")).ToArray()
     End Function
 
     <Fact>
     Public Sub TheWindowStartsWithoutAProject()
-        Assert.Equal({"shown|"}, StartTheWindow(Path.GetTempPath()))
+        Assert.Equal({"shown|"}, StartTheWindow(Path.GetTempPath(), ""))
     End Sub
 
     ' The project file is one this program made (LangProject.CreateLangProject); StartForm opens it and shows the
@@ -78,8 +85,16 @@ Partial Public Class JoinTests
     Public Sub TheWindowStartsWithItsProjectAndItsTilesRunTheScreens()
         Dim VDir = CopySample("VbApp")
         RunProgram({"create", Path.Combine(VDir, "VbApp.vbproj"), Path.Combine(VDir, "VbApp.Xml")}, VDir)
-        Dim VLines = StartTheWindow(VDir, Path.Combine(VDir, "VbApp.Xml"))
+        Dim VLines = StartTheWindow(VDir, "_1635:WinFormSynResuces,_1657:WinFormFileBak,_1655:WinFormFileCodeScan", Path.Combine(VDir, "VbApp.Xml"))
         Assert.Equal({"shown|<dir>/VbApp.Xml", "screen|WinFormSynResuces|True", "screen|WinFormFileBak|True", "screen|WinFormFileCodeScan|True"}, VLines.Take(4))
         Assert.Contains("found|<dir>/Program.vb|""你好""", VLines)
+    End Sub
+
+    ' After a helper run (the code scan's), the window's database steps work as before it: a backup is recorded.
+    <Fact>
+    Public Sub ABackupIsRecordedAfterTheHelperHasRun()
+        Dim VDir = CopySample("VbApp")
+        RunProgram({"create", Path.Combine(VDir, "VbApp.vbproj"), Path.Combine(VDir, "VbApp.Xml")}, VDir)
+        Assert.Contains("bak|Program.vb", StartTheWindow(VDir, "_1655:WinFormFileCodeScan", Path.Combine(VDir, "VbApp.Xml")))
     End Sub
 End Class

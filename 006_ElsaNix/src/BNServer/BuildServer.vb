@@ -185,7 +185,9 @@ Namespace BNServer
             SetMsbuild()
             Dim VCurrentPath As String = IO.Path.GetDirectoryName(Application.ExecutablePath)
             Try
-                VServicehost.Open()
+                ' Opened on a thread of its own: Mono's net.tcp listener leaves a TransactionScope on the opening thread,
+                ' which would break every later database step there (SQLite connections enlist in it).
+                System.Threading.Tasks.Task.Factory.StartNew(AddressOf VServicehost.Open, System.Threading.Tasks.TaskCreationOptions.LongRunning).Wait()
                 Mlog.WriteLog("服务主机创建成功.", TextLog.ShowLogType.Normal)
                 If VIsEnabledServiceSouces Then
                     Return
@@ -340,9 +342,9 @@ Namespace BNServer
                     VOutTtime.Enabled = False
                 End If
                 If Not IsNothing(VServicehost) Then
-                    ' A zero timeout gives the host no time to shut down gracefully. A failure
-                    ' here is only logged.
-                    VServicehost.Close(New TimeSpan(0))
+                    ' One second lets the listener close itself; with none Mono aborts it, and an accept that completes
+                    ' meanwhile restarts on the stopped socket and ends the program. A failure here is only logged.
+                    VServicehost.Close(New TimeSpan(0, 0, 1))
                 End If
                 ' This line is skipped when Close throws, so the reference then stays set.
                 VServicehost = Nothing
