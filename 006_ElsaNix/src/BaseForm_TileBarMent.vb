@@ -70,7 +70,12 @@ Partial Public Class BaseForm
 				Case "ProjectOpen"
 					NewConfigFile()
 				Case "ProjectCreate"
-					OpenConfigFile()
+					' The fuller open (plain filter, working connection strings, upgrade, SDK check), then the refresh a new project gets.
+					If BaseCommon.OpenConfigFile() Then
+						InitialContentMent()
+						Initial()
+						SetTilGroupState(True)
+					End If
 				Case StringDecoder.DecodeString048()
 					' Toggles the item's own Enabled state and shows the skin's progress image.
 					e.Item.Enabled = Not e.Item.Enabled
