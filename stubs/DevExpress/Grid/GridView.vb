@@ -945,7 +945,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim img = If(ed Is Nothing, Nothing, ed.ContextImageOptions.Image)
             Dim rule = FormatRules.FirstOrDefault(Function(fr) fr.ColumnApplyTo Is col AndAlso fr.Rule IsNot Nothing AndAlso fr.Column IsNot Nothing)
             If img Is Nothing AndAlso rule Is Nothing Then Return
-            e.PaintBackground(e.CellBounds, (e.State And DataGridViewElementStates.Selected) <> 0)
+            e.Paint(e.CellBounds, DataGridViewPaintParts.Background Or DataGridViewPaintParts.SelectionBackground) ' Mono's PaintBackground leaves out the selection colour
             Dim r = e.CellBounds
             If rule IsNot Nothing Then
                 Dim v = ToDecimal(GetRowCellValue(h, rule.Column))
