@@ -6,7 +6,8 @@ Imports Xunit
 ' The window started as the README starts it: the program's own start-up (My.Application, StartForm) with the
 ' arguments as given. A timer writes down what the main window shows; then, signed in by the program's own
 ' call of a test (a plain unpaid user, the state a sign-in leaves), it opens each screen JOIN_TILES names
-' ("tag:screen") from its tile, and in the code-scan screen runs the scan and writes down what the helper reported.
+' ("tag:screen") from its tile, in the code-scan screen runs the scan and writes down what the helper reported,
+' and once the last helper host is closed records a backup and writes down what its session holds.
 Public Module StartProgram
     Public Sub StartAsTheUserDoes(VResult As String)
         Dim VLines As New List(Of String)
@@ -68,15 +69,15 @@ Public Module StartProgram
 End Module
 
 Partial Public Class JoinTests
-    Private Function StartTheWindow(VDir As String, VTiles As String, ParamArray VArgs As String()) As String()
+    Private Function StartTheWindow(VDir As String, ParamArray VArgs As String()) As String()
         Dim VResult As String = Path.GetTempFileName()
-        RunProgram(VArgs, VDir, "JOIN_START=" & VResult, "JOIN_TILES=" & VTiles)
+        RunProgram(VArgs, VDir, "JOIN_START=" & VResult, "JOIN_TILES=" & If(VArgs.Length = 0, "", "_1635:WinFormSynResuces,_1657:WinFormFileBak,_1655:WinFormFileCodeScan"))
         Return File.ReadAllLines(VResult).Select(Function(i) i.Replace(VDir, "<dir>")).ToArray()
     End Function
 
     <Fact>
     Public Sub TheWindowStartsWithoutAProject()
-        Assert.Equal({"shown|"}, StartTheWindow(Path.GetTempPath(), ""))
+        Assert.Equal({"shown|"}, StartTheWindow(Path.GetTempPath()))
     End Sub
 
     ' The project file is one this program made (LangProject.CreateLangProject); StartForm opens it and shows the
@@ -85,16 +86,10 @@ Partial Public Class JoinTests
     Public Sub TheWindowStartsWithItsProjectAndItsTilesRunTheScreens()
         Dim VDir = CopySample("VbApp")
         RunProgram({"create", Path.Combine(VDir, "VbApp.vbproj"), Path.Combine(VDir, "VbApp.Xml")}, VDir)
-        Dim VLines = StartTheWindow(VDir, "_1635:WinFormSynResuces,_1657:WinFormFileBak,_1655:WinFormFileCodeScan", Path.Combine(VDir, "VbApp.Xml"))
+        Dim VLines = StartTheWindow(VDir, Path.Combine(VDir, "VbApp.Xml"))
         Assert.Equal({"shown|<dir>/VbApp.Xml", "screen|WinFormSynResuces|True", "screen|WinFormFileBak|True", "screen|WinFormFileCodeScan|True"}, VLines.Take(4))
         Assert.Contains("found|<dir>/Program.vb|""你好""", VLines)
-    End Sub
-
-    ' After a helper run (the code scan's), the window's database steps work as before it: a backup is recorded.
-    <Fact>
-    Public Sub ABackupIsRecordedAfterTheHelperHasRun()
-        Dim VDir = CopySample("VbApp")
-        RunProgram({"create", Path.Combine(VDir, "VbApp.vbproj"), Path.Combine(VDir, "VbApp.Xml")}, VDir)
-        Assert.Contains("bak|Program.vb", StartTheWindow(VDir, "_1655:WinFormFileCodeScan", Path.Combine(VDir, "VbApp.Xml")))
+        ' After the helper runs, the window's database steps work as before them: a backup is recorded.
+        Assert.Contains("bak|Program.vb", VLines)
     End Sub
 End Class
