@@ -1,7 +1,7 @@
 Imports MultiLangDll
 
 ''' <summary>
-''' 对比源文件与其备份：左右显示两份内容（按备份记录的编码读取，未记录时自动识别），
+''' 对比源文件与其备份：左右显示两份内容（按备份记录的代码页读取，未记录时自动识别），
 ''' 并给出不同行的数量及第一处不同的行号。
 ''' </summary>
 Public Class WinFormFileBakCom
@@ -39,8 +39,8 @@ Public Class WinFormFileBakCom
     End Sub
 
     Private Shared Function ReadText(VPath As String, VEncoding As String) As String
-        If String.IsNullOrWhiteSpace(VEncoding) Then Return IO.File.ReadAllText(VPath)
-        Return IO.File.ReadAllText(VPath, System.Text.Encoding.GetEncoding(VEncoding))
+        If Not Integer.TryParse(VEncoding, 0) Then Return IO.File.ReadAllText(VPath)
+        Return IO.File.ReadAllText(VPath, System.Text.Encoding.GetEncoding(CInt(VEncoding)))
     End Function
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click

@@ -83,7 +83,7 @@ Public Class TaskJobTests
         Dim source As String = Path.Combine(Path.GetDirectoryName(MConfig.GetProjectConfigFilePath), "Form1.vb")
         File.WriteAllText(source, "Class Form1" & vbLf & "End Class")
         Using session = FileBak.GetSession()
-            BaseCommon.FileBakHeandler(source, "", session)
+            BaseCommon.FileBakHeandler(source, "", session, False, "65001", "65001") ' the code page the helper sends, as code scan records it
         End Using
         File.WriteAllText(source, "Class Form2" & vbLf & "End Class")
         ' The backups screen lists the records of this session and works from them.
