@@ -990,7 +990,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Sub G_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles G.CellContentClick
             Dim h = HandleAt(e.RowIndex), col = ColumnAt(e.ColumnIndex)
-            If col Is Nothing OrElse e.RowIndex < 0 OrElse Not TypeOf G.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Then Return
+            If col Is Nothing OrElse e.RowIndex < 0 OrElse IsGroupRow(h) OrElse Not TypeOf G.Columns(e.ColumnIndex) Is DataGridViewButtonColumn Then Return ' a group row has no cells
             Dim ed = TryCast(EditorFor(h, col), RepositoryItemButtonEdit)
             If ed IsNot Nothing AndAlso ed.Buttons.Count > 0 Then ed.RaiseButtonClick(ed.Buttons(0))
         End Sub
