@@ -94,6 +94,7 @@ Public Class BaseCommon
 
             Arh.VProjectHnadler.OpertionInfo(OpertaionInfo.FileBack, FilePath, bakstr, ShowLogType.Error)
             WriteLog("Bak:" & FilePath & ":" & bakstr, ShowLogType.Debug)
+            Return bakstr
         Catch ex As Exception
             WriteLog(Mu("备份失败:") & FilePath & Mu(" 目标:") & bakstr, ex)
         End Try
@@ -112,7 +113,7 @@ Public Class BaseCommon
         If VFileSavePath <> VFileSavePathTemp Then
             VFileSavePath = Arh.VCurrentOpPara.FileBackPath & VFileSavePath
         Else
-            VFileSavePath = Arh.VCurrentOpPara.FileBackPath & IO.Path.GetFileName(VFileSavePathTemp)
+            VFileSavePath = Arh.VCurrentOpPara.FileBackPath & "\" & IO.Path.GetFileName(VFileSavePathTemp)
         End If
         ' Collapses the doubled separator left when FileBackPath already ends with a backslash.
         VFileSavePath = VFileSavePath.Replace("\\", "\")
