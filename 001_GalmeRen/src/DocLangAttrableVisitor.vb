@@ -55,7 +55,7 @@ Public Class DocLangAttrableVisitorVB
         If node.AttributeLists.LongCount > 0 AndAlso node.AttributeLists(0).Attributes.Count > 0 AndAlso
             Not IsNothing(node.AttributeLists(0).Attributes(0).Target) Then
 
-            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText = "Assembly" Then
+            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText.ToLower = "Assembly".ToLower Then
 
 
                 If node.AttributeLists(0).Attributes(0).Name.ToFullString.ToLower.IndexOf("NeutralResourcesLanguage".ToLower) > -1 Then
@@ -63,7 +63,7 @@ Public Class DocLangAttrableVisitorVB
                     ' attribute list.
                     VInfo.VLangSyntaxList.Add(New KeyValuePair(Of String, Object)("LangAttribute_NeutralResourcesLanguage", node))
                 End If
-                If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText = "Assembly" Then
+                If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText.ToLower = "Assembly".ToLower Then
                     If node.AttributeLists(0).Attributes(0).Name.ToFullString.ToLower.IndexOf("SatelliteContract".ToLower) > -1 Then
                         VInfo.VLangSyntaxList.Add(New KeyValuePair(Of String, Object)("LangAttribute_SatelliteContract", node))
                     End If
