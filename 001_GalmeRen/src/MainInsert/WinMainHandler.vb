@@ -122,7 +122,10 @@ Namespace MainInsert
                         ' the visitor walked. The file is overwritten in place.
                         Dim VTextInsert = New FileTextEidt(VRoot.ToFullString(), VeditList)
                         VTextInsert.StartExecute()
-                        VTextInsert.Save(VWindowsListitem.FilePath)
+                        If VTextInsert.Save(VWindowsListitem.FilePath) = False Then
+                            WriteLog("SaveFailed:" + VWindowsListitem.FilePath, BNBaseSharedLib.ShowLogType.ShowError)
+                            Continue For
+                        End If
                         WriteLog(Mu("添加加载优化完毕:") + VFileName, BNBaseSharedLib.ShowLogType.ShowNomarl)
                     Else
                         WriteLog(Mu("构造函数插入数为0失败:") + VFileName, BNBaseSharedLib.ShowLogType.ShowNomarl)
