@@ -12,6 +12,8 @@ Public Class ProjectBuild
         Dim winfo As New WriteInfo(output, Arh.VProjectHnadler)
         ' ConsoleLogger writes through Console, so this redirection sends build output into
         ' WriteInfo's queue.
+        Dim oldOut As System.IO.TextWriter = Console.Out
+        Dim oldErr As System.IO.TextWriter = Console.Error
         Console.SetOut(winfo)
         Dim err As New System.Text.StringBuilder
         ' Error output is collected separately and reported only when the build fails.
@@ -20,6 +22,8 @@ Public Class ProjectBuild
         log.Verbosity = info.ProjectBuildLogType
         winfo.AddInfo(BNBaseSharedLib.OpertaionInfo.Info, MultiLangDll.StringExtensions.Mu("开始编译..........."))
         Dim value = Project.Build(log)
+        Console.SetOut(oldOut)
+        Console.SetError(oldErr)
         If value Then
             winfo.AddInfo(BNBaseSharedLib.OpertaionInfo.Info, output.ToString)
             winfo.AddInfo(BNBaseSharedLib.OpertaionInfo.Succeed, MultiLangDll.StringExtensions.Mu("编译成功..........."))
@@ -33,6 +37,7 @@ Public Class ProjectBuild
         ' after all output has reached the handler.
         While winfo.VQueue.Count > 0
         End While
+        winfo.Dispose()
 
 
     End Sub
@@ -41,6 +46,7 @@ Public Class ProjectBuild
         Private vProjectHnadler As Arh.ProjectHnadler = Nothing
         Public VQueue As New Queue(Of KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String))
         Private VTime As New System.Timers.Timer
+        Private VDisposed As Boolean = False
         Public Sub New(ByRef Vout As System.Text.StringBuilder, ByRef VOp As Arh.ProjectHnadler)
             MyBase.New(Vout)
             vProjectHnadler = VOp
@@ -57,7 +63,10 @@ Public Class ProjectBuild
                     ' The message is dequeued before it is forwarded, so one that throws is
                     ' dropped, not retried. Keys other than Info, Fail and Succeed are dropped as
                     ' well.
-                    Dim Vinfo = VQueue.Dequeue
+                    Dim Vinfo As KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String)
+                    SyncLock VQueue
+                        Vinfo = VQueue.Dequeue
+                    End SyncLock
                     Select Case Vinfo.Key
                         Case BNBaseSharedLib.OpertaionInfo.Info
                             vProjectHnadler.OpertionInfo(BNBaseSharedLib.OpertaionInfo.Info, Vinfo.Value, BNBaseSharedLib.ShowLogType.Info)
@@ -70,15 +79,28 @@ Public Class ProjectBuild
                 End If
             Catch ex As Exception
             End Try
-            VTime.Start()
+            SyncLock VQueue
+                If Not VDisposed Then VTime.Start()
+            End SyncLock
 
         End Sub
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            SyncLock VQueue
+                VDisposed = True
+                VTime.Dispose()
+            End SyncLock
+            MyBase.Dispose(disposing)
+        End Sub
         Public Sub AddInfo(Type As BNBaseSharedLib.OpertaionInfo, VContent As String)
-            VQueue.Enqueue(New KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String)(Type, VContent))
+            SyncLock VQueue
+                VQueue.Enqueue(New KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String)(Type, VContent))
+            End SyncLock
         End Sub
         Public Overrides Sub Write(value As String)
             ' Every string the logger writes becomes its own Info message.
-            VQueue.Enqueue(New KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String)(BNBaseSharedLib.OpertaionInfo.Info, value))
+            SyncLock VQueue
+                VQueue.Enqueue(New KeyValuePair(Of BNBaseSharedLib.OpertaionInfo, String)(BNBaseSharedLib.OpertaionInfo.Info, value))
+            End SyncLock
         End Sub
     End Class
 End Class
