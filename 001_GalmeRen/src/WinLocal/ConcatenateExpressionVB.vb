@@ -29,8 +29,8 @@ Public Class ConcatenateExpressionVB
                 Return False
             End If
             Dim vValueStatement As SyntaxNode = Nothing
-            If VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).Count > 0 Then
-                vValueStatement = VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).First
+            For Each vValueStatement In VConcate.ChildNodes.Reverse
+            If vValueStatement.IsKind(SyntaxKind.InvocationExpression) Then
                 If DirectCast(vValueStatement, InvocationExpressionSyntax).Expression.ToFullString = "Global.Microsoft.VisualBasic.ChrW" Then
                     ' Takes the first digit run of the call text, so ChrW(13) gives 13; with no
                     ' digits CInt throws and the catch returns False.
@@ -42,11 +42,11 @@ Public Class ConcatenateExpressionVB
                     WriteLog("ConcatenateExpression:Regex:" & vValueStatement.ToFullString, ShowLogType.Error)
                 End If
             End If
-            If VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.StringLiteralExpression)).Count <> 0 Then
-                vValueStatement = VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.StringLiteralExpression)).First
+            If vValueStatement.IsKind(SyntaxKind.StringLiteralExpression) Then
                 Dim vValue As String = vValueStatement.GetFirstToken.ValueText
                 Value_ = vValue & Value_
             End If
+            Next
             If VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.ConcatenateExpression)).Count > 0 Then
                 ' Each level prepends its text, and a nested join in a left-associative chain is
                 ' the left operand, so the text builds right to left. Example: "a" & ChrW(13) &
