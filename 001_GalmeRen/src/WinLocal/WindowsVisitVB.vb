@@ -64,14 +64,18 @@ Public Class WindowsVisitVB
         If VExistsInitializeComponent = False Then
             Return MyBase.VisitMethodStatement(node)
         End If
-        Dim Attribute As AttributeListSyntax = CType(node.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.AttributeList)).ToList().First(), AttributeListSyntax)
-        Dim VAttributesStatement As SyntaxNode = Attribute.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.Attribute)).First()
-        ' In a qualified attribute name such as System.Diagnostics.DebuggerStepThrough, the only
-        ' IdentifierName child is the rightmost part, so that is what gets compared.
-        Dim vSyntaxNode = VAttributesStatement.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.QualifiedName)).First()
-        Dim VName = vSyntaxNode.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.IdentifierName)).First()
+        Dim Attribute As AttributeListSyntax = CType(node.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.AttributeList)).ToList().FirstOrDefault(), AttributeListSyntax)
+        Dim VName As SyntaxNode = Nothing
+        If Attribute IsNot Nothing Then
+            Dim VAttributesStatement As SyntaxNode = Attribute.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.Attribute)).First()
+            ' In a qualified attribute name such as System.Diagnostics.DebuggerStepThrough, the only
+            ' IdentifierName child is the rightmost part, so that is what gets compared.
+            Dim vSyntaxNode = VAttributesStatement.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.QualifiedName)).FirstOrDefault()
+            If vSyntaxNode Is Nothing Then vSyntaxNode = VAttributesStatement
+            VName = vSyntaxNode.ChildNodes().Where(Function(x) x.IsKind(SyntaxKind.IdentifierName)).FirstOrDefault()
+        End If
         If vCurrentOpPara.FileCodeScan_WinLocal_VerifyDebugAttr Then
-            If VName.GetFirstToken().GetIdentifierText().ToLower <> "DebuggerStepThrough".ToLower Then
+            If VName Is Nothing OrElse VName.GetFirstToken().GetIdentifierText().ToLower <> "DebuggerStepThrough".ToLower Then
                 Return MyBase.VisitMethodStatement(node)
             End If
         End If
@@ -231,9 +235,9 @@ C1:
                                 If RegexVerify(vResxPropertyName, VRegex) = False Then Continue For
                             End If
                             str = $"Me.{VControlName}.SetToolTip(Me.{VPropertyName1},resources.GetString(""{VPropertyName1}.ToolTip""))" & GetFileCodeScan_NewRowStr()
+                            VResxPropertyList.Add(VPropertyName1 & ".ToolTip", vResxPropertyName)
                             VOpertion.Add(New ContentItem(ModeEnum.Remove, item.GetLocation.SourceSpan.Start, item.GetLocation.SourceSpan.Length, ""))
                             VOpertion.Add(New ContentItem(ModeEnum.Add, item.GetLocation.SourceSpan.Start, str))
-                            VResxPropertyList.Add(VPropertyName1 & ".ToolTip", vResxPropertyName)
                             WriteLog("ToolTip:" & VPropertyName1 & ".ToolTip:" & vResxPropertyName, ShowLogType.Log_Info)
                         ElseIf VFieldType(VControlName) = "ComboBox" And VPropertynName = "Items.AddRange" And vCurrentOpPara.FileCodeScan_WinLocal_NoUseTypeFuallVerify Then
                             WriteLog("NoFuallVerify:ComboBox:Items.AddRange", ShowLogType.Log_Info)
