@@ -42,7 +42,7 @@ Partial Friend Class AllLangNativeList
 
         dicLanguages.Add("Estonian", "Estonian") '// 爱沙尼亚语 – 中文名字是:爱沙尼亚语
 
-        dicLanguages.Add("Basque", "Africa. kgm") '// 巴斯克语 – 中文名字是:巴斯克语
+        dicLanguages.Add("Basque", "Basc") '// 巴斯克语 – 中文名字是:巴斯克语
 
         dicLanguages.Add("Persian", "Persa") '// 波斯语 – 中文名字是:波斯语
 
@@ -114,7 +114,7 @@ Partial Friend Class AllLangNativeList
 
         dicLanguages.Add("Polish", "Polonès") '// 波兰语 – 中文名字是:波兰语
 
-        dicLanguages.Add("Pashto", "Afghanistan. kgm") '// 普什图语 – 中文名字是:普什图语
+        dicLanguages.Add("Pashto", "Pashto") '// 普什图语 – 中文名字是:普什图语
 
         dicLanguages.Add("Portuguese", "PortuguésName") '// 葡萄牙语 – 中文名字是:葡萄牙语
 
@@ -446,7 +446,7 @@ Partial Friend Class AllLangNativeList
 
         dicLanguages.Add("Umbundu", "ਮੰਡੂ ਭਾਸ਼ਾName") '// # Umbundu
 
-        dicLanguages.Add("Zaza", "ਜਾਜ਼ਾਕੀCity in Italy") '// # Zaza
+        dicLanguages.Add("Zaza", "ਜਾਜ਼ਾਕੀ") '// # Zaza
 
         ' Each call returns a new dictionary, as the other builders do.
         Return dicLanguages
