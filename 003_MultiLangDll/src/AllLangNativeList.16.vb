@@ -259,7 +259,7 @@ Partial Friend Class AllLangNativeList
         _data.Add("Danish", "danishtja")
         _data.Add("German", "Gjermanishtja")
         _data.Add("English", "anglisht")
-        _data.Add("Spanish", "greqishtja")
+        _data.Add("Spanish", "spanjishtja")
         _data.Add("Estonian", "estonezisht")
         _data.Add("Basque", "baskishtja")
         _data.Add("Persian", "persianët")
