@@ -33,10 +33,10 @@ Partial Class AllLangNativeList
         d.Add("French", "Fransızca")
         d.Add("Irish", "İrlandaca")
         d.Add("Galician", "Galiçyaca")
-        ' Values need not be distinct: this value also appears under a second key further down.
-        ' Building a reverse map from display text to English name with Add would throw on this
-        ' list.
-        d.Add("Gujarati", "Gürcüce")
+        ' Values need not be distinct: nothing here checks that a value is not repeated under
+        ' another key. Building a reverse map from display text to English name with Add would
+        ' throw on a list that repeats one.
+        d.Add("Gujarati", "Guceratça")
         d.Add("Hebrew", "İbranice")
         d.Add("Hindi", "Hindi dili")
         d.Add("Croatian", "Hırvatça")
