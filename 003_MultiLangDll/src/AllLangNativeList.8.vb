@@ -61,7 +61,7 @@ Partial Class AllLangNativeList
       hashtable.Add("Dutch", "Nederlandese")
       hashtable.Add("Norwegian", "Norvegia")
       hashtable.Add("Punjabi", "Punjabi")
-      hashtable.Add("Polish", vbTab & "Polonese")
+      hashtable.Add("Polish", "Polonese")
       hashtable.Add("Pashto", "Pashto")
       hashtable.Add("Portuguese", "PortugueseName")
       hashtable.Add("Romanian", "Romaniano")
