@@ -521,7 +521,7 @@ Partial Friend Class AllLangNativeList
         outList.Add("Korean", "កូរ៉េ")
         outList.Add("Lao", "ភាសាលាវ")
         outList.Add("Lithuanian", "លីទុយអានី")
-        outList.Add("Latvian", "លីទុយអានី")
+        outList.Add("Latvian", "ឡាតវី")
         outList.Add("Maori", "ភាសាម៉ូរី")
         outList.Add("Macedonian", "ម៉ាសេដូនៀ")
         outList.Add("Marathi", "មរាធី")
