@@ -71,7 +71,7 @@ Public Class Registry
         '拆分注册表项目
         Dim Adress() As String = ProjectName.Split(New String() {"\"}, StringSplitOptions.RemoveEmptyEntries)
         '拆分失败：项目错误
-        If Not (Adress.Count > 0) Then Return False
+        If Not (Adress.Count > 0) Then Return ""
 
         '定义Root键位置
         Dim CurKey As RegistryKey = Nothing
@@ -97,13 +97,15 @@ Public Class Registry
         End Select
 
         '没有任何有效数据,遍历搜索失败
-        If IsNothing(CurKey) Then Return False
+        If IsNothing(CurKey) Then Return ""
 
         '遍历子目录
         For i As Integer = 1 To Adress.Count - 1
 
             '搜索子目录
-            CurKey = CurKey.OpenSubKey(Adress(i))
+            Dim NextKey As RegistryKey = CurKey.OpenSubKey(Adress(i))
+            If i > 1 Then CurKey.Close()
+            CurKey = NextKey
 
             '搜索失败
             If IsNothing(CurKey) Then Return ""
@@ -121,6 +123,8 @@ Public Class Registry
             RValue = CurKey.GetValue(ItemName).ToString
 
         End If
+
+        If Adress.Count > 1 Then CurKey.Close()
 
         Return RValue
     End Function
@@ -180,9 +184,9 @@ Public Class Registry
         ' Root is cut from index 0, so the hive must start the string with no leading spaces.
         ' "HKEY_CURRENT_USER\Software\X" leaves "\Software\X".
         ProjectName = ProjectName.Substring(Root.Length, ProjectName.Length - Root.Length)
-        ' A path that is only the hive name leaves an empty string here, and Substring(0, 1)
-        ' throws.
-        If ProjectName.Substring(0, 1) = "\" Then
+        ' A path that is only the hive name leaves an empty string here, which opens the root
+        ' key.
+        If ProjectName.StartsWith("\") Then
             ProjectName = ProjectName.Substring(1, ProjectName.Length - 1)
         End If
         ' The key is opened read-only. It is Nothing when missing.
@@ -199,6 +203,7 @@ Public Class Registry
     Public Shared Function IsExists(ByVal RegisterFallPath As String, Optional IsX86_X64synVerfiction As Boolean = True) As Boolean
 
         Dim IsHas As Object = Registry.GetALLBitRegistryKey(RegisterFallPath)
+        If Not IsNothing(IsHas) Then CType(IsHas, RegistryKey).Close()
 
         If IsX86_X64synVerfiction Then
             IsHas = Registry.GetALLBitRegistryKey(RegisterFallPath)
@@ -206,7 +211,10 @@ Public Class Registry
             IsHas = Registry.GetBitRegistryKey(RegisterFallPath)
         End If
 
-        If Not IsNothing(IsHas) Then Return True
+        If Not IsNothing(IsHas) Then
+            CType(IsHas, RegistryKey).Close()
+            Return True
+        End If
 
         Return False
 
@@ -485,9 +493,10 @@ Public Class Registry
         If IsNothing(Item) Then Return Nothing
 
         Dim Hm As Object = Item.GetValue(ValueName)
+        Item.Close()
 
 
-        Return Item.GetValue(ValueName)
+        Return Hm
 
     End Function
 
@@ -510,6 +519,8 @@ Public Class Registry
         If IsNothing(Item) Then Return False
 
         Item.SetValue(ValueName, Value, KeyValueType)
+        Item.Close()
+        Reg32Key.Close()
 
         Return True
 
@@ -578,16 +589,22 @@ Public Class Registry
         ' writable.
         Dim Item As RegistryKey = Reg32Key.OpenSubKey(RegisterPath)
         If IsNothing(Item) Then Return False
+        Item.Close()
 
-        ' "SOFTWARE\A\B" gives the parent "SOFTWARE\A" and KeyName "B". The subpath must still
-        ' contain a backslash after the hive is stripped.
-        Item = Reg32Key.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf("\")), True)
+        ' "SOFTWARE\A\B" gives the parent "SOFTWARE\A" and KeyName "B". A subpath with no
+        ' backslash has the hive itself as its parent.
+        If RegisterPath.Contains("\") Then
+            Item = Reg32Key.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf("\")), True)
+        Else
+            Item = Reg32Key
+        End If
 
         Dim KeyName As String = RegisterPath.Substring(RegisterPath.LastIndexOf("\") + 1, RegisterPath.Length - RegisterPath.LastIndexOf("\") - 1)
 
         ' The False argument suppresses the exception for a missing key. DeleteSubKey still throws
         ' if the key has subkeys of its own.
         Item.DeleteSubKey(KeyName, False)
+        Item.Close()
 
 
         Return True
@@ -627,7 +644,9 @@ Public Class Registry
         Dim Item As RegistryKey = Reg64Key.OpenSubKey(RegisterPath)
         If IsNothing(Item) Then Return Nothing
 
-        Return Item.GetValue(ValueName)
+        Dim Hm As Object = Item.GetValue(ValueName)
+        Item.Close()
+        Return Hm
 
     End Function
 
@@ -647,6 +666,8 @@ Public Class Registry
         If IsNothing(Item) Then Return False
 
         Item.SetValue(ValueName, Value, KeyValueType)
+        Item.Close()
+        Reg64Key.Close()
 
         Return True
 
@@ -702,15 +723,21 @@ Public Class Registry
 
         Dim Item As RegistryKey = Reg64Key.OpenSubKey(RegisterPath)
         If IsNothing(Item) Then Return False
+        Item.Close()
 
         ' Same split as the 32-bit version: "SOFTWARE\A\B" gives parent "SOFTWARE\A" and KeyName
         ' "B".
-        Item = Reg64Key.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf("\")), True)
+        If RegisterPath.Contains("\") Then
+            Item = Reg64Key.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf("\")), True)
+        Else
+            Item = Reg64Key
+        End If
 
         Dim KeyName As String = RegisterPath.Substring(RegisterPath.LastIndexOf("\") + 1, RegisterPath.Length - RegisterPath.LastIndexOf("\") - 1)
 
         ' The key must have no subkeys, or DeleteSubKey throws.
         Item.DeleteSubKey(KeyName, False)
+        Item.Close()
 
 
         Return True
