@@ -21,6 +21,7 @@ Public Class QtLang
     ''' 当前缓存语言，内部使用，交换直接调用 SetShowLang可进行更换
     ''' </summary>
     Private Shared CachLang As String = ""
+    Private Shared LoadedResAsm As New System.Collections.Concurrent.ConcurrentDictionary(Of String, Assembly)
     Public Sub New()
 
     End Sub
@@ -79,9 +80,8 @@ Public Class QtLang
             Case SaveTpye.Minute
                 SaveFileName = "Mu" & Now.ToString("yyyyMMddhhmm") & ".txt"
             Case SaveTpye.Hour
-                ' "hh" is the 12-hour clock, so the hours before and after noon with the same
-                ' number produce the same file name.
-                SaveFileName = "Mu" & Now.ToString("yyyyMMddhh") & ".txt"
+                ' "HH" is the 24-hour clock, so each hour of the day gets its own file name.
+                SaveFileName = "Mu" & Now.ToString("yyyyMMddHH") & ".txt"
         End Select
 
         Try
@@ -121,6 +121,7 @@ Public Class QtLang
             ' is later turned on again without another SetShowLang.
             If EanbledCach Then
                 CachLang = ShowLang
+                Module1.MLangInfo.Clear()
             Else
                 CachLang = ""
             End If
@@ -1030,8 +1031,8 @@ Public Class QtLang
             If Not IsNothing(_VAsm) Then
                 _XtrQt = _VAsm.GetManifestResourceNames
                 If Not IsNothing(_XtrQt) AndAlso ContentIsExisteArrayIn(_XtrQt, XQRzFile) Then
-                    Dim rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
-                    Dim rResourceReader As ResourceSet = New ResourceSet(rStream)
+                    Using rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
+                    Using rResourceReader As ResourceSet = New ResourceSet(rStream)
                     ' The cache is filled from the whole resource set before this key is
                     ' looked up. Every entry of a set that was opened gets cached, even when
                     ' this key is not in it.
@@ -1043,6 +1044,8 @@ Public Class QtLang
                         Return TVal8
 
                     End If
+                    End Using
+                    End Using
 
                 End If
             End If
@@ -1052,9 +1055,10 @@ Public Class QtLang
             If File.Exists(_directory & "\" & pShow & "\" & _AssemblyName & ".resources.dll") Then
                 _VAsm = Assembly.LoadFrom(_directory & "\" & pShow & "\" & _AssemblyName & ".resources.dll")
                 _XtrQt = _VAsm.GetManifestResourceNames
+                XQRzFile = "QMuCustomTran." & pShow & ".resources"
                 If Not IsNothing(_XtrQt) AndAlso ContentIsExisteArrayIn(_XtrQt, XQRzFile) Then
-                    Dim rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
-                    Dim rResourceReader As ResourceSet = New ResourceSet(rStream)
+                    Using rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
+                    Using rResourceReader As ResourceSet = New ResourceSet(rStream)
                     UpdateLangInfo(rResourceReader)
                     Dim TVal8 As String = ""
                     TVal8 = rResourceReader.GetString(MLangMD5)
@@ -1063,6 +1067,8 @@ Public Class QtLang
                         Return TVal8
 
                     End If
+                    End Using
+                    End Using
 
                 End If
             End If
@@ -1094,11 +1100,12 @@ Public Class QtLang
             If File.Exists(_directory & "\" & pShow & "\" & _AssemblyName & ".resources.dll") Then
                 _VAsm = Assembly.LoadFrom(_directory & "\" & pShow & "\" & _AssemblyName & ".resources.dll")
                 _XtrQt = _VAsm.GetManifestResourceNames
+                XQRzFile = "QMuCustomTran." & pShow & ".resources"
                 ' Unlike the earlier attempts, _XtrQt is passed here without a check for
                 ' Nothing.
                 If ContentIsExisteArrayIn(_XtrQt, XQRzFile) Then
-                    Dim rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
-                    Dim rResourceReader As ResourceSet = New ResourceSet(rStream)
+                    Using rStream As Stream = _VAsm.GetManifestResourceStream(XQRzFile)
+                    Using rResourceReader As ResourceSet = New ResourceSet(rStream)
                     UpdateLangInfo(rResourceReader)
                     Dim TVal8 As String = ""
                     TVal8 = rResourceReader.GetString(MLangMD5)
@@ -1107,6 +1114,8 @@ Public Class QtLang
                         Return TVal8
 
                     End If
+                    End Using
+                    End Using
 
                 End If
             End If
@@ -1129,15 +1138,15 @@ Public Class QtLang
                     Try
                         ' The file is read into a byte array and loaded from the bytes, so it
                         ' is not loaded through its file path the way LoadFrom does.
-                        Dim _VAsm1 = Assembly.Load(File.ReadAllBytes(strpath))
+                        Dim _VAsm1 = LoadedResAsm.GetOrAdd(strpath, Function(p) Assembly.Load(File.ReadAllBytes(p)))
                         Dim _XtrQt1 As String() = _VAsm1.GetManifestResourceNames
                         If IsNothing(_XtrQt1) Then Continue For
                         For Each Item1 As String In _XtrQt1
                             ' Every manifest resource is opened as a ResourceSet. An exception
                             ' from any of them goes to the catch below, which abandons the
                             ' rest of that file and moves on to the next file.
-                            Dim rStream As Stream = _VAsm1.GetManifestResourceStream(Item1)
-                            Dim rResourceReader As ResourceSet = New ResourceSet(rStream)
+                            Using rStream As Stream = _VAsm1.GetManifestResourceStream(Item1)
+                            Using rResourceReader As ResourceSet = New ResourceSet(rStream)
                             UpdateLangInfo(rResourceReader)
                             Dim TVal As String = ""
                             TVal = rResourceReader.GetString(MLangMD5)
@@ -1146,6 +1155,8 @@ Public Class QtLang
                                 Return TVal
 
                             End If
+                            End Using
+                            End Using
                         Next
                     Catch ex As Exception
                         If IsOutLog Then WriteLog("Er317020802294", ex)
