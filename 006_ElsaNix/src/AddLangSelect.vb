@@ -102,8 +102,8 @@ Public Class AddLangSelect
 			''先抓取有哪些語系檔，以AddLang為優先，有再加入，否則以內建預設值為主
 			For Each Vi In AddLang
 				Try
-					imgc.AddImage(GetImage(Vi))
 					Dim getculture = System.Globalization.CultureInfo.GetCultureInfo(Vi)
+					imgc.AddImage(GetImage(Vi))
 					Langcbo = New ImageComboBoxItem With {
 					 .Value = getculture.TwoLetterISOLanguageName,
 					 .ImageIndex = iLangCont,
@@ -265,8 +265,9 @@ Public Class AddLangSelect
 			' returned.
 			Dim bits() = Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAABYAAAAOCAIAAABzabtoAAAAA3NCSVQICAjb4U/gAAAAOElEQVQ4je3KsQ0AQAgDwSfvvzOzSBQ06e7eAx9SMubDKWd/eBZNwqJJWDQJiyZh0STs/+ECfroNW/CjB1kAAAAASUVORK5CYII=")
 			Dim img As Image = Image.FromStream(New MemoryStream(bits))
-			Dim g As Graphics = Graphics.FromImage(img)
-			g.DrawString(vStr.ToUpper, New Font("tahoma", 8), New SolidBrush(Color.White), New PointF(5.0F, 2.0F))
+			Using g As Graphics = Graphics.FromImage(img), f As New Font("tahoma", 8), b As New SolidBrush(Color.White)
+				g.DrawString(vStr.ToUpper, f, b, New PointF(5.0F, 2.0F))
+			End Using
 			Return img
 		Catch ex As Exception
 			Mlog.WriteLog(NameOf(GetImage), ex, ShowLogType.Normal)
