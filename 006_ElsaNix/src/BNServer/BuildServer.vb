@@ -226,7 +226,9 @@ Namespace BNServer
                         aa.StartInfo.UseShellExecute = False
                         aa.Start()
                         ' The id is recorded so that Close can end this helper later.
-                        VRunProgressIdList.Add(aa.Id)
+                        SyncLock VIsEnd
+                            VRunProgressIdList.Add(aa.Id)
+                        End SyncLock
                     Else
                         Dim aa As New Process()
                         aa.StartInfo.FileName = b
