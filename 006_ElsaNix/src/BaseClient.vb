@@ -26,10 +26,10 @@ Public Class BaseClient
     ''' </summary>
     Private Shared Function ConnIpVerify(VIpList As IPAddress()) As String
         Try
-            Dim tcpTester As New TcpClient()
 
 
             For Each ip In VIpList
+                Dim tcpTester As New TcpClient()
                 Try
                     If Not IPConvertion.IsIP4Address(ip.ToString()) Then
                         Mlog.WriteLog($"正在对IP使用Tcp进行连接测试 {ip.ToString()}", TextLog.ShowLogType.Normal)
@@ -46,6 +46,8 @@ Public Class BaseClient
                     End If
                 Catch ex As Exception
                     Mlog.WriteLog($"Tcp测试不通IP{ip.ToString()}", TextLog.ShowLogType.Normal)
+                Finally
+                    tcpTester.Close()
                 End Try
             Next
             Return VIpList.First().ToString()
@@ -96,10 +98,11 @@ Public Class BaseClient
 
     Public Shared Function GetClient(Optional VForm As Form = Nothing, Optional vDefaultTimer As Integer = 30) As Client.MuLangManageV00Client
         Try
-            ' An already opened client is replaced by a fresh one, which is opened below because
-            ' it starts in Created.
+            ' An already opened client is aborted and replaced by a fresh one, which is opened
+            ' below because it starts in Created.
             If Not IsNothing(MClient) Then
                 If MClient.State = ServiceModel.CommunicationState.Opened Then
+                    MClient.Abort()
                     MClient = GetClient_(vDefaultTimer)
 
                 End If
@@ -120,7 +123,7 @@ Public Class BaseClient
                 Case CommunicationState.Created
                     MClient.Open()
                 Case CommunicationState.Faulted
-
+                    MClient.Abort()
                     MClient = Nothing
                     MClient = GetClient_(vDefaultTimer)
                     MClient.Open()
@@ -203,8 +206,8 @@ Public Class BaseClient
                 Return Nothing
             End If
 
-            ' The endpoint always uses the first resolved address.
-            Dim VIpAddress As String = VIpHostEntry.AddressList.ToArray()(0).ToString()
+            ' The endpoint uses the probed address, or the first resolved address if none was chosen.
+            Dim VIpAddress As String = If(String.IsNullOrWhiteSpace(VServerIpAddress), VIpHostEntry.AddressList.ToArray()(0).ToString(), VServerIpAddress)
             Dim binding As NetTcpBinding = New NetTcpBinding()
 
 
