@@ -133,10 +133,10 @@ Public Class BaseConfig
 
     <DataMember> Public Property ContentAssList As BindingList(Of BaseAssData.ContentAssItem)
     ''' <summary>
-    ''' This has no DataMember, unlike its neighbours, so a data-contract serializer leaves it out
-    ''' of the saved file.
+    ''' Like its neighbours, this is a DataMember, so a data-contract serializer writes it to the
+    ''' saved file.
     ''' </summary>
-    Public Property AssemblyName_Custom As String
+    <DataMember> Public Property AssemblyName_Custom As String
     <DataMember> Public Property DefaultNamespace_Custom As String
     <DataMember> Public Property Bak_UserApplicationDataBak As Boolean
     <DataMember> Public Property ResxBuilAssMulangResxFile As Boolean
@@ -559,12 +559,12 @@ Public Class BaseConfig
 
             ' Config and language backups share this folder and count toward the same limit.
             Dim Filters = IO.Directory.GetFiles(BakDir, "*.bak")
-            Array.Sort(Filters)
-            ' At most one file is removed per call: the first name in sort order. Only within one
-            ' base name does that order follow the timestamp.
-            If Filters.Count > 20 Then
-                IO.File.Delete(Filters(0))
-            End If
+            ' Sorted by the yyyyMMddHHmm stamp that ends each name, so the oldest backups of
+            ' either kind are removed first.
+            Array.Sort(Filters, Function(a, b) String.CompareOrdinal(Right(IO.Path.GetFileNameWithoutExtension(a), 12), Right(IO.Path.GetFileNameWithoutExtension(b), 12)))
+            For i = 0 To Filters.Length - 21
+                IO.File.Delete(Filters(i))
+            Next
             MShowInfo.Show(InfoType.Info, "BaseConfig.Bak:备份配置文件完成".Mu)
         Catch ex As Exception
             MShowInfo.Show(InfoType.Err, "BaseConfig.Bak:备份配置文件错误：".Mu & ex.Message)
