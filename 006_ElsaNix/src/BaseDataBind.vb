@@ -168,13 +168,13 @@ Public Class BaseDataBind
             If String.IsNullOrWhiteSpace(CStr(vBindName)) Then Exit Sub
             VbindValue = GetProperyValue(VBindObject, PropertyOrFieldNmae)
             If IsNothing(VbindValue) Then Exit Sub
-            Dim VProperty = VDataSouces.GetType.GetProperty(CStr(vBindName))
+            Dim VProperty = VDataSouces.GetType.GetProperty(CStr(vBindName), System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.IgnoreCase)
             If Not IsNothing(VProperty) Then
                 Dim TypeProperty As Type = VProperty.PropertyType
                 Dim ValueConverterType = CTypeDynamic(VbindValue, TypeProperty)
                 VProperty.SetValue(VDataSouces, ValueConverterType)
             Else
-                Dim VField = VDataSouces.GetType.GetField(CStr(vBindName))
+                Dim VField = VDataSouces.GetType.GetField(CStr(vBindName), System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.IgnoreCase)
                 If Not IsNothing(VField) Then
                     VField.SetValue(VDataSouces, VbindValue)
                 End If
