@@ -138,7 +138,7 @@ Public Class BaseDatabase
     End Sub
 
     Public Sub New()
-        VHisInofList = New Queue()
+        VHisInofList = Queue.Synchronized(New Queue())
         VIsAddRun = False
         VOpertionType = OpertionType_.HisInof
         VDataAddEnd = False
@@ -307,6 +307,7 @@ Retry:
                         Catch
 
                         End Try
+                        Throw
                     End Try
 
                     '分段插入
@@ -325,7 +326,9 @@ Retry:
             End If
         Catch ex As Exception
             Mlog.WriteLog("添加HIS", ex, TextLog.ShowLogType.Normal)
+            VIsAddRun = False
             Try
+                VSession.Disconnect()
             Catch
 
             End Try
@@ -349,11 +352,16 @@ Retry:
                 End If
             End If
 
-            Do While odr.Read
-                ' A duplicate FilePath throws here. The catch then returns an empty dictionary and
-                ' the rows are not deleted.
-                Back.Add(odr("FilePath"), odr("md5"))
-            Loop
+            Try
+                Do While odr.Read
+                    ' A duplicate FilePath throws here. The catch then returns an empty dictionary and
+                    ' the rows are not deleted.
+                    Back.Add(odr("FilePath"), odr("md5"))
+                Loop
+            Catch
+                odr.Close()
+                Throw
+            End Try
 
             odr.Close()
             Dim dsp1 As TimeSpan = Now - dd
