@@ -51,7 +51,7 @@ Partial Class BaseDownInstall
         Me.ProgressBarControl1.Name = "ProgressBarControl1"
         Me.ProgressBarControl1.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Center
         Me.ProgressBarControl1.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Simple
-        Me.ProgressBarControl1.Properties.DisplayFormat.FormatString = "%{0:g2}"
+        Me.ProgressBarControl1.Properties.DisplayFormat.FormatString = "%{0:g3}"
         Me.ProgressBarControl1.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
         Me.ProgressBarControl1.Properties.ProgressViewStyle = DevExpress.XtraEditors.Controls.ProgressViewStyle.Broken
         Me.ProgressBarControl1.Properties.ShowTitle = True
