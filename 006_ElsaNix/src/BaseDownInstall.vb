@@ -282,7 +282,7 @@ Public Class BaseDownInstall
                     RaiseEvent DownEvent(DownState.Process, 1, StringDecoder._272().Mu)
                     ' The call returns immediately. Progress and completion arrive through
                     ' ProgressChanged and DownloadCompleted.
-                    VWeb.DownloadFileAsync(New Uri(VDownLinks), VLocalFile)
+                    VWeb.DownloadFileAsync(New Uri(VDownLinks), VLocalFile, VLocalFile)
                 Catch ex As Exception
                     RaiseEvent DownEvent(DownState.Fail, 10, StringDecoder.DecodeText014().Mu)
                     Mlog.WriteLog(StringDecoder._274(), ex)
@@ -305,14 +305,14 @@ Public Class BaseDownInstall
             ElseIf e.Cancelled Then
                 ' A cancelled download raises no final event.
                 Return
-            ElseIf Not VerifyFileSHA512(vDownFile, StringDecoder._265()) Then
+            ElseIf Not VerifyFileSHA512(CStr(e.UserState), StringDecoder._265()) Then
                 RaiseEvent DownEvent(DownState.Fail, 10, StringDecoder._276().Mu)
             Else
                 RaiseEvent DownEvent(DownState.Process, 1, StringDecoder._266().Mu)
                 VInstallTimer = Now
                 VTimer.Enabled = True
                 RaiseEvent DownEvent(DownState.Process, 5, StringDecoder._267().Mu)
-                ExeCmd(vDownFile)
+                ExeCmd(CStr(e.UserState))
                 VTimer.Enabled = False
                 RaiseEvent DownEvent(DownState.Succeed, 10, StringDecoder.DecodeText28().Mu)
             End If
