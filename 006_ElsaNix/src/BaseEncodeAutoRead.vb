@@ -62,7 +62,7 @@ Public Class BaseEncodeAutoRead
                     VEncodeList.Remove(Encoding.Default.WebName)
                     VEncodeList.Insert(0, Encoding.Default.WebName)
                     Debug.WriteLine(VEncode & " - " & FilePath)
-                    Return Encoding.GetEncoding(VEncode)
+                    Return VEncode_
                 End If
             Next
         Catch ex As Exception
