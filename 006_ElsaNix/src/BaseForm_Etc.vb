@@ -255,6 +255,7 @@ Partial Public Class BaseForm
 		If IsNothing(MUser) Then
 			Dim UserLongin As New BaseUserLongin
 			UserLongin.ShowDialog(Me)
+			UserLongin.Dispose()
 		Else
 			If IsNothing(MConfig) Then Exit Sub
 			If IsNothing(e.Item.Tag) Then Exit Sub
@@ -275,13 +276,16 @@ Partial Public Class BaseForm
 					If BaseCommon.IfProjectFileIsExist(Me) = False Then Exit Sub
 					Dim UseLang As New UseLangType
 					UseLang.ShowDialog(Me)
+					UseLang.Dispose()
 				Case StringDecoder._1639()
 					If BaseCommon.IfProjectFileIsExist(Me) = False Then Exit Sub
 					Dim AddResx As New WinFormAssResx(WinFormAssResx.AssModeEnum.ResxAss, True)
 					AddResx.ShowDialog(Me)
+					AddResx.Dispose()
 				Case StringDecoder._1641()
 					Dim SynSet As New WinFormResxSynModeSet
 					SynSet.ShowDialog(Me)
+					SynSet.Dispose()
 				Case StringDecoder._1644()
 					If BaseCommon.IfProjectFileIsExist(Me) = False Then Exit Sub
 					WinForm_ContentTr(BaseFun.LangThMode.All)
@@ -294,6 +298,7 @@ Partial Public Class BaseForm
 					If IO.Directory.Exists(MConfig.GetLangDirPath & StringDecoder._384()) AndAlso IO.Directory.GetDirectories(MConfig.GetLangDirPath & StringDecoder._384(), StringDecoder._421(), System.IO.SearchOption.AllDirectories).Count > 0 Then
 						Dim WinEdit As New WinFormEditRes
 						WinEdit.ShowDialog(Me)
+						WinEdit.Dispose()
 					Else
 						MessageBoxHelper.Show_(StringDecoder._1668().Mu, MsgBoxStyle.OkOnly, String.Empty, Me)
 					End If
@@ -304,6 +309,7 @@ Partial Public Class BaseForm
 					If IO.Directory.Exists(MConfig.GetLangDirPath & StringDecoder._384()) Then
 						Dim ResxBuild As New WinFormResxBuild()
 						ResxBuild.ShowDialog(Me)
+						ResxBuild.Dispose()
 					Else
 						MessageBoxHelper.Show_(StringDecoder._1669().Mu, MsgBoxStyle.OkOnly, String.Empty, Me)
 					End If
@@ -359,19 +365,24 @@ Partial Public Class BaseForm
 
 					Dim History As New WinFormFileBak
 					History.ShowDialog(Me)
+					History.Dispose()
 				Case StringDecoder._1659()
 					Dim ThHis As New WinFormHisThHis
 					ThHis.ShowDialog(Me)
+					ThHis.Dispose()
 				Case StringDecoder._1655()
 					If BaseCommon.IfProjectFileIsExist(Me) = False Then Exit Sub
 					Dim ThCodeNotice As New WinFormFileCodeScan
 					ThCodeNotice.ShowDialog(Me)
+					ThCodeNotice.Dispose()
 				Case StringDecoder._1661()
 					Dim ProjectSysSet As New WinFormProjectSysSet
 					ProjectSysSet.ShowDialog(Me)
+					ProjectSysSet.Dispose()
 				Case StringDecoder._1663()
 					Dim WinSysSet As New WinFormSystemSet
 					WinSysSet.ShowDialog(Me)
+					WinSysSet.Dispose()
 			End Select
 		End If
 	End Sub
@@ -382,6 +393,7 @@ Partial Public Class BaseForm
 		Else
 			Dim SynRex As New WinFormSynResuces
 			SynRex.ShowDialog(Me)
+			SynRex.Dispose()
 		End If
 
 	End Sub
