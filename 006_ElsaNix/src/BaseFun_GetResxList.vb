@@ -105,9 +105,9 @@ Partial Public Class BaseFun
         Try
             MShowInfo.Show(InfoType.InnerLogInfo, "开始创建Snk强类型密钥文件....".Mu)
             Dim sn As String = Application.StartupPath & "\sn.exe"
-            ' Runs sn.exe from the application folder with -k to write a new key pair. The target
-            ' is quoted so it may contain spaces.
-            Dim v As String = String.Format("{0} -k ""{1}""", sn, VSnkSaveFile)
+            ' Runs sn.exe from the application folder with -k to write a new key pair. The tool
+            ' path and the target are quoted so either may contain spaces; cmd /c strips the outer pair.
+            Dim v As String = String.Format("""""{0}"" -k ""{1}""""", sn, VSnkSaveFile)
             Qt.Computer.Cmd.ConsoleOutput.ExcuteCmd(v)
             MShowInfo.Show(InfoType.InnerLogInfo, "Snk强类型密钥文件Assembly.snk创建完成： ".Mu & VSnkSaveFile)
             Return True
