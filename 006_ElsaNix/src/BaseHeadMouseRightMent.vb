@@ -99,11 +99,16 @@ Public Class BaseHeadMouseRightMent
                     End If
                     ' Opened at the mouse position, converted to the tile bar's client
                     ' coordinates.
+                    AddHandler VStripMent.Closed, AddressOf StripMentClosed
                     VStripMent.Show(VTileBar1, VTileBar1.PointToClient(System.Windows.Forms.Control.MousePosition))
                 Case Else
             End Select
         Catch ex As Exception
             Mlog.WriteLog(StringDecoder.DecodeRightClickLogText(), ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
+    End Sub
+    Private Shared Sub StripMentClosed(sender As Object, e As ToolStripDropDownClosedEventArgs)
+        Dim VStrip As ContextMenuStrip = CType(sender, ContextMenuStrip)
+        VStrip.BeginInvoke(New MethodInvoker(AddressOf VStrip.Dispose))
     End Sub
 End Class
