@@ -248,6 +248,11 @@ Public Class BaseProjectSet
         End If
 
 
+        If ComboBoxEdit2.SelectedIndex <= -1 Then
+            MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("源语言不能为空,请重新选择(The source language cannot be empty, please select it again.)"), MsgBoxStyle.OkOnly, String.Empty, Me)
+            Exit Sub
+        End If
+
         Dim Getvaluename As String = String.Empty
         For Each Item As Control In FlowLayoutPanel1.Controls
             Getvaluename += Item.Tag.ToString + Chr(44)
@@ -262,7 +267,7 @@ Public Class BaseProjectSet
         End If
         Try
             ' Without a source language the method returns here without saving and leaves the
-            ' dialog open, although LangGenLang and the shown language above are already assigned.
+            ' dialog open; the earlier check already stops before LangGenLang is assigned.
             If ComboBoxEdit2.SelectedIndex <= -1 Then
                 Exit Sub
             End If
@@ -291,7 +296,7 @@ Public Class BaseProjectSet
         fileDialog.Filter = Chr(93) + Chr(124) + Chr(42) + Chr(46) + MultiLangDll.StringExtensions.Mu("csproj") + Chr(59) + Chr(42) + Chr(46) + "fsproj"
         Dim VMessage = fileDialog.ShowDialog()
         If VMessage <> DialogResult.OK Then Exit Sub
-        Dim BasedsText = fileDialog.FileName.Replace(Path.GetDirectoryName(MConfigFilePath), String.Empty)
+        Dim BasedsText = GetConfigRelativePath(fileDialog.FileName)
         ' The path becomes relative to the config folder. Example: folder C:\w and file
         ' C:\w\a\b.csproj give a\b.csproj. A file outside that folder keeps its full path.
         BasedsText = IIf(BasedsText.StartsWith(Chr(92)), BasedsText.Substring(1, BasedsText.Length - 1), BasedsText)
@@ -307,6 +312,7 @@ Public Class BaseProjectSet
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Try
             If Not IsNothing(VTemControl) Then FlowLayoutPanel1.Controls.Remove(VTemControl)
+            GroupUpdateCountInfo()
 
         Catch ex As Exception
 
@@ -321,7 +327,7 @@ Public Class BaseProjectSet
         Dim VMessage = fileDialog.ShowDialog()
         If VMessage <> DialogResult.OK Then Exit Sub
         Dim tptype = Path.GetExtension(fileDialog.FileName).ToLower
-        TextEdit4_SnkPath.Text = fileDialog.FileName.Replace(Path.GetDirectoryName(MConfigFilePath), String.Empty)
+        TextEdit4_SnkPath.Text = GetConfigRelativePath(fileDialog.FileName)
 
         If TextEdit4_SnkPath.Text.StartsWith(Chr(92)) Then
             TextEdit4_SnkPath.Text = TextEdit4_SnkPath.Text.Substring(1, TextEdit4_SnkPath.Text.Length - 1)
@@ -347,21 +353,26 @@ Public Class BaseProjectSet
             MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("配置文件不存在 请重新定位(The signature file does not exist, please re index.)"), MsgBoxStyle.OkOnly, String.Empty, Nothing)
             Dim VfMe = New BaseProjectSet
             VfMe.ShowDialog(vForm)
+            VfMe.Dispose()
             Return False
         End If
 
         ' As in the dialog, the .pfx extension alone selects certificate validation; every other
         ' file is treated as a key blob.
         If MConfig.GetSngFilePath.Trim.ToLower.EndsWith(".pfx") Then
+            Dim Mcert As X509Certificate2 = Nothing
             Try
 
-                Dim Mcert = New X509Certificate2(MConfig.GetSngFilePath, MConfig.SngPfxPassword, X509KeyStorageFlags.Exportable)
+                Mcert = New X509Certificate2(MConfig.GetSngFilePath, MConfig.SngPfxPassword, X509KeyStorageFlags.Exportable)
                 Dim BB = CType(Mcert.PrivateKey, RSACryptoServiceProvider).ExportCspBlob(True)
             Catch Ex As Exception
                 MsgBox(MultiLangDll.StringExtensions.Mu("pfx签名文件校验失败,请检查配置(Pfx signature file verification failed. Please check the configuration.)"), MsgBoxStyle.OkOnly, String.Empty)
                 Dim VfMe = New BaseProjectSet
                 VfMe.ShowDialog(vForm)
+                VfMe.Dispose()
                 Return False
+            Finally
+                If Mcert IsNot Nothing Then Mcert.Reset()
             End Try
             Return True
         Else
@@ -376,6 +387,7 @@ Public Class BaseProjectSet
                 MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("签名文件校验失败,请重新操作 SNK(Signature file verification failed, please perform the operation again.)"), MsgBoxStyle.OkOnly, String.Empty, Nothing)
                 Dim VfMe = New BaseProjectSet
                 VfMe.ShowDialog(vForm)
+                VfMe.Dispose()
                 Return False
             End Try
 
@@ -477,7 +489,14 @@ Public Class BaseProjectSet
     End Sub
     Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         FlowLayoutPanel1.Controls.Clear()
+        GroupUpdateCountInfo()
     End Sub
+
+    Private Function GetConfigRelativePath(ByVal VFile As String) As String
+        Dim VDir = Path.GetDirectoryName(MConfigFilePath).TrimEnd(Chr(92)) + Chr(92)
+        If VFile.StartsWith(VDir, StringComparison.OrdinalIgnoreCase) Then Return VFile.Substring(VDir.Length)
+        Return VFile
+    End Function
 
     ''' <summary>
     ''' Records the last hovered button so the context menu's remove item knows which one to remove.
