@@ -307,10 +307,10 @@ Public Class BaseSdkTool
         Try
 
 
-            ' Copies the machine PATH into this process so that a dotnet installed after the app
-            ' started is found without a restart. User-level PATH entries are dropped from the
-            ' process from then on.
+            ' Copies the machine and user PATH into this process so that a dotnet installed after
+            ' the app started is found without a restart. User-level PATH entries are kept.
             Dim vSystemPath As String = Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.Machine)
+            If Not IsNothing(vSystemPath) Then vSystemPath &= ";" & Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.User)
             If Not IsNothing(vSystemPath) Then Environment.SetEnvironmentVariable("PATH", vSystemPath, EnvironmentVariableTarget.Process)
             Dim psi As New ProcessStartInfo With {.FileName = "dotnet",
             .Arguments = "--list-sdks",
@@ -318,7 +318,7 @@ Public Class BaseSdkTool
             .RedirectStandardOutput = True,
             .CreateNoWindow = True}
             ' 加载最新的系统 PATH（适用于刚安装后自动更新）
-            If Not IsNothing(vSystemPath) Then psi.Environment("PATH") = Environment.GetEnvironmentVariable("PATH", EnvironmentVariableTarget.Machine)
+            If Not IsNothing(vSystemPath) Then psi.Environment("PATH") = vSystemPath
             Using proc As Process = Process.Start(psi)
                 Dim output As String = proc.StandardOutput.ReadToEnd()
                 proc.WaitForExit()
