@@ -110,8 +110,10 @@ Public Class BaseShowInfoDetails
     End Sub
 
     Private Sub 复制ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 复制ToolStripMenuItem.Click
-        My.Computer.Clipboard.Clear()
-        My.Computer.Clipboard.SetText(Me.RichTextBox1.SelectedText)
+        If Me.RichTextBox1.SelectionLength > 0 Then
+            My.Computer.Clipboard.Clear()
+            My.Computer.Clipboard.SetText(Me.RichTextBox1.SelectedText)
+        End If
     End Sub
 
     Public Sub vOpertionInofEvent(OpertionToke As NetConfig.InfoType, Vkey As String, Vvalue As String, Attr As String, vOther() As String)
@@ -148,15 +150,18 @@ Public Class BaseShowInfoDetails
         Dim rIndex As Integer = rStr.IndexOf("-") + 1
         ProgressPanel1.Description = rStr.Substring(rIndex, rStr.Length - rIndex)
         If RichTextBox1.TextLength + rStr.Length > RichTextBox1.MaxLength Then
-            RichTextBox1.SelectionStart = rStr.Length
-            RichTextBox1.SelectionLength = rStr.Length
+            RichTextBox1.SelectionStart = 0
+            RichTextBox1.SelectionLength = rStr.Length + 4
             RichTextBox1.SelectedText = String.Empty
         End If
         VRowIindex += 1
-        RichTextBox1.AppendText("( " & rStr & vbCrLf)
+        Dim VStart As Integer = RichTextBox1.TextLength + 2
+        RichTextBox1.AppendText("( " & rStr)
+        Dim VEnd As Integer = RichTextBox1.TextLength
+        RichTextBox1.AppendText(vbCrLf)
         ' The colour covers the message text, not the "( " prefix or the line break.
-        RichTextBox1.SelectionStart = RichTextBox1.TextLength - rStr.Length - 1 '选中换行的前方一个字符
-        RichTextBox1.SelectionLength = rStr.Length
+        RichTextBox1.SelectionStart = VStart '选中换行的前方一个字符
+        RichTextBox1.SelectionLength = VEnd - VStart
         ' The colour comes from the ending of the enum member's name, so a new InfoType member is
         ' coloured by its suffix. Any other ending is gray.
         If OpertionToke.ToString().EndsWith("Alarm") Then
