@@ -328,6 +328,7 @@ Partial Public Class ResxFileSyn
                                     Case ResxSynTypeDataMode.Hide
                                         Computer.LanguageGen.ResxXmlFileSyn_AddSetAttr(XmlNodeItem, False)
                                         Computer.LanguageGen.ResxXmlFileSyn_AddSoucesAttr(XmlNodeItem)
+                                        SynSet.Add(XmlNodeItem.Attributes(ConstInfo.XmlElementAttributeName_Name).Value)
                                         ' The node was detached from this same document, so it can
                                         ' be appended again without ImportNode.
                                         _NewResxFile.DocumentElement.AppendChild(XmlNodeItem)
