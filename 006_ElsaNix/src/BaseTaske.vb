@@ -86,6 +86,7 @@ Partial Public Class BaseTaske
             If IsNothing(VClient) = False Then
                 ' An already opened client is swapped for a freshly built proxy.
                 If VClient.State = ServiceModel.CommunicationState.Opened Then
+                    VClient.Abort()
                     VClient = GetClient_()
                 End If
             End If
@@ -105,6 +106,7 @@ Partial Public Class BaseTaske
                 ' A WCF channel cannot be reopened once it is faulted, closed or closing, so a new
                 ' proxy is built and opened.
                 Case ServiceModel.CommunicationState.Faulted
+                    VClient.Abort()
                     VClient = Nothing
                     VClient = GetClient_()
                     VClient.Open()
@@ -116,6 +118,7 @@ Partial Public Class BaseTaske
                 ' below only writes its state to the console.
                 Case ServiceModel.CommunicationState.Opening
                 Case ServiceModel.CommunicationState.Closing
+                    VClient.Abort()
                     VClient = Nothing
                     VClient = GetClient_()
                     VClient.Open()
