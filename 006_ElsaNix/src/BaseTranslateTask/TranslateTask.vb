@@ -128,6 +128,7 @@ NextStart:
             Dim VResxFileListLock As Object = Nothing
             Dim VIsSetComplete As Boolean = False
             Dim VWorkNodeIndex As Integer = 0
+            Dim VIsItemReleased As Boolean = False
             ' All workers share one current file. Under this lock each thread claims the next
             ' element of VCurrentWorkResxFileItem. Only when that field is Nothing does a thread
             ' dequeue a new file. WorkNodeIndex counts the elements handed out so far and is
@@ -223,6 +224,11 @@ NextUse:
                             '1S后再请求
                             Thread.Sleep(1000)
                             Mlog.WriteLog(StringDecoder._329 + MultiLangDll.StringExtensions.Mu(StringDecoder._330) + ErrorCoun.ToString + StringDecoder._299 + VRequestResultStr + StringDecoder.DecodedText156 + VItem.SContent, ShowLogType.AllLog)
+                            If IsNothing(VClient) = False Then
+                                SyncLock VNetClientListLock
+                                    VNetClientList.Enqueue(VClient)
+                                End SyncLock
+                            End If
                             GoTo NextUse
                         ElseIf ErrorCoun = VConfig.FailStopCount Then
                             '错误次数达到设定值 停止任务
@@ -259,6 +265,7 @@ NextUse:
                 VAllLoadElmentWorkCountLockAdd(1)
                 ShowInfo(ShowMode.FileThProgress, VResxFileItem.FileFullPath, VResxFileItem.WorkNodeIndex.ToString, VResxFileItem.NodeList.Count.ToString, True)
                 ShowInfo(ShowMode.AllThProgress, VAllLoadElmentWorkCount.ToString, VAllLoadElmentCount.ToString, GetShowPic(VAllLoadElmentWorkCount, VAllLoadElmentCount).ToString, VLoadResxFileWorkCount.ToString, True)
+ReleaseItem:
                 '在归还客户端
                 SyncLock VNetClientListLock
                     ' Returns the client so the next element or another worker can reuse it.
@@ -272,6 +279,7 @@ NextUse:
                     ' cleared here. After Stop_, whichever thread leaves the file last saves it
                     ' even if not every element was claimed.
                     VResxFileItem.WorkThreadCount -= 1
+                    VIsItemReleased = True
                     If Not VIsRun And VResxFileItem.WorkThreadCount <= 0 Then
                         VIsSetComplete = True
                     ElseIf VIsRun And VResxFileItem.WorkThreadCount > 0 Then
@@ -309,13 +317,18 @@ NextUse:
                 GoTo NextStart
             Catch ex As Exception
                 ' Any unexpected exception counts as one failure toward FailStopCount. The element
-                ' is not retried, and this worker leaves the loop.
+                ' is not retried. A worker that has not yet returned its client and left the file
+                ' does so and goes on; otherwise it leaves the loop.
                 Mlog.WriteLog(StringDecoder._337, ex, ShowLogType.AllLog)
                 ErrorCounAdd(1)
                 ShowInfo(ShowMode.ErrorInfo, MultiLangDll.StringExtensions.Mu(StringDecoder._338) + ErrorCoun.ToString + StringDecoder._299 + VRequestResultStr, String.Empty, True)
                 If ErrorCoun = VConfig.FailStopCount Then
                     ShowInfo(ShowMode.ErrorStopTask, MultiLangDll.StringExtensions.Mu(StringDecoder._339), StringDecoder._319, True)
                     If MConfig.CachSet_EnabledResxSyn Then VResxCach.Close()
+                End If
+                If VIsItemReleased = False Then
+                    VIsItemReleased = True
+                    GoTo ReleaseItem
                 End If
             End Try
             CurrentWorkThreadCountAdd(-1)
@@ -412,9 +425,14 @@ NextUse:
                                 VItem.Lang = VLangType
                                 VItem.FileFullPath = LangPath
                                 VItem.FileShortPath = LangPath.ReplaceLangDirPath
-                                VItem.FileMd5 = ElsaNix.Qt.Security.Md5Hasher.GetFileHashBlack(LangPath)
-                                VItem.XmlDoc = New XmlDocument
-                                VItem.XmlDoc.LoadXml(File.ReadAllText(LangPath, System.Text.Encoding.UTF8))
+                                Try
+                                    VItem.FileMd5 = ElsaNix.Qt.Security.Md5Hasher.GetFileHashBlack(LangPath)
+                                    VItem.XmlDoc = New XmlDocument
+                                    VItem.XmlDoc.LoadXml(File.ReadAllText(LangPath, System.Text.Encoding.UTF8))
+                                Catch ex As Exception
+                                    Mlog.WriteLog(StringDecoder._368 & LangPath, ex, ShowLogType.AllLog)
+                                    Continue For
+                                End Try
                                 Mlog.WriteLog(StringDecoder._368 & LangPath, ShowLogType.AllLog)
                                 For Each ResxNode In ElsaNix.BaseTask.ResxFileAllowSynType.GetResxAllowSynTypeThList(VItem.XmlDoc)
 
