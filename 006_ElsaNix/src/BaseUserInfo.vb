@@ -145,7 +145,7 @@ Public Class BaseUserInfo
                 Threading.Thread.Sleep(1)
                 Application.DoEvents()
             Next
-            MClient.UserOutAsync(MUser._UserLongToke)
+            Await MClient.UserOutAsync(MUser._UserLongToke)
         Catch ex As Exception
             Mlog.WriteLog(StringDecoder.GetText1701(), ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
@@ -182,6 +182,7 @@ Public Class BaseUserInfo
             Threading.Thread.Sleep(1)
             Application.DoEvents()
         Next
+        Try
         Dim VRet As Client.UserInfo = Await MClient.GetUserInfoAsync(MUser._UserLongToke)
         If Not IsNothing(VRet) Then
             ' The token is carried over from the old record so later links and server calls keep
@@ -192,6 +193,9 @@ Public Class BaseUserInfo
             LoadUserInfo(MUser)
             MBaseFrom.ShowUserNmae()
         End If
+        Catch ex As Exception
+            Mlog.WriteLog(NameOf(HyperlinkLabelControl3_Click), ex, Qt.Config.TextLog.ShowLogType.Normal)
+        End Try
         Me.ProgressPanel1.Dock = DockStyle.Fill
         Me.ProgressPanel1.BringToFront()
         Me.ProgressPanel1.Visible = False
