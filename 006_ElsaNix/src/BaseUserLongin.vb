@@ -74,7 +74,10 @@ Public Class BaseUserLongin
             path.AddArc(rect.X, rect.Bottom - radius, radius, radius, 90, 90)
             path.CloseFigure()
 
+            Dim oldRegion As Region = control.Region
             control.Region = New Region(path)
+            path.Dispose()
+            If oldRegion IsNot Nothing Then oldRegion.Dispose()
         Catch ex As Exception
             Mlog.WriteLog("BaseUserLogin-SetControlRoundedCorners", ex, TextLog.ShowLogType.Normal)
         End Try
@@ -195,7 +198,7 @@ Public Class BaseUserLongin
 
                         MUser = UserLSR
                         MSystemConfig.UserName = Me.TextEdit1.Text
-                        MSystemConfig.UserPassword = Me.TextEdit2.Text
+                        MSystemConfig.UserPassword = If(Me.CheckEdit2.Checked, Me.TextEdit2.Text, String.Empty)
                         MSystemConfig.UserSavePassword = Me.CheckEdit2.Checked
                         MSystemConfig.UserAutoLong = Me.CheckEdit1.Checked
                         MSystemConfig.Save()
@@ -214,6 +217,7 @@ Public Class BaseUserLongin
 
                         ProgressPanel1.Visible = False
                         BaseUserMessageShow.UserMessageShow()
+                        VIsAllowClose = True
                         Me.Close()
                 End Select
 
