@@ -9,17 +9,21 @@ Public Class BaseUserMessageShow
     ''' </summary>
     Public Shared Sub UserMessageShow()
         Dim Th As New Threading.Thread(AddressOf MessageHandler)
-        Th.SetApartmentState(Threading.ApartmentState.MTA)
+        Th.SetApartmentState(Threading.ApartmentState.STA)
         Th.Start()
     End Sub
 
     Private Shared Sub MessageHandler()
+        Dim VForm As XtraForm = Nothing
+        Dim webClient As System.Net.WebClient = Nothing
+        Dim VStream As MemoryStream = Nothing
+        Dim VImage As Image = Nothing
         Try
             ' Nothing is shown without a logged-in user and a client.
             If IsNothing(MUser) OrElse IsNothing(MClient) Then Exit Sub
             Dim VUserMesage As Client.UserMesage = MClient.GetUserMessage(MUser._UserLongToke)
             If IsNothing(VUserMesage) Then Exit Sub
-            Dim VForm As New XtraForm() With {
+            VForm = New XtraForm() With {
                 .TopMost = True,
                 .Padding = New Padding(0),
                 .Text = VUserMesage._ShowTitle,
@@ -32,12 +36,13 @@ Public Class BaseUserMessageShow
             }
 
             ' 从HTTP地址获取图片
-            Dim webClient As New System.Net.WebClient()
+            webClient = New System.Net.WebClient()
             ' The download is synchronous on this thread. Any failure here or while decoding
             ' the image is swallowed below, so no form appears and the message is never
             ' reported as shown.
             Dim imageBytes As Byte() = webClient.DownloadData(VUserMesage._HttpImgUrl)
-            Dim VImage As Image = Image.FromStream(New MemoryStream(imageBytes))
+            VStream = New MemoryStream(imageBytes)
+            VImage = Image.FromStream(VStream)
 
             ' 创建一个控件来显示图片，这里使用PictureBox控件
             VForm.LookAndFeel.SkinName = CStr(MSkinSet.GetSetSkinName())
@@ -70,6 +75,11 @@ Public Class BaseUserMessageShow
             VForm.ShowDialog()
         Catch ex As Exception
 
+        Finally
+            If VForm IsNot Nothing Then VForm.Dispose()
+            If VImage IsNot Nothing Then VImage.Dispose()
+            If VStream IsNot Nothing Then VStream.Dispose()
+            If webClient IsNot Nothing Then webClient.Dispose()
         End Try
 
     End Sub
