@@ -359,6 +359,7 @@ Namespace QT.DevExpress_
 Public Class DocumentManager_WidgetView_Sort
     Public VXtraScrollableControl As DevExpress.XtraEditors.XtraScrollableControl
     Public VSort As New Dictionary(Of String, DevExpress.XtraEditors.ProgressBarControl)
+    Private VLastTag As Date
 
     ''' <summary>
     ''' The Tick event marks this as the Windows Forms timer, so Sort runs on the UI thread.
@@ -386,9 +387,8 @@ Public Class DocumentManager_WidgetView_Sort
 
         VSort.Add(VKey, VProcessBarControl)
 
-        ' Rows are added only while there are at most 20, so the table holds at most 21. Past
-        ' that, one finished bar is removed to make room. If none has finished, the new bar is
-        ' still added without a new row.
+        ' Past 20 rows, one finished bar is removed to make room. If none has finished, a new
+        ' row is added for the new bar.
         If Me.VWidgetView.Rows.Count > 20 Then
             For Each VDocument As DevExpress.XtraBars.Docking2010.Views.Widget.Document In Me.VWidgetView.Documents
                 ' Every document here holds a ProgressBarControl, because only Process_Add adds
@@ -405,26 +405,30 @@ Public Class DocumentManager_WidgetView_Sort
                 End If
             Next VDocument
             Console.WriteLine(VSort.Count.ToString)
-        Else
+        End If
+        If Me.VWidgetView.Documents.Count >= Me.VWidgetView.Rows.Count Then
             Me.VWidgetView.Rows.Add(New DevExpress.XtraBars.Docking2010.Views.Widget.RowDefinition())
             ' Fixed 40-pixel rows, matching the document height below.
             Me.VWidgetView.Rows(Me.VWidgetView.Rows.Count - 1).Length.UnitType = DevExpress.XtraBars.Docking2010.Views.Widget.LengthUnitType.Pixel
             Me.VWidgetView.Rows(Me.VWidgetView.Rows.Count - 1).Length.UnitValue = 40
+            ' The host grows by 40 pixels of row plus 3 of spacing for each row added. For
+            ' example, three rows give a height of 129.
+            Me.VXtraUserControl.Size = New Size(Me.VXtraUserControl.Size.Width, Me.VXtraUserControl.Size.Height + 40 + 3)
         End If
         Dim VDoc As DevExpress.XtraBars.Docking2010.Views.Widget.Document = Me.VWidgetView.AddDocument(VProcessBarControl, Nothing)
         VDoc.Caption = VKey
         ' The creation time is the sort key used by Sort. Later bars get later times, so they rise
         ' to the top.
-        VDoc.Tag = Now()
+        Dim VTag As Date = Now()
+        If VTag <= VLastTag Then VTag = VLastTag.AddTicks(1)
+        VLastTag = VTag
+        VDoc.Tag = VTag
         VDoc.Width = Me.VXtraUserControl.Size.Width
         VDoc.Height = 40
         ' The key is stored here so QueryControl can find the bar in VSort.
         VDoc.ControlName = VKey
         VDoc.RowIndex = Me.VWidgetView.Rows.Count - 1
         VDoc.AllowCaptionColorBlending = False
-        ' The host grows by 40 pixels of row plus 3 of spacing on every call, including calls that
-        ' replaced a finished bar. For example, three calls give a height of 129.
-        Me.VXtraUserControl.Size = New Size(Me.VXtraUserControl.Size.Width, Me.VXtraUserControl.Size.Height + 40 + 3)
         Return VProcessBarControl
     End Function
     Private Sub VTimer_Tick(sender As Object, e As EventArgs)
@@ -438,6 +442,7 @@ Public Class DocumentManager_WidgetView_Sort
     ''' Reassigns rows so the newest document gets row 0, the next newest row 1, and so on.
     ''' </summary>
     Private Sub Sort()
+        Me.VWidgetView.BeginUpdateAnimation()
         Try
             Dim VSeq As Integer = Me.VWidgetView.Documents.Count * -1
             Dim VSortedDictionary As New SortedDictionary(Of Date, DevExpress.XtraBars.Docking2010.Views.Widget.Document)
@@ -447,7 +452,6 @@ Public Class DocumentManager_WidgetView_Sort
                 VSortedDictionary.Add(VDocument.Tag, VDocument)
             Next VDocument
 
-            Me.VWidgetView.BeginUpdateAnimation()
             Dim index As Integer = 0
             ' SortedDictionary orders by ascending date, so reversing it puts the newest first.
             For Each item In VSortedDictionary.Reverse
@@ -484,7 +488,7 @@ Public Class DocumentManager_WidgetView_Sort
         VXtraScrollableControl.Controls.Add(VXtraUserControl)
 
         VXtraUserControl.Location = New Point(0, 0)
-        ' Starts with zero height and grows by 43 pixels per added bar.
+        ' Starts with zero height and grows by 43 pixels per added row.
         VXtraUserControl.Size = New Size(VXtraScrollableControl.Size.Width, 0)
         VXtraUserControl.RightToLeft = RightToLeft.No
         VXtraUserControl.BackColor = Color.Transparent
