@@ -109,6 +109,13 @@ Partial Public Class FileCodeScan_ResultData
                 End If
             Catch ex1 As Exception
             End Try
+        Finally
+            Try
+                If IsNothing(unitOfWork) = False Then
+                    unitOfWork.Dispose()
+                End If
+            Catch ex2 As Exception
+            End Try
         End Try
 
 
@@ -122,9 +129,9 @@ Partial Public Class FileCodeScan_ResultData
     ''' <remarks></remarks>
     Public Shared Function GetColl(ByVal vStartDate As DateTime, ByVal vEndDate As DateTime) As XPCollection
         Try
-            ' "yyyy-MM-dd" keeps only the date, so both bounds compare against midnight of that
-            ' day.
-            Dim sCriteria As String = "CreateDateS>='" & vStartDate.ToString("yyyy-MM-dd") & "' And CreateDateS<='" & vEndDate.ToString("yyyy-MM-dd") & "'"
+            ' "yyyy-MM-dd" keeps only the date; the upper bound is midnight of the day after the
+            ' end date, so the whole end date is included.
+            Dim sCriteria As String = "CreateDateS>='" & vStartDate.ToString("yyyy-MM-dd") & "' And CreateDateS<'" & vEndDate.Date.AddDays(1).ToString("yyyy-MM-dd") & "'"
 
 
             Dim Criteria As CriteriaOperator = CriteriaOperator.Parse(sCriteria) '<- CriteriaOperator.Parse(sCriteria) translates the string into a CriteriaOperator object. 
@@ -138,7 +145,7 @@ Partial Public Class FileCodeScan_ResultData
             ' After logging, the same query is retried once with a fresh session. If that also
             ' fails, the method returns Nothing.
             Try
-                Dim sCriteria As String = "CreateDateS>='" & vStartDate.ToString("yyyy-MM-dd") & "' And CreateDateS<='" & vEndDate.ToString("yyyy-MM-dd") & "'"
+                Dim sCriteria As String = "CreateDateS>='" & vStartDate.ToString("yyyy-MM-dd") & "' And CreateDateS<'" & vEndDate.Date.AddDays(1).ToString("yyyy-MM-dd") & "'"
 
 
                 Dim Criteria As CriteriaOperator = CriteriaOperator.Parse(sCriteria) '<- CriteriaOperator.Parse(sCriteria) translates the string into a CriteriaOperator object. 
