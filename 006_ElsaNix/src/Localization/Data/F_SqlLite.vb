@@ -37,27 +37,30 @@ Public Class F_SqlLite
     End Function
     Public Function ExecuteReader(ByVal SqlCommand As String) As SQLiteDataReader
         Dim dataReader As SQLiteDataReader
+        Dim mySqlConn As SQLiteConnection = Nothing
         Try
-            Dim mySqlConn As New SQLiteConnection(Me.GetConnection)
+            mySqlConn = New SQLiteConnection(Me.GetConnection)
             mySqlConn.Open()
             Dim command As New SQLiteCommand(SqlCommand, mySqlConn)
             dataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
             Return dataReader
         Catch ex As Exception
             Mlog.WriteLog(NameOf(ExecuteReader), ex, TextLog.ShowLogType.Normal)
+            If mySqlConn IsNot Nothing Then mySqlConn.Dispose()
             Return Nothing
         End Try
 
     End Function
     Public Function ExecuteProcedure(ByVal SqlCommand As String, ByVal SqlParam() As SQLiteParameter) As Integer
-        Dim sqlConnection1 As New SQLiteConnection(Default_ConnectionString)
-        sqlConnection1.Open()
-        Dim cmd As New SQLiteCommand(SqlCommand, sqlConnection1)
-        cmd.CommandType = CommandType.StoredProcedure
-        For Each TempParam As SQLiteParameter In SqlParam
-            cmd.Parameters.Add(TempParam)
-        Next
-        Return cmd.ExecuteNonQuery
+        Using sqlConnection1 As New SQLiteConnection(Me.GetConnection)
+            sqlConnection1.Open()
+            Dim cmd As New SQLiteCommand(SqlCommand, sqlConnection1)
+            cmd.CommandType = CommandType.Text
+            For Each TempParam As SQLiteParameter In SqlParam
+                cmd.Parameters.Add(TempParam)
+            Next
+            Return cmd.ExecuteNonQuery
+        End Using
     End Function
     Public Function ExecuteNonQuery(ByVal SqlCommand As String, ByVal SqlParam() As SQLiteParameter) As Integer
         Dim res As Integer = 0
@@ -89,7 +92,7 @@ Public Class F_SqlLite
     End Function
     Public Function IsDataExists(ByVal SqlSelectString As String) As Boolean
         Dim strsql As String = "select count(*) " & SqlSelectString & ""
-        Dim TempTxt As Integer = CInt(Me.ExecuteScalar(strsql, String.Empty))
+        Dim TempTxt As Integer = CInt(Me.ExecuteScalar(strsql, "0"))
         If TempTxt > 0 Then
             Return True
         Else
@@ -135,21 +138,21 @@ Public Class F_SqlLite
     Public Function DeleteColumn(ByVal TableName As String, ByVal ColumnName As String) As Boolean
         '删除字段有些复杂
         '查询表，是否存在。
-        Dim TemTableName As String = Convert.ToString(Me.ExecuteScalarWithParams("SELECT name FROM sqlite_master WHERE 'table' and name=@name", New SQLiteParameter("@name", TableName)))
+        Dim TemTableName As String = Convert.ToString(Me.ExecuteScalarWithParams("SELECT name FROM sqlite_master WHERE type='table' and name=@name", New SQLiteParameter("@name", TableName)))
         If String.IsNullOrEmpty(TemTableName) Then
             Return False
         End If
         '思路 是查询SQL文，再替换文本 再执行。
         If Me.IsDataExists("FROM sqlite_master WHERE type='table' and name='" & TableName & "' and sql like '%" & ColumnName & "%'") Then
-            Dim sql As String = Me.ExecuteScalar("FROM sqlite_master WHERE type='table' and name='" & TableName & "' and sql like '%" & ColumnName & "%'", String.Empty).ToString
-            Dim str As String = "Alter table " & TableName & " ALTER COLUMN " & sql
-            str = str + "Drop Column " & TableName & "." & ColumnName
+            Dim sql As String = Me.ExecuteScalar("SELECT sql FROM sqlite_master WHERE type='table' and name='" & TableName & "' and sql like '%" & ColumnName & "%'", String.Empty).ToString
+            Dim str As String = "ALTER TABLE " & TableName
+            str = str + " DROP COLUMN " & ColumnName
             If Not Me.ExecuteNonQuery_Tr(str) Then
                 Return False
             End If
         Else
-            Dim str As String = "ALTER TABLE " & TableName & "." & ColumnName
-            If Me.ExecuteNonQuery(str) = 0 Then
+            Dim str As String = "ALTER TABLE " & TableName & " DROP COLUMN " & ColumnName
+            If Me.ExecuteNonQuery(str) < 0 Then
                 Return False
             End If
         End If
@@ -180,7 +183,7 @@ Public Class F_SqlLite
         Dim TemType As String = String.Empty
         Select Case Tem_SqlType
             Case SqlDbType.NText
-                TemType = "nvarchar(MAX)"
+                TemType = "ntext"
             Case SqlDbType.NChar
                 TemType = "nvarchar(50)"
             Case SqlDbType.Int
@@ -219,7 +222,7 @@ Public Class F_SqlLite
     End Function
     Public Function IsColumnExists(ByVal TableName As String, ByVal ColumnName As String) As Boolean
         '' 应该用元数据来取得，但是这样才是取得SQL命令
-        Dim strsql As String = "select *,sql From sqlite_master WHERE type='table' and name='" & TableName & "' and sql like '%" & ColumnName & "%'"
+        Dim strsql As String = "From sqlite_master WHERE type='table' and name='" & TableName & "' and sql like '%" & ColumnName & "%'"
         If IsDataExists(strsql) Then
             Return True
         Else
@@ -230,7 +233,7 @@ Public Class F_SqlLite
 
     Public Function Update_Table_Apd(ByVal sqlcmd As String, ByVal nowdatatable As DataTable) As Integer
         '''使用另一个DATATABLE来更新。
-        Using sqlConnection1 As New SQLiteConnection(Me.Default_ConnectionString)
+        Using sqlConnection1 As New SQLiteConnection(Me.GetConnection)
             Dim dapter As SQLiteDataAdapter = New SQLiteDataAdapter
             dapter.SelectCommand = New SQLiteCommand(sqlcmd, sqlConnection1)
             Dim commandbuld = New SQLiteCommandBuilder(dapter)
@@ -251,7 +254,7 @@ Public Class F_SqlLite
         End Try
     End Function
     Public Function Update(ByVal tablename As String, ByVal namevalues As Dictionary(Of String, String), Optional ByVal ifwhere As String = "") As Boolean
-        Using conn As New SQLiteConnection(Me.Default_ConnectionString)
+        Using conn As New SQLiteConnection(Me.GetConnection)
             Try
                 conn.Open()
                 Dim sql As String = String.Empty
@@ -279,7 +282,7 @@ Public Class F_SqlLite
         End Using
     End Function
     Public Function Insert(ByVal tablename As String, ByVal DataColumns() As String, ByVal DataValues() As String) As Boolean
-        Using conn As New SQLiteConnection(Me.Default_ConnectionString)
+        Using conn As New SQLiteConnection(Me.GetConnection)
             Try
                 conn.Open()
                 Dim Sqlcmd As String = String.Empty
