@@ -53,9 +53,9 @@ Public Class F_SqlLitePageSouces
         If VDataShowIsAsc = True Then
             ' Placeholders: {0} key column, {1} table, {2} boundary key, {3} page size, {4}
             ' optional " and " filter.
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} >= {2} {4} limit {3}) order by {0} asc", VkeyId, VTableName, VkeyStartIdIndex, VPageSizeSet, VFindContentW)
+            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} < {2} {4} order by {0} desc limit {3}) order by {0} asc", VkeyId, VTableName, VkeyStartIdIndex, VPageSizeSet, VFindContentW)
         Else
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} <= {2} {4} limit {3}) order by {0} desc", VkeyId, VTableName, VkeyStartIdIndex, VPageSizeSet, VFindContentW)
+            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} > {2} {4} order by {0} asc limit {3}) order by {0} desc", VkeyId, VTableName, VkeyStartIdIndex, VPageSizeSet, VFindContentW)
         End If
 
 
@@ -83,7 +83,7 @@ Public Class F_SqlLitePageSouces
             VTmpFilter = " where " & FindFillContent
         End If
 
-        Return Database.ExecuteScalar("select count(0) from " & VTmpFilter, "0")
+        Return Database.ExecuteScalar("select count(0) from " & VTableName & VTmpFilter, "0")
     End Function
 
     ''' <summary>
@@ -136,9 +136,9 @@ Public Class F_SqlLitePageSouces
         '需要判断 移动后  到第几页
         Dim VGetExecuteSql = String.Empty
         If VDataShowIsAsc = True Then
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} <= {2} {4} limit {3}) order by {0} desc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
+            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} > {2} {4} order by {0} asc limit {3}) order by {0} asc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
         Else
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} >= {2} {4} limit {3}) order by {0} asc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
+            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} < {2} {4} order by {0} desc limit {3}) order by {0} desc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
         End If
 
         DataTable = Database.ExecuteReader_Table(VGetExecuteSql)
@@ -175,11 +175,11 @@ Public Class F_SqlLitePageSouces
         Dim VGetExecuteSql = String.Empty
         '还是只需要最后的ID  便利即可
         If VDataShowIsAsc = True Then
-            ' Example: 250 rows, page size 100 gives 3 pages, so 250 - 2 * 100 = 50, and 50 is
-            ' then used as the key bound.
-            VkeyEndIdIndex = GetDataCount() - (GetPageCount() - 1) * VPageSizeSet
-            ' No LIMIT here, so every matching row on that side of the bound is returned.
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} <= {2} {3} order by {0} desc)  order by {0} asc", VkeyId, VTableName, VkeyEndIdIndex, VFindContentW)
+            ' Example: 250 rows, page size 100 gives 3 pages, so 250 - 2 * 100 = 50, and the
+            ' last 50 rows by key are taken.
+            Dim VLastPageRows As Integer = GetDataCount() - (GetPageCount() - 1) * VPageSizeSet
+            ' LIMIT keeps only the rows of the last page.
+            VGetExecuteSql = String.Format("select * from (select * from {1} where 1 = 1 {3} order by {0} desc limit {2}) order by {0} asc", VkeyId, VTableName, VLastPageRows, VFindContentW)
             DataTable = Database.ExecuteReader_Table(VGetExecuteSql)
             If DataTable.Rows.Count >= VPageSizeSet Then
                 VkeyStartIdIndex = DataTable.Rows(0)(VkeyId)
@@ -190,8 +190,8 @@ Public Class F_SqlLitePageSouces
             ' Jumps to the last page however many rows came back.
             CurrentPageIndex = GetPageCount()
         Else
-            VkeyEndIdIndex = GetDataCount() - (GetPageCount() - 1) * VPageSizeSet
-            VGetExecuteSql = String.Format("select * from {1} where {0} >= {2} {3} order by {0} desc", VkeyId, VTableName, VkeyEndIdIndex, VFindContentW)
+            Dim VLastPageRows As Integer = GetDataCount() - (GetPageCount() - 1) * VPageSizeSet
+            VGetExecuteSql = String.Format("select * from (select * from {1} where 1 = 1 {3} order by {0} asc limit {2}) order by {0} desc", VkeyId, VTableName, VLastPageRows, VFindContentW)
             DataTable = Database.ExecuteReader_Table(VGetExecuteSql)
             If DataTable.Rows.Count >= VPageSizeSet Then
                 VkeyStartIdIndex = DataTable.Rows(0)(VkeyId)
@@ -273,7 +273,7 @@ Public Class F_SqlLitePageSouces
         If VDataShowIsAsc = True Then
             VGetExecuteSql = String.Format("select * from (select * from {1} where {0} >= {2} {4} limit {3}) order by {0} asc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
         Else
-            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} <= {2} {4} limit {3}) order by {0} desc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
+            VGetExecuteSql = String.Format("select * from (select * from {1} where {0} <= {2} {4} order by {0} desc limit {3}) order by {0} desc", VkeyId, VTableName, VkeyEndIdIndex, VPageSizeSet, VFindContentW)
         End If
 
 
