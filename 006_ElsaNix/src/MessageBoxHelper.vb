@@ -31,7 +31,9 @@ Public Class MessageBoxHelper
             MMsgbox1.ShowDialog()
         End If
 
-        Return MMsgbox1.DialogResult
+        Dim VResult As DialogResult = MMsgbox1.DialogResult
+        MMsgbox1.Dispose()
+        Return VResult
     End Function
 
     Public Sub New()
