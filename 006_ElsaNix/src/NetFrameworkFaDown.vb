@@ -65,7 +65,7 @@ Public Class NetFrameworkFaDown
                         Return True
                     End If
                 End If
-                If Directory.Exists(FullInstallDir) Then
+                If Directory.Exists(FullInstallDir) OrElse File.Exists(FullInstallDir) Then
                     Return True
                 Else
                     Return False
@@ -88,12 +88,12 @@ Public Class NetFrameworkFaDown
 
 
         ''' <summary>
-        ''' Tests only that FullInstallDir exists as a directory. Both branches do the same, and
-        ''' neither consults the SDK list or the build-tools marker.
+        ''' Tests only that FullInstallDir exists, as a directory or (for a .NET Framework item, whose
+        ''' FullInstallDir names a file) as a file. Neither branch consults the SDK list or the build-tools marker.
         ''' </summary>
         Public Function IsInstall() As Boolean
             If VNetFramework = NetFramework.NetFramework Then
-                If Directory.Exists(FullInstallDir) Then
+                If Directory.Exists(FullInstallDir) OrElse File.Exists(FullInstallDir) Then
                     Return True
                 Else
                     Return False
@@ -278,28 +278,29 @@ Public Class NetFrameworkFaDown
                 ' 输出命令结果
                 Console.WriteLine("命令执行结果:")
                 Console.WriteLine(output)
-                ' 可选: 解析JSON输出 (需要 Newtonsoft.Json NuGet包)
+                ' 解析文本输出 (每行一个 SDK)
                 Dim jsonString As String = output
-                ' The text is expected to be a JSON array of objects with "Version" and
-                ' "Value.FullPath". A parse or shape error is logged, and the versions already
-                ' collected are still returned.
+                ' The text is expected to hold one SDK per line, written as "version [path]".
+                ' Lines of another shape are skipped. An unexpected error is logged, and the
+                ' versions already collected are still returned.
                 Try
-                    ' 将输出解析为 JArray
-                    Dim sdks As JArray = JArray.Parse(jsonString)
+                    ' 将输出按行拆分
+                    Dim sdks() As String = jsonString.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
 
                     ' 遍历并打印每个 SDK 信息
-                    Console.WriteLine($"已安装的 .NET SDK 版本 (共 {sdks.Count} 个):")
+                    Console.WriteLine($"已安装的 .NET SDK 版本 (共 {sdks.Length} 个):")
                     Console.WriteLine(New String("-"c, 40))
 
-                    For Each sdk As JObject In sdks
-                        ' The version is added before FullPath is read, so an entry without
-                        ' "Value" still contributes its version before the exception ends the
-                        ' loop.
-                        OutputVer.Add(sdk("Version").ToString)
+                    For Each sdk As String In sdks
+                        Dim SdkM As Match = Regex.Match(sdk, "^\s*(\S+)\s+\[(.*)\]\s*$")
+                        If SdkM.Success = False Then
+                            Continue For
+                        End If
+                        OutputVer.Add(SdkM.Groups(1).Value)
 
-                        Dim versionPath = sdk("Version").ToString()
-                        Dim versionNumber As String = sdk("Version").ToString()
-                        Dim fullPath As String = sdk("Value")("FullPath").ToString() ' 获取程序集 DLL 路径
+                        Dim versionPath = SdkM.Groups(1).Value
+                        Dim versionNumber As String = SdkM.Groups(1).Value
+                        Dim fullPath As String = SdkM.Groups(2).Value ' 获取 SDK 路径
 
                         Console.WriteLine("SDK 版本: " & versionPath)
                         Console.WriteLine("  路径: " & fullPath)
@@ -341,18 +342,18 @@ Public Class NetFrameworkFaDown
                 Dim TargetFramework As String
                 Dim TargetPlatformTarget As String
                 Dim TargetFrameworkProfile As String = String.Empty
-                Xn = Xd.SelectSingleNode("//TargetFrameworkVersion")
+                Xn = Xd.SelectSingleNode("//*[local-name()='TargetFrameworkVersion']")
                 ' A missing TargetFrameworkVersion or PlatformTarget node leaves Xn as Nothing,
                 ' and InnerText throws out of this method. Only TargetFrameworkProfile is
                 ' optional.
-                TargetFramework = Xn.InnerText
-                Xn = Xd.SelectSingleNode("//PlatformTarget")
+                TargetFramework = Xn.InnerText.Trim().TrimStart("v"c, "V"c)
+                Xn = Xd.SelectSingleNode("//*[local-name()='PlatformTarget']")
                 TargetPlatformTarget = Xn.InnerText
-                Xn = Xd.SelectSingleNode("//TargetFrameworkProfile")
+                Xn = Xd.SelectSingleNode("//*[local-name()='TargetFrameworkProfile']")
                 If IsNothing(Xn) = False Then
                     TargetFrameworkProfile = Xn.InnerText
                 End If
-                ' The InnerText is passed as it stands, and GetFrameworkDownloadFile matches exact
+                ' The version is passed without its leading 'v', and GetFrameworkDownloadFile matches exact
                 ' strings. A value outside its table yields no framework entries, leaving only the
                 ' MSBuild entry.
                 Return GetFrameworkDownloadFile(TargetFramework, TargetPlatformTarget, TargetFrameworkProfile).Concat(GetVisualStudioMsbuild()).ToArray()
@@ -384,8 +385,10 @@ Public Class NetFrameworkFaDown
     ''' <summary>
     ''' Reports NetCore, NetFramework or Fail, and never Mono. The first matching rule wins: a
     ''' TargetFramework attribute on the root, a TargetFramework attribute on a PropertyGroup, a
-    ''' TargetFramework element directly under the root, then ApplicationIcon or ApplicationManifest
-    ''' in any PropertyGroup. Anything else counts as NetFramework.
+    ''' TargetFramework element anywhere under the root naming .NET Core or .NET 5+ (net8.0,
+    ''' netcoreapp3.1; not net48 or netstandard2.0), then, when the root has an Sdk attribute,
+    ''' ApplicationIcon or ApplicationManifest in any PropertyGroup. Anything else counts as
+    ''' NetFramework.
     ''' </summary>
     Public Shared Function GetKindForProject(ProjectFilePath As String) As NetFramework
         '如果目标框架是.NET [Framework]，则可以轻松地将属性分类如下：
@@ -435,21 +438,22 @@ Public Class NetFrameworkFaDown
         ' none.
         Dim LfTargetFramework = xdoc.Root.Attribute("TargetFramework") ' 在 Root 中的属性
         Dim LfGroupTargetFramework = xdoc.Root.Elements("PropertyGroup").Attributes("TargetFramework") ' 在 <PropertyGroup> 中的属性
-        ' Elements looks only at direct children of the root, so a TargetFramework nested inside a
-        ' PropertyGroup is not found by this check.
-        Dim LfTargetFrameworkElement = xdoc.Root.Elements("TargetFramework")
+        ' Descendants looks at every level under the root, so a TargetFramework nested inside a
+        ' PropertyGroup is found by this check; only a .NET Core or .NET 5+ value counts below.
+        Dim LfTargetFrameworkElement = xdoc.Root.Descendants("TargetFramework")
         If LfTargetFramework IsNot Nothing Then
             Return NetFramework.NetCore
         Else
             If LfGroupTargetFramework.Any Then
                 Return NetFramework.NetCore
             Else
-                If LfTargetFrameworkElement.Any Then
+                If LfTargetFrameworkElement.Any(Function(i) Regex.IsMatch(i.Value, "^net(coreapp)?\d+\.")) Then
                     Return NetFramework.NetCore
                 End If
                 Dim Alxelm As IEnumerable(Of XElement) = xdoc.Descendants("PropertyGroup")
-                ' Either property anywhere under any PropertyGroup classes the project as NetCore.
-                If Alxelm.Elements("ApplicationIcon").Any OrElse Alxelm.Elements("ApplicationManifest").Any Then
+                ' On a root with an Sdk attribute, either property anywhere under any PropertyGroup
+                ' classes the project as NetCore.
+                If XR.Attribute("Sdk") IsNot Nothing AndAlso (Alxelm.Elements("ApplicationIcon").Any OrElse Alxelm.Elements("ApplicationManifest").Any) Then
                     Return NetFramework.NetCore
                 End If
                 Return NetFramework.NetFramework
@@ -499,7 +503,7 @@ Public Class NetFrameworkFaDown
                 Toutput.Add(New DownloadInfo("5.0", "", SdkInstallDir, "5.0", VerifyInstall))
             Case "3.1"
                 VerifyInstall = SdkInstallDir & "\shared\Microsoft.NETCore.App\3.1"
-                Toutput.Add(New DownloadInfo("5.0", "", SdkInstallDir, "3.1", VerifyInstall))
+                Toutput.Add(New DownloadInfo("3.1", "", SdkInstallDir, "3.1", VerifyInstall))
             Case "6.0.31"
 
                 VerifyInstall = SdkInstallDir & "\shared\Microsoft.NETCore.App\6.0.31"
@@ -542,7 +546,11 @@ Public Class NetFrameworkFaDown
         ' Overwrites VNetFramework on every entry, so IsInstall takes the SDK-list branch for
         ' them.
         Toutput.ForEach(Sub(i) i.VNetFramework = NetFramework.NetCore)
-        Toutput.ForEach(Sub(i) i.DownLoadSaveFilePath = Application.StartupPath & "\Download\" & Path.GetFileName(New Uri(i.Url).LocalPath))
+        Toutput.ForEach(Sub(i)
+                            If i.Url <> String.Empty Then
+                                i.DownLoadSaveFilePath = Application.StartupPath & "\Download\" & Path.GetFileName(New Uri(i.Url).LocalPath)
+                            End If
+                        End Sub)
 
         Return Toutput.ToArray()
     End Function
@@ -629,7 +637,7 @@ Public Class NetFrameworkFaDown
         'https://www.microsoft.com/zh-cn/download/details.aspx?id=17851
         Dim VSSetupName As String = "vs2015__83.exe"
         Select Case TargetFrameworkVersion
-            Case "4"
+            Case "4", "4.0"
                 Select Case PlatformTarget
                     Case "x86", ""
                         SdkInstallDir = Environment.GetFolderPath(Environment.SpecialFolder.Windows) & "\Microsoft.NET\Framework\v4.0.30319"
