@@ -100,8 +100,9 @@ Partial Public Class ProjectBuildDllSyn
         Dim sess As DevExpress.Xpo.Session = Nothing
         Try
             Dim SoucesFile As String = vSouceFile.Replace(MConfig.GetLangDirPath, String.Empty)
+            SoucesFile = SoucesFile.Replace(System.IO.Path.GetDirectoryName(MConfig.GetProjectConfigFilePath), String.Empty)
             sess = GetSession()
-            Dim Count = sess.ExecuteNonQuery("Update Cach set SoucesFileMd5 =@NewMd5,SoucesMd5 =@SoucesFile,TragetFileMd5=@SoucesMd5 ",
+            Dim Count = sess.ExecuteNonQuery("Update Cach set SoucesFileMd5 =@NewMd5,TragetFileMd5 ='' where SoucesFile =@SoucesFile and TragetFileMd5 =@SoucesMd5",
                                              New String() {"@NewMd5", "@SoucesFile", "@SoucesMd5"},
                                              New Object() {newMd5, SoucesFile, SoucesMd5})
             sess.Disconnect()
