@@ -93,7 +93,6 @@ Public Class ProjectSdkAutoDownLoad
         Try
 
 
-            Dim fileName As String = Path.GetFileName(New Uri(vitem.Url).LocalPath)
 
             Invoke(Sub() '进行函数包装
                    End Sub)
@@ -260,6 +259,7 @@ Public Class ProjectSdkAutoDownLoad
             Thread.Sleep(1000)
             VInstallTimer = Now
             Do
+                txtLength = VCurrentInstall.ProgressShowTxt.Length
                 If txtLength > 20 Then
                     If DateDiff(DateInterval.Second, VInstallTimer, Now) < 20 Then
                         VCurrentInstall.ProgressShowTxt = StringDecoder.InstallingText().Mu()
@@ -432,7 +432,7 @@ Public Class ProjectSdkAutoDownLoad
             Else
                 SevenZipBase.SetLibraryPath(Application.StartupPath + StringDecoder.SevenZipLib32())
             End If
-            Dim extractor As New SevenZipExtractor(archivePath)
+            Using extractor As New SevenZipExtractor(archivePath)
             AddHandler extractor.Extracting, Sub(s As Object, e As ProgressEventArgs)
                                                  If VCurrentInstall.Progress.EditValue = e.PercentDone Then Return
                                                  BeginInvoke(Sub()
@@ -453,6 +453,7 @@ Public Class ProjectSdkAutoDownLoad
                                                          Thread.Sleep(2000)
                                                      End Sub
             extractor.ExtractArchive(targetPath)
+            End Using
         Catch ex As Exception
             Module1.Mlog.WriteLog(StringDecoder.Extract7zLogTitle(), ex, TextLog.ShowLogType.Normal)
         End Try
@@ -484,8 +485,10 @@ Public Class ProjectSdkAutoDownLoad
     End Sub
 
     Public Sub StartInstallProcessor()
-        If installProcessingRunning Then Return
-        installProcessingRunning = True
+        SyncLock installQueue
+            If installProcessingRunning Then Return
+            installProcessingRunning = True
+        End SyncLock
         Dim item As DownloadItem = Nothing
         Try
             If installQueue.TryDequeue(item) Then
@@ -496,6 +499,7 @@ Public Class ProjectSdkAutoDownLoad
                 Install_(item)
             Else
                 installProcessingRunning = False
+                If Not installQueue.IsEmpty Then StartInstallProcessor()
             End If
         Catch ex As Exception
         End Try
