@@ -30,6 +30,7 @@ Public Class FileAssociation
             key.SetValue(String.Empty, VHandName)
             ' Dots are stripped, so ".mff03" gives "application/mff03".
             key.SetValue("Content Type", "application/" + extension.Replace(".", String.Empty))
+            key.Close()
         Next extension
 
         key = My.Computer.Registry.ClassesRoot
@@ -41,9 +42,12 @@ Public Class FileAssociation
         If subs.Contains("DefaultIcon") Then RefreshIco = True
         Dim Regkey As Microsoft.Win32.RegistryKey = key.CreateSubKey("DefaultIcon")
         Regkey.SetValue(String.Empty, """" + VicoPath + """")
+        Regkey.Close()
         Regkey = key.CreateSubKey("shell\open\command")
         ' Quoting both parts keeps paths with spaces intact, e.g. "C:\My App\a.exe" "%1".
         Regkey.SetValue(String.Empty, """" + VExePath + """ ""%1""")
+        Regkey.Close()
+        key.Close()
         If RefreshIco = False Then
             QT.Image_.RefreshDeskTopIconCach.RefreshDesktopIcons()
         End If
