@@ -104,7 +104,7 @@ Public Class IPConvertion
 
 		For i As Integer = 0 To 15 Step 2
 			' Each pair of bytes becomes one of eight colon-separated groups.
-			ipv6String.AppendFormat("{0:x}{1:x}:", byteAddress(i), byteAddress(i + 1))
+			ipv6String.AppendFormat("{0:x2}{1:x2}:", byteAddress(i), byteAddress(i + 1))
 		Next
 
 		ipv6String.Length -= 1 ''trim last colon from string
@@ -125,8 +125,8 @@ Public Class IPConvertion
 		If System.Net.IPAddress.TryParse(Ip4, addr) = False Then
 			Return False
 		End If
-		Dim ipv4Pattern As String = "((\d{1,3})\.){3}(\d{1,3})"
-		' Both the input and its parsed form must contain four dotted parts. TryParse accepts
+		Dim ipv4Pattern As String = "^((\d{1,3})\.){3}(\d{1,3})$"
+		' Both the input and its parsed form must consist of four dotted parts. TryParse accepts
 		' shorthand such as "10.1", which this check rejects.
 		If Not System.Text.RegularExpressions.Regex.IsMatch(Ip4, ipv4Pattern) Then
 			Return False
