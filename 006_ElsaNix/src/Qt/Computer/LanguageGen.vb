@@ -419,11 +419,14 @@ Public Class LanguageGen
                 ' after the command must end the shell, or this call never returns. The text also
                 ' holds the shell's echo of the input.
                 result = .StandardOutput.ReadToEnd()
+                .WaitForExit()
 
             Catch ex As Win32Exception
                 ' A failed start comes back as text in the result, not as an exception, so callers
                 ' only see it in the logged output.
                 result = ex.ToString()
+            Finally
+                .Dispose()
             End Try
         End With
         Return result
@@ -454,7 +457,7 @@ Public Class LanguageGen
             End If
 
 
-            Console.WriteLine(nd.Key.ToString() & StringDecoder._536 & nd.Value.ToString())
+            Console.WriteLine(nd.Key.ToString() & StringDecoder._536 & Convert.ToString(nd.Value))
         Next
 
         Return reader
@@ -471,7 +474,7 @@ Public Class LanguageGen
             If Not HadNm.Add(item.Key) Then
                 Continue For
             End If
-            Content &= StringDecoder._537 & item.Key & StringDecoder._538 & item.Value & StringDecoder._539
+            Content &= StringDecoder._537 & item.Key & StringDecoder._538 & System.Security.SecurityElement.Escape(item.Value) & StringDecoder._539
         Next
 
         Dim ret = StringDecoder.DecodeText69 & Content & StringDecoder._541
@@ -618,9 +621,9 @@ Public Class LanguageGen
 
             Try
                 ' Any failure drops just that region: an unknown name, a name already added, or a
-                ' GeoId that CultureInfo does not accept as a culture identifier.
+                ' region with no matching specific culture.
                 regionInfos.Add(regionName, New RegionInfo(regionName))
-                Dim cultureInfo = New CultureInfo(New RegionInfo(regionName).GeoId)
+                Dim cultureInfo = GetRegionCulture(regionName)
                 _ret.Add(New LangInfo(cultureInfo.TwoLetterISOLanguageName, cultureInfo.DisplayName))
             Catch ex As Exception
                 ' IGNORE
@@ -628,6 +631,17 @@ Public Class LanguageGen
         Next
 
         Return _ret
+    End Function
+
+    Private Shared Function GetRegionCulture(regionName As String) As CultureInfo
+        Dim regionCode = New RegionInfo(regionName).TwoLetterISORegionName
+        For Each ci As CultureInfo In CultureInfo.GetCultures(CultureTypes.SpecificCultures)
+            Try
+                If New RegionInfo(ci.Name).TwoLetterISORegionName = regionCode Then Return ci
+            Catch ex As ArgumentException
+            End Try
+        Next
+        Return Nothing
     End Function
 
     Public Shared Function GetLanguageName_ISO3166() As String()
@@ -649,7 +663,7 @@ Public Class LanguageGen
             Try
                 ' Same rule as above: any failure skips only that region.
                 regionInfos.Add(regionName, New RegionInfo(regionName))
-                Dim cultureInfo = New CultureInfo(New RegionInfo(regionName).GeoId)
+                Dim cultureInfo = GetRegionCulture(regionName)
                 Console.WriteLine(cultureInfo.Name & StringDecoder.DecodedText156 & cultureInfo.DisplayName)
                 _ret.Add(cultureInfo.Name)
             Catch ex As Exception
