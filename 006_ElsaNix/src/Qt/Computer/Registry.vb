@@ -28,8 +28,11 @@ Public Class Registry
         If IsNothing(OBk64) Then Return Nothing
         '找到子功能路径
         Dim Rkey As RegistryKey = OBk64.OpenSubKey(RegisterPath)
+        OBk64.Close()
         If IsNothing(Rkey) Then Return Nothing
-        Return Rkey.GetValue(ValueName)
+        Dim Result As Object = Rkey.GetValue(ValueName)
+        Rkey.Close()
+        Return Result
     End Function
 
     Public Shared Function GetALLBitRegistryValue(ByVal RegisterPath As String,
@@ -129,9 +132,11 @@ Public Class Registry
         If IsNothing(OBK32) Then Return Nothing
         '找到子功能路径
         Dim Rkey As RegistryKey = OBK32.OpenSubKey(RegisterPath)
+        OBK32.Close()
         If IsNothing(Rkey) Then Return Nothing
         Dim arc As Object = Rkey.GetValue(ValueName)
-        Return Rkey.GetValue(ValueName)
+        Rkey.Close()
+        Return arc
     End Function
 
     ''' <summary>
@@ -280,9 +285,9 @@ Public Class Registry
         End Select
         If IsNothing(Vhive) Then Return Nothing
         ProjectName = ProjectName.Substring(InProject.Length, ProjectName.Length - InProject.Length)
-        ' One leading separator is dropped. The input needs text after the hive prefix, since
-        ' Substring(0, 1) on an empty string throws.
-        If ProjectName.Substring(0, 1) = StringDecoder._269() Then ProjectName = ProjectName.Substring(1, ProjectName.Length - 1)
+        ' One leading separator is dropped. A path that is only the hive prefix leaves an empty
+        ' string, which opens the hive itself.
+        If ProjectName.StartsWith(StringDecoder._269()) Then ProjectName = ProjectName.Substring(1, ProjectName.Length - 1)
         Dim Projectkey As RegistryKey = Vhive.OpenSubKey(ProjectName)
         Return Projectkey
     End Function
@@ -294,13 +299,14 @@ Public Class Registry
     Public Shared Function IsExists(ByVal RegisterFallPath As String,
                                    Optional ByVal IsX86_X64synVerfiction As Boolean = True) As Boolean
         '判断注册表保存其位数  如果是true的情况下，32位,64位路径都判读 
-        Dim RObjejt As Object = GetALLBitRegistryKey(RegisterFallPath)
+        Dim RObjejt As Object = Nothing
         If IsX86_X64synVerfiction = True Then
             RObjejt = GetALLBitRegistryKey(RegisterFallPath)
         Else
             RObjejt = GetBitRegistryKey(RegisterFallPath)
         End If
         If Not IsNothing(RObjejt) Then
+            CType(RObjejt, RegistryKey).Close()
             Return True
         Else
             Return False
@@ -357,15 +363,16 @@ Public Class Registry
         '找到子功能路径
         Dim Rkey As RegistryKey = OBk64.OpenSubKey(RegisterPath)
         If IsNothing(Rkey) Then Return False
+        Rkey.Close()
         ' The parent is everything before the last separator and the deleted name everything after
-        ' it: remaining segments A, B, C give parent A and B joined, and name C. At least one
-        ' separator must remain after the hive is removed, or LastIndexOf returns -1 and Substring
-        ' throws.
-        Rkey = OBk64.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf(StringDecoder._269())), True)
+        ' it: remaining segments A, B, C give parent A and B joined, and name C. A single segment
+        ' has the hive itself as its parent.
+        Rkey = If(RegisterPath.Contains(StringDecoder._269()), OBk64.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf(StringDecoder._269())), True), OBk64)
         Dim ValueName As String = RegisterPath.Substring(RegisterPath.LastIndexOf(StringDecoder._269()) + 1, RegisterPath.Length - RegisterPath.LastIndexOf(StringDecoder._269()) - 1)
         ' False suppresses the missing-subkey exception. A subkey that has subkeys of its own
         ' still throws, since DeleteSubKey removes only keys without children.
         Rkey.DeleteSubKey(ValueName, False)
+        Rkey.Close()
         Return True
     End Function
 
@@ -395,8 +402,10 @@ Public Class Registry
         If IsNothing(OBk64) Then Return False
         '如果路径不存在创建路径  一定要其中createSubKey  openSubkey 打开的时trun错改错
         Dim Rkey As RegistryKey = OBk64.CreateSubKey(RegisterPath)
+        OBk64.Close()
         If IsNothing(Rkey) Then Return False
         Rkey.SetValue(ValueName, Value, KeyValueType)
+        Rkey.Close()
         Return True
     End Function
 
@@ -487,10 +496,12 @@ Public Class Registry
         '找到子功能路径
         Dim Rkey As RegistryKey = OBK32.OpenSubKey(RegisterPath)
         If IsNothing(Rkey) Then Return False
+        Rkey.Close()
         ' Same parent and name split as in Delete64BitRegistryKey, in the 32-bit view.
-        Rkey = OBK32.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf(StringDecoder._269())), True)
+        Rkey = If(RegisterPath.Contains(StringDecoder._269()), OBK32.OpenSubKey(RegisterPath.Substring(0, RegisterPath.LastIndexOf(StringDecoder._269())), True), OBK32)
         Dim ValueName As String = RegisterPath.Substring(RegisterPath.LastIndexOf(StringDecoder._269()) + 1, RegisterPath.Length - RegisterPath.LastIndexOf(StringDecoder._269()) - 1)
         Rkey.DeleteSubKey(ValueName, False)
+        Rkey.Close()
         Return True
     End Function
 
@@ -499,7 +510,7 @@ Public Class Registry
         ProjectName = ProjectName.Trim
         '"HKEY_CURRENT_USER\Event Viewer"
         Dim Projects As String() = ProjectName.Split(New String() {StringDecoder._269()}, StringSplitOptions.RemoveEmptyEntries)
-        If Projects.Count <= 0 Then Return False
+        If Projects.Count <= 0 Then Return String.Empty
         Dim Vhive As RegistryKey = Nothing
         Select Case Projects(0)
             Case StringDecoder._650()
@@ -513,18 +524,21 @@ Public Class Registry
             Case StringDecoder._654()
                 Vhive = Microsoft.Win32.Registry.CurrentConfig
         End Select
-        If IsNothing(Vhive) Then Return False
+        If IsNothing(Vhive) Then Return String.Empty
         Dim AppName As String
         ' Walks one segment at a time with read-only opens. A missing segment returns an empty
         ' string, as does a missing value. With only the hive segment, the value is read from the
         ' hive root.
         For irk As Integer = 1 To Projects.Count - 1
-            Vhive = Vhive.OpenSubKey(Projects(irk))
+            Dim SubKey As RegistryKey = Vhive.OpenSubKey(Projects(irk))
+            If irk > 1 Then Vhive.Close()
+            Vhive = SubKey
             If IsNothing(Vhive) Then Return String.Empty
 
         Next
         AppName = String.Empty
         If Not IsNothing(Vhive.GetValue(ItemName)) Then AppName = Vhive.GetValue(ItemName).ToString()
+        If Projects.Count > 1 Then Vhive.Close()
         Return AppName
     End Function
 
@@ -540,8 +554,10 @@ Public Class Registry
         If IsNothing(OBK32) Then Return False
         '如果路径不存在创建路径  一定要其中createSubKey  openSubkey 打开的时trun错改错
         Dim Rkey As RegistryKey = OBK32.CreateSubKey(RegisterPath)
+        OBK32.Close()
         If IsNothing(Rkey) Then Return False
         Rkey.SetValue(ValueName, Value, KeyValueType)
+        Rkey.Close()
         Return True
     End Function
 
