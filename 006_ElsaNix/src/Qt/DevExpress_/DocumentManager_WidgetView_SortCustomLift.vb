@@ -23,13 +23,12 @@ Public Class DocumentManager_WidgetView_SortCustomLift
             VShowBar.Dock = DockStyle.Fill
             ' Entries are stored under the 32-character MD5 of the key, not the key itself.
             VSort.Add(ElsaNix.Qt.Security.Md5Hasher.GetMd5(VKey, 32), VShowBar)
-            ' Past 20 rows no row is added. The first finished tile (current equals count) is
-            ' dropped and the new tile takes the last row. If no tile is finished, the new tile
-            ' still goes to the last row.
+            ' Past 20 rows the first finished tile (current equals count) is dropped to make room.
+            ' A row is added only when no free row is left for the new tile.
             If VWidgetView.Rows.Count > 20 Then
                 For Each VDocument As Document In VWidgetView.Documents
                     If CType(VDocument.Control, ShowInfo).VCurrent = CType(VDocument.Control, ShowInfo).VCount Then
-                        VSort.Remove(CType(CType(VDocument.Control, ShowInfo).Tag, String))
+                        VSort.Remove(ElsaNix.Qt.Security.Md5Hasher.GetMd5(CType(CType(VDocument.Control, ShowInfo).Tag, String), 32))
                         VWidgetView.Documents.Remove(VDocument)
                         ' Leaving the loop right after Remove stops the For Each from advancing
                         ' over the changed collection.
@@ -37,12 +36,14 @@ Public Class DocumentManager_WidgetView_SortCustomLift
                     End If
                     Application.DoEvents()
                 Next
-            Else
+            End If
+Tks:
+            Dim VRowAdded As Boolean = VWidgetView.Documents.Count >= VWidgetView.Rows.Count
+            If VRowAdded Then
                 VWidgetView.Rows.Add(New RowDefinition)
                 VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitType = LengthUnitType.AutoSize
                 VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitValue = 120
             End If
-Tks:
             Dim VDocument1 As Document = CType(VWidgetView.AddDocument(VShowBar, Nothing), Document)
             VDocument1.Caption = VKey
             VDocument1.Width = VXtraUserControl.Size.Width
@@ -50,9 +51,9 @@ Tks:
             VDocument1.ControlName = VKey
             VDocument1.RowIndex = VWidgetView.Rows.Count - 1
             VDocument1.AllowCaptionColorBlending = False
-            ' The host grows by 123 per added tile (120 tile plus 3 gap). Four adds from zero
+            ' The host grows by 123 per added row (120 tile plus 3 gap). Four rows from zero
             ' height give 492.
-            VXtraUserControl.Size = New Size(VXtraUserControl.Size.Width, VXtraUserControl.Size.Height + 120 + 3)
+            If VRowAdded Then VXtraUserControl.Size = New Size(VXtraUserControl.Size.Width, VXtraUserControl.Size.Height + 120 + 3)
             Process_Add = VShowBar
             Exit Function
         Catch ex As Exception
@@ -118,17 +119,21 @@ Tks:
 
     End Sub
     Private Sub Sort()
+        VWidgetView.BeginUpdateAnimation()
         Try
             Dim VValue As Integer = VWidgetView.Documents.Count * -1, VCode As Integer = 0
-            ' Keyed by add time. Two tiles with the same time make Add throw, and the whole
-            ' reorder is skipped for that tick.
+            ' Keyed by add time. Tiles with the same time get keys one tick apart, in collection
+            ' order, so each has its own key.
             Dim VSortList As New SortedDictionary(Of DateTime, Document)
             For Each VDocument As Document In VWidgetView.Documents
                 VCode = CType(VDocument.Control, ShowInfo).VCurrent
-                VSortList.Add(CType(VDocument.Control, ShowInfo).VAddDate, VDocument)
+                Dim VKeyTime As DateTime = CType(VDocument.Control, ShowInfo).VAddDate
+                While VSortList.ContainsKey(VKeyTime)
+                    VKeyTime = VKeyTime.AddTicks(1)
+                End While
+                VSortList.Add(VKeyTime, VDocument)
                 Application.DoEvents()
             Next
-            VWidgetView.BeginUpdateAnimation()
             Dim VRow As Integer = 0
             ' Reversed so the latest add time gets row 0, putting the newest tile on top.
             For Each VItem As KeyValuePair(Of DateTime, Document) In VSortList.Reverse
