@@ -34,16 +34,11 @@ Namespace QT.DevExpress_
                 VPanel.Controls.Add(VProcess)
                 Me.VSort.Add(VKey, VPanel)
 
-                ' Rows are added one 40-pixel row at a time until there are 21. After that, a
-                ' finished entry has to make room.
-                If VWidgetView.Rows.Count <= 20 Then
-                    VWidgetView.Rows.Add(New RowDefinition)
-                    VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitType = LengthUnitType.Pixel
-                    VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitValue = 40
-                Else
+                ' Rows are added one 40-pixel row at a time. Past 20 rows, a finished entry has to
+                ' make room; a row is added only when no free row is left.
+                If VWidgetView.Rows.Count > 20 Then
                     ' Only the first document whose bar has reached Maximum is removed. The loop
-                    ' exits at once because the collection was just changed. If no entry has
-                    ' finished, nothing is removed and the new entry is still added.
+                    ' exits at once because the collection was just changed.
                     For Each VDocument As Widget.Document In VWidgetView.Documents
                         Dim VView As ProgressBarControl = VDocument.Control.Controls(0)
                         If VView.Position = VView.Properties.Maximum Then
@@ -54,6 +49,12 @@ Namespace QT.DevExpress_
                         Application.DoEvents()
                     Next
                 End If
+                Dim VRowAdded As Boolean = VWidgetView.Documents.Count >= VWidgetView.Rows.Count
+                If VRowAdded Then
+                    VWidgetView.Rows.Add(New RowDefinition)
+                    VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitType = LengthUnitType.Pixel
+                    VWidgetView.Rows(VWidgetView.Rows.Count - 1).Length.UnitValue = 40
+                End If
                 Dim VDo As Widget.Document = VWidgetView.AddDocument(VPanel)
                 VDo.Caption = VKey
                 ' Sort orders the documents by this timestamp, so every document needs one.
@@ -63,8 +64,8 @@ Namespace QT.DevExpress_
                 VDo.ControlName = VKey
                 ' Placed on the last row for now. The next timer tick reassigns rows by time.
                 VDo.RowIndex = VWidgetView.Rows.Count - 1
-                ' The host grows 43 pixels per added entry: 40 for the row plus 3 for spacing.
-                VXtraUserControl.Size = New Size(VXtraUserControl.Size.Width, VXtraUserControl.Size.Height + VDo.Height + 3)
+                ' The host grows 43 pixels per added row: 40 for the row plus 3 for spacing.
+                If VRowAdded Then VXtraUserControl.Size = New Size(VXtraUserControl.Size.Width, VXtraUserControl.Size.Height + VDo.Height + 3)
                 Return VProcess
             Catch ex As Exception
                 Mlog.WriteLog(My.Resources.Lang.Lang_Error, ex, ElsaNix.QT.Config.TextLog.ShowLogType.AllLog)
@@ -81,15 +82,19 @@ Namespace QT.DevExpress_
             e.Control = Me.VSort(e.Document.ControlName)
         End Sub
         Private Sub Sort()
+            VWidgetView.BeginUpdateAnimation()
             Try
                 Dim VI As Integer = Me.VWidgetView.Documents.Count * -1
-                ' Two documents stamped with the same time make Add throw. That pass is then
-                ' dropped silently and tried again on the next tick.
+                ' Documents stamped with the same time get keys one tick apart, in collection
+                ' order, so each has its own key.
                 Dim VSs As New SortedDictionary(Of Date, Widget.Document)
                 For Each VD As Widget.Document In VWidgetView.Documents
-                    VSs.Add(VD.Tag, VD)
+                    Dim VKeyTime As Date = VD.Tag
+                    While VSs.ContainsKey(VKeyTime)
+                        VKeyTime = VKeyTime.AddTicks(1)
+                    End While
+                    VSs.Add(VKeyTime, VD)
                 Next
-                VWidgetView.BeginUpdateAnimation()
                 Dim VIx As Integer = 0
                 ' Reversed so the newest document gets row 0.
                 For Each VK In VSs.Reverse
