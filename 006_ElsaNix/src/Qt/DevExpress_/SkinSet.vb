@@ -86,9 +86,14 @@ Namespace QT.DevExpress_
                 ' RegRed reads from RegisterPath, so the path must be set before the next call.
                 RegisterPath = "Software\" + AppRegisterName + "\SkinSet"
                 Dim TempSkinIndex1 = RegRed()
-                ' Here the stored number indexes the full SkinManager list, while SetSkin() and
-                ' the combo index VSkinArray.
-                Dim BaseSkinName As String = SkinManager.Default.Skins(TempSkinIndex1).SkinName
+                ' Here the stored number indexes VSkinArray, as in SetSkin() and the combo. A number
+                ' outside it, such as the default, indexes the full SkinManager list.
+                Dim BaseSkinName As String
+                If TempSkinIndex1 >= 0 AndAlso TempSkinIndex1 < VSkinArray.Length Then
+                    BaseSkinName = VSkinArray(TempSkinIndex1)
+                Else
+                    BaseSkinName = SkinManager.Default.Skins(TempSkinIndex1).SkinName
+                End If
                 UserLookAndFeel.Default.SetSkinStyle(BaseSkinName)
             Catch ex As Exception
 
@@ -184,10 +189,10 @@ Namespace QT.DevExpress_
             End Try
         End Sub
         Public Sub SetCombox(ByRef Combox As ComboBoxEdit)
-            ' If the same combo is bound again, its old handler is removed first so the handler
+            ' If a combo is already bound, its old handler is removed first so the handler
             ' runs once per change.
-            If IsNothing(VCombox) = False AndAlso VCombox.Equals(Combox) Then
-                RemoveHandler Combox.SelectedIndexChanged, AddressOf ComboBoxEdit1_SelectedIndexChanged
+            If IsNothing(VCombox) = False Then
+                RemoveHandler VCombox.SelectedIndexChanged, AddressOf ComboBoxEdit1_SelectedIndexChanged
             End If
             AddHandler Combox.SelectedIndexChanged, AddressOf ComboBoxEdit1_SelectedIndexChanged
             VCombox = Combox
