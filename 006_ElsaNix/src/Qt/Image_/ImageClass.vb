@@ -90,21 +90,28 @@ Public Class ImageClass
         ' is 100 wide, so the visible part is a full circle.
         Dim path As GraphicsPath = CreateRoundRectanglePath(rect, roundedImage.Width \ 2, "Left_TOP")
         Dim whiteBrush As Brush = New SolidBrush(Color.White)
-        g.DrawPath(New Pen(whiteBrush), path)
+        Dim whitePen As New Pen(whiteBrush)
+        g.DrawPath(whitePen, path)
         g.FillPath(whiteBrush, path)
+        path.Dispose()
 
         path = CreateRoundRectanglePath(rect, roundedImage.Width \ 2, "Right_TOP")
-        g.DrawPath(New Pen(whiteBrush), path)
+        g.DrawPath(whitePen, path)
         g.FillPath(whiteBrush, path)
+        path.Dispose()
 
         path = CreateRoundRectanglePath(rect, roundedImage.Width \ 2, "Left_BOTTOM")
-        g.DrawPath(New Pen(whiteBrush), path)
+        g.DrawPath(whitePen, path)
         g.FillPath(whiteBrush, path)
+        path.Dispose()
 
         path = CreateRoundRectanglePath(rect, roundedImage.Width \ 2, "Right_BOTTOM")
-        g.DrawPath(New Pen(whiteBrush), path)
+        g.DrawPath(whitePen, path)
         g.FillPath(whiteBrush, path)
+        path.Dispose()
 
+        whitePen.Dispose()
+        whiteBrush.Dispose()
         g.Dispose()
         ' Every white pixel becomes transparent, including white inside the picture, so the
         ' corners must be filled white before this call.
