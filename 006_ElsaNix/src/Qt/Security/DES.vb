@@ -34,8 +34,9 @@ Public Class DES
         Dim dCSP As New DESCryptoServiceProvider()
         Try
             Dim byEnc() As Byte = Convert.FromBase64String(DecryptString)
-            Dim msDec As New MemoryStream
-            Dim csDec As New CryptoStream(msDec, dCSP.CreateDecryptor(Encoding.Default.GetBytes(DecryptKey), IV), CryptoStreamMode.Write)
+            Using msDec As New MemoryStream
+            Using dec As ICryptoTransform = dCSP.CreateDecryptor(Encoding.Default.GetBytes(DecryptKey), IV)
+            Using csDec As New CryptoStream(msDec, dec, CryptoStreamMode.Write)
             csDec.Write(byEnc, 0, byEnc.Length)
             csDec.FlushFinalBlock()
             rv = Encoding.Default.GetString(msDec.ToArray)
@@ -43,6 +44,9 @@ Public Class DES
             msDec.Dispose()
             csDec.Close()
             csDec.Dispose()
+            End Using
+            End Using
+            End Using
         Catch exIO As IOException
             Throw exIO
         Catch exG As CryptographicException
@@ -146,16 +150,22 @@ Public Class DES
         End If
         Dim btKey As Byte() = Encoding.UTF8.GetBytes(deskey)
         Dim btIV As Byte() = Encoding.UTF8.GetBytes(_IV)
-        Dim des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
+        Using des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
         Dim desKeySize As Integer = des.KeySize
-        Dim ms As MemoryStream = New MemoryStream()
-        Dim cs As CryptoStream = New CryptoStream(ms, des.CreateEncryptor(btKey, btIV), CryptoStreamMode.Write)
-        Dim sw As StreamWriter = New StreamWriter(cs)
+        Using ms As MemoryStream = New MemoryStream()
+        Using enc As ICryptoTransform = des.CreateEncryptor(btKey, btIV)
+        Using cs As CryptoStream = New CryptoStream(ms, enc, CryptoStreamMode.Write)
+        Using sw As StreamWriter = New StreamWriter(cs)
         sw.Write(data)
         sw.Flush()
         cs.FlushFinalBlock()
         sw.Flush()
         Return Convert.ToBase64String(ms.GetBuffer(), 0, CInt(ms.Length))
+        End Using
+        End Using
+        End Using
+        End Using
+        End Using
     End Function
 
     Public Shared Function Decode(data As String, Optional deskey As String = "") As String
@@ -170,18 +180,25 @@ Public Class DES
         Dim btIV As Byte() = Encoding.UTF8.GetBytes(_IV)
         Dim byEnc As Byte()
         Try
-            data.Replace(Chr(13), "")
-            data.Replace(Chr(10), Chr(43))
+            data = data.Replace(Chr(13), "")
+            data = data.Replace(Chr(10), Chr(43))
             byEnc = Convert.FromBase64String(data)
         Catch
             Return Nothing
         End Try
 
         Dim des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
-        Dim ms As MemoryStream = New MemoryStream(byEnc)
-        Dim cs As CryptoStream = New CryptoStream(ms, des.CreateDecryptor(btKey, btIV), CryptoStreamMode.Read)
-        Dim sr As StreamReader = New StreamReader(cs)
+        Using des
+        Using ms As MemoryStream = New MemoryStream(byEnc)
+        Using dec As ICryptoTransform = des.CreateDecryptor(btKey, btIV)
+        Using cs As CryptoStream = New CryptoStream(ms, dec, CryptoStreamMode.Read)
+        Using sr As StreamReader = New StreamReader(cs)
         Return sr.ReadToEnd()
+        End Using
+        End Using
+        End Using
+        End Using
+        End Using
     End Function
 End Class
 
