@@ -61,8 +61,8 @@ Public Partial Class ResxCountCach
             ' The key is the path with the language directory removed. IsCach builds it the same
             ' way, and the two must stay the same or no entry will ever match.
             Dim SoucesFile As String = ResxFile.Replace(MConfig.GetLangDirPath, String.Empty)
-            ' Only the date part of the write time is kept. Two edits to a file on the same day
-            ' give the same key, and IsCach then returns the earlier counts.
+            ' Only the date part of the write time is kept. IsCach also compares the entry's
+            ' CreateDate with the write time, so a later edit on the same day misses.
             Dim SoucesFileMd5 As String = md5.ToString("yyyy-MM-dd")
             Dim item As ResxCountCach.SourceFileEntry = Nothing
 
@@ -226,7 +226,7 @@ Public Partial Class ResxCountCach
             ' This searches the in-memory Countlist, not the database. Rows added by AddItem are
             ' only found after they have been saved and loaded again.
             Dim ff = From x As SourceFileEntry In Me.Countlist
-                     Where x.SoucesFile = SoucesFile And x.SoucesFileMd5 = SoucesFileMd5
+                     Where x.SoucesFile = SoucesFile And x.SoucesFileMd5 = SoucesFileMd5 And x.CreateDate >= md5
 
             Dim Count = ff.Count()
             If Count > 0 Then
