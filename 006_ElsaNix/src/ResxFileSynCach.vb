@@ -135,6 +135,7 @@ Partial Public Class ResxFileSynCach
         Dim session As Session = Nothing
         Try
             Dim SoucesFile2 = vSouceFile.Replace(MConfig.GetLangDirPath, String.Empty)
+            SoucesFile2 = SoucesFile2.Replace(IO.Path.GetDirectoryName(MConfig.GetProjectConfigFilePath), String.Empty)
             session = GetSession()
             ' Only rows whose stored target hash equals the passed hash are changed. Clearing the
             ' target hash means a later IsCach for this pair no longer matches, so the pair is
