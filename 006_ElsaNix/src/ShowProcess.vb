@@ -25,7 +25,8 @@ Public Class ShowProcess
             ' The caption drops the language folder path, leaving only the part below it.
             VDoc1.Caption = KeyId.Replace(MConfig.GetLangDirPath, String.Empty)
             VDoc1.Width = 532
-            Dim VDataVersionDao1 As New ShowInfo(VContent)
+            Dim VDataVersionDao1 As New ShowInfo(KeyId)
+            VDataVersionDao1.Update_(VContent)
             VDataVersionDao1.Dock = DockStyle.Fill
             ' Registered before the document is added so the QueryControl lookup can find it.
             Vlist.Add(KeyId, VDataVersionDao1)
