@@ -140,7 +140,7 @@ Public Class StartCreateProject
         Catch
 
         End Try
-        Dim fullPath$ = MoveFixedPath & "\" & defalutFileName & ".Xml"
+        Dim fullPath$ = MoveFixedPath & "\" & defalutFileName
 
         '檢測檔案重複, 重命名
         Dim Counter As Integer = 0
