@@ -364,12 +364,12 @@ Public Class TaskCommon
     ''' <param name="VPath"></param>
     ''' <returns></returns>
     Public Shared Function IsMuLangResxFile(ByVal VPath As String) As Boolean
-        ' Only the first match in the whole path is tried, so a hyphenated folder name earlier in
-        ' the path is tested before the file's own suffix. A null VPath makes Regex.IsMatch throw
+        ' Only the file name is tried, so a hyphenated folder name in the path is not taken for
+        ' the culture; a three-part suffix yields its first two parts. A null VPath makes Regex.IsMatch throw
         ' ArgumentNullException. "Form1.zh-CN.resx" yields "zh-CN", and "Form1.resx" has no hyphen
         ' and returns False.
-        If Text.RegularExpressions.Regex.IsMatch(VPath, "[a-zA-Z]{2}-([a-zA-Z])?[a-zA-Z]{2,}", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
-            Dim LangKey = Text.RegularExpressions.Regex.Match(VPath, "[a-zA-Z]{2}-([a-zA-Z])?[a-zA-Z]{2,}", Text.RegularExpressions.RegexOptions.IgnoreCase).Value
+        If Text.RegularExpressions.Regex.IsMatch(IO.Path.GetFileName(VPath), "[a-zA-Z]{2}-([a-zA-Z])?[a-zA-Z]{2,}", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+            Dim LangKey = Text.RegularExpressions.Regex.Match(IO.Path.GetFileName(VPath), "[a-zA-Z]{2}-([a-zA-Z])?[a-zA-Z]{2,}", Text.RegularExpressions.RegexOptions.IgnoreCase).Value
             Try
                 ' The CultureInfo constructor throws for names it does not know, so the culture is
                 ' only accepted when the runtime recognises it.
