@@ -312,6 +312,8 @@ Namespace Tasks.BaseTask
             Me.VResxFileCount = 0
             Me.VResxFileHandlerCount = 0
             Me.VIsHandComplete = False
+            Me.VDllLangCurrentCount = 0
+            Me.VLangList = New Dictionary(Of String, ResxGroup)
             VDataColl = WindowsLocationInfo.GetColl()
 
             If MConfig.DefaultNamespaceIsCustom Then
