@@ -134,10 +134,12 @@ Public Class UseLangType_Can
     Private Sub GridView2_DoubleClick(sender As Object, e As EventArgs) Handles GridView2.DoubleClick
         Try
             If GridView2.SelectedRowsCount <= 0 Then Return
-            Dim VRow As String = GridView2.GetFocusedDisplayText
             ' The column under the mouse picks the filter mode. The point is taken in form
             ' coordinates, which match the grid's only because the grid fills the form.
-            If GridView2.CalcHitInfo(Me.PointToClient(MousePosition)).Column.FieldName = "FullName" Then
+            Dim VHit = GridView2.CalcHitInfo(Me.PointToClient(MousePosition))
+            If Not VHit.InRowCell OrElse VHit.Column Is Nothing Then Return
+            Dim VRow As String = GridView2.GetFocusedDisplayText
+            If VHit.Column.FieldName = "FullName" Then
                 MConfig.ResxSynTypeList.Add(New ResxSynTypeData(True, ResxSynTypeDataMode.AllSyn, VRow, ResxSynTypeFilterMode.ContrlFullName, False))
                 VFrom.GridView2.RefreshData()
                 ' Scrolls the parent grid to its last row, where the new rule is appended.
