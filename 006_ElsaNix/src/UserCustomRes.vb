@@ -112,6 +112,9 @@ Public Class UserCustomRes
                     Exit Sub
                 End If
                 Dim asellang As DataLang = ListBoxControl3.SelectedItem
+                If IsNothing(asellang) Then
+                    Exit Sub
+                End If
 
                 Dim aindex As Integer = 0
                 Dim aerr As String = String.Empty
@@ -128,7 +131,7 @@ Public Class UserCustomRes
                         ' Each line is tab separated, with the source text in field 0 and the
                         ' translation in field 1. Any further fields are ignored.
                         Dim ainline As String() = aline.Split(vbTab)
-                        If ainline.Count <= 0 Then
+                        If ainline.Count <= 1 Then
                             aerr = aerr + Mu("Fehler.Datei kann nicht bestimmt werden") + aline + vbNewLine
                         Else
                             aindex += 1
@@ -263,6 +266,9 @@ Public Class UserCustomRes
             ' Unlike SimpleButton18, this removes the content rows of every language, not only the
             ' selected one.
             XpoDefault.Session.ExecuteNonQuery("Delete from DataLangContent")
+            If ListBoxControl3.SelectedItem IsNot Nothing Then
+                CType(ListBoxControl3.SelectedItem, DataLang).DataLangContent.Reload()
+            End If
             VXpDataLang.Reload()
         Catch ex As Exception
             Mlog.WriteLog("Fehler in Löschen", ex, TextLog.ShowLogType.Normal)
