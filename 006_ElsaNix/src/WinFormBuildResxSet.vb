@@ -128,11 +128,11 @@ Public Class WinFormBuildResxSet
             ' Rows containing the translated "Class：" prefix are the found types written above. If
             ' that text changes, this match no longer colours them.
             If vstr.IndexOf("Class：".Mu()) > -1 Then
-                e.Appearance.BackColor = System.Drawing.ColorTranslator.FromHtml("#FFCCCC")
-                e.Appearance.BackColor2 = System.Drawing.ColorTranslator.FromHtml("#FFCCCC")
-            Else
                 e.Appearance.BackColor = System.Drawing.ColorTranslator.FromHtml("#99ff99")
                 e.Appearance.BackColor2 = System.Drawing.ColorTranslator.FromHtml("#99ff99")
+            Else
+                e.Appearance.BackColor = System.Drawing.ColorTranslator.FromHtml("#FFCCCC")
+                e.Appearance.BackColor2 = System.Drawing.ColorTranslator.FromHtml("#FFCCCC")
             End If
             e.CombineAppearance(e.Appearance)
         End If
