@@ -180,7 +180,7 @@ Public Class WinFormContentTh
     ''' the task first.
     ''' </summary>
     Private Sub WinFormLangHandProcess_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Me.VTranslateTask.VIsRun Then
+        If Me.VTranslateTask IsNot Nothing AndAlso Me.VTranslateTask.VIsRun Then
             If MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu(StringDecoder.CloseWhileRunningPrompt()), Microsoft.VisualBasic.MsgBoxStyle.YesNo, String.Empty, Me) = DialogResult.No Then
                 e.Cancel = True
             Else
@@ -299,7 +299,7 @@ Public Class WinFormContentTh
                 If Me.VResxFailCount > 0 OrElse Me.VLangFailCount > 0 Then
                     Me.AddInfo(AddInfoTypeEnum.ProcessInfo, Me.VBuildErrorInfo)
                     Me.VIsAllowClose = True
-                    MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu(StringDecoder.BuildFailedPrompt()), Microsoft.VisualBasic.MsgBoxStyle.YesNo, String.Empty, Nothing)
+                    MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu(StringDecoder.BuildFailedPrompt()), Microsoft.VisualBasic.MsgBoxStyle.OkOnly, String.Empty, Nothing)
                 Else
                     '编译完毕，判断操作
                     If Me.VResxFailCount > 0 Then
@@ -733,6 +733,7 @@ Public Class WinFormContentTh
                 Me.WidgetView2.Documents.Add(Doc)
             Next
             Me.WidgetView2.EndUpdateAnimation()
+            Me.WidgetView2.EndUpdateAnimation()
             Application.DoEvents()
         Catch ex As Exception
             MLog.WriteLog(StringDecoder.FloatTimerLogText(), ex, TextLog.ShowLogType.AllLog)
@@ -831,13 +832,14 @@ Public Class WinFormContentTh
             Dim VMenu As ContextMenuStrip = CType(VMenuItem.Owner, ContextMenuStrip)
             Dim VGrid As DevExpress.XtraGrid.GridControl = CType(VMenu.SourceControl, DevExpress.XtraGrid.GridControl)
             Dim VView As DevExpress.XtraGrid.Views.Grid.GridView = CType(VGrid.DefaultView, DevExpress.XtraGrid.Views.Grid.GridView)
-            Dim VSaveDialog As New SaveFileDialog
+            Using VSaveDialog As New SaveFileDialog
             VSaveDialog.Filter = MultiLangDll.StringExtensions.Mu(StringDecoder.XlsFilterText()) + StringDecoder.DecodeText195()
             VSaveDialog.FileName = Now.ToString(StringDecoder.DecodedText183())
             If VSaveDialog.ShowDialog() = DialogResult.OK Then
                 Dim VOptions As New XlsExportOptions
                 VView.ExportToXls(VSaveDialog.FileName, VOptions)
             End If
+            End Using
         Catch ex As Exception
             MLog.WriteLog(StringDecoder.DecodeString107(), ex, TextLog.ShowLogType.Normal)
             MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu(StringDecoder.ExportFailedText()), Microsoft.VisualBasic.MsgBoxStyle.OkOnly, String.Empty, Me)
@@ -850,7 +852,7 @@ Public Class WinFormContentTh
             Dim VMenu As ContextMenuStrip = CType(VMenuItem.Owner, ContextMenuStrip)
             Dim VGrid As DevExpress.XtraGrid.GridControl = CType(VMenu.SourceControl, DevExpress.XtraGrid.GridControl)
             Dim VView As DevExpress.XtraGrid.Views.Grid.GridView = CType(VGrid.DefaultView, DevExpress.XtraGrid.Views.Grid.GridView)
-            Dim VSaveDialog As New SaveFileDialog
+            Using VSaveDialog As New SaveFileDialog
             VSaveDialog.Filter = MultiLangDll.StringExtensions.Mu(StringDecoder.TxtFilterText()) + StringDecoder.TxtFilterPattern()
             VSaveDialog.FileName = Now.ToString(StringDecoder.DecodedText183())
             If VSaveDialog.ShowDialog() = DialogResult.OK Then
@@ -860,6 +862,7 @@ Public Class WinFormContentTh
                 VOptions.Separator = StringDecoder.TxtSeparator()
                 VView.ExportToText(VSaveDialog.FileName, VOptions)
             End If
+            End Using
         Catch ex As Exception
             MLog.WriteLog(StringDecoder.ExportTxtLogText(), ex, TextLog.ShowLogType.Normal)
             MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu(StringDecoder.ExportFailedText()), Microsoft.VisualBasic.MsgBoxStyle.OkOnly, String.Empty, Me)
