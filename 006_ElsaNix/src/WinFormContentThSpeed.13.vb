@@ -26,10 +26,10 @@ Partial Public Class WinFormContentThSpeed
                 Dim VreTextEdit As New RepositoryItemTextEdit()
                 e.RepositoryItem = VreTextEdit
                 Dim dt = VBase.ProjectResoucesFileSyn_InfoListGet(StringDecoder.DecodeString160())
-                ' RowHandle is used directly as the DataTable row index, so this holds only while
-                ' the grid shows rows in table order. A count of 100 or more gets apply_16x16,
+                ' RowHandle is mapped to its data source row, so the count stays with its row when
+                ' the grid is sorted or filtered. A count of 100 or more gets apply_16x16,
                 ' anything lower gets apply2_16x16.
-                If dt.Rows(e.RowHandle)(NameOf(SourceItem.VCount)) >= 100 Then
+                If dt.Rows(DirectCast(sender, GridView).GetDataSourceRowIndex(e.RowHandle))(NameOf(SourceItem.VCount)) >= 100 Then
                     VreTextEdit.ContextImageOptions.Image = My.Resources.apply_16x16
 
                 Else
