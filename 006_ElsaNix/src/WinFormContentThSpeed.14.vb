@@ -273,9 +273,9 @@ Partial Public Class WinFormContentThSpeed
                                New DevExpress.Utils.Layout.TablePanelRow(
                                    DevExpress.Utils.Layout.TablePanelEntityStyle.Relative, 0.6F), '用户结构名称
                                New DevExpress.Utils.Layout.TablePanelRow(
-                                   DevExpress.Utils.Layout.TablePanelEntityStyle.Absolute, 0.5F), '仓库编号，工作流编号
+                                   DevExpress.Utils.Layout.TablePanelEntityStyle.Relative, 0.5F), '仓库编号，工作流编号
                                   New DevExpress.Utils.Layout.TablePanelRow(
-                                   DevExpress.Utils.Layout.TablePanelEntityStyle.Absolute, 0.42F), '用户名称
+                                   DevExpress.Utils.Layout.TablePanelEntityStyle.Relative, 0.42F), '用户名称
                                New DevExpress.Utils.Layout.TablePanelRow(
                                    DevExpress.Utils.Layout.TablePanelEntityStyle.Relative, 0.48F)}) '绑定时间
 
