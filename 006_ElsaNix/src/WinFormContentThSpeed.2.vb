@@ -141,7 +141,7 @@ Partial Public Class WinFormContentThSpeed
                     Call VBase.ProjectResoucesFileSyn_Gridview.RefreshData()
                     VBase.ProjectResoucesFileSyn_Gridview.TopRowIndex = VBase.ProjectResoucesFileSyn_Gridview.RowCount - 1
                     VBase.ProjectResoucesFileSyn_Gridview.FocusedRowHandle = VBase.ProjectResoucesFileSyn_Gridview.RowCount - 1
-                    MessageBoxHelper.Show_("同步发生异常,异常信息为:".Mu() & vbCrLf & vbCrLf, MsgBoxStyle.OkOnly, String.Empty, Nothing)
+                    MessageBoxHelper.Show_("同步发生异常,异常信息为:".Mu() & vbCrLf & vbCrLf & Info.ErrorInfo, MsgBoxStyle.OkOnly, String.Empty, Nothing)
                 ' A file that already exists counts as a success, exactly like a completed copy.
                 Case DirCopy.TaskEnum.FileCopyExistsEnd
                     Dim VTb As DataTable = VBase.ProjectResoucesFileSyn_InfoListGet("~ProjectResoucesFileSyn_TableListInfo")
