@@ -241,9 +241,9 @@ Partial Public Class WinFormContentThSpeed
                 Dim DataBarRule3 As New DevExpress.XtraEditors.FormatConditionRuleDataBar()
                 With DataBarRule3
                     .Maximum = 100
-                    .MaximumType = DevExpress.XtraEditors.FormatConditionValueType.Automatic
+                    .MaximumType = DevExpress.XtraEditors.FormatConditionValueType.Number
                     .Minimum = 0
-                    .MinimumType = DevExpress.XtraEditors.FormatConditionValueType.Automatic
+                    .MinimumType = DevExpress.XtraEditors.FormatConditionValueType.Number
                     .Appearance.GradientMode = Drawing2D.LinearGradientMode.Horizontal
                     .Appearance.BackColor = Color.FromArgb(206, 188, 238)
                     .Appearance.BackColor2 = Color.FromArgb(206, 188, 238)
