@@ -286,7 +286,7 @@ Partial Public Class WinFormContentThSpeed
                     ProjectResoucesBuild_SetTileMentContent(StringDecoder.DecodeResxHandledKey(), VBase.ProjectResoucesBuild_InfoResxFileHandlerCount.ToString)
                 Case ResoucesBuild.TaskEnum.ResxFileBuildFail
                     VBase.ProjectResoucesBuild_InfoErrorCount += 1
-                    ProjectResoucesBuild_VGetSoucesProjectAddinfo(StringDecoder.DecodeResxBuildFailText().Mu & Info.ResxFile.Replace(MConfig.GetLangDirPath, "") & StringDecoder.DecodeFailSeparator() & StringDecoder.DecodeSavePathText().Mu + Info.ResxFileSaveFile.Replace(MConfig.GetLangDirPath, ""), True)
+                    ProjectResoucesBuild_VGetSoucesProjectAddinfo(StringDecoder.DecodeResxBuildFailText().Mu & Info.ResxFile.Replace(MConfig.GetLangDirPath, "") & StringDecoder.DecodeFailSeparator() & StringDecoder.DecodeSavePathText().Mu + Info.ResxFileSaveFile.Replace(MConfig.GetLangDirPath, ""), False)
                 Case ResoucesBuild.TaskEnum.LangDllBuildStart
                     VBase.ProjectResoucesBuild_InfoCount += 1
 
