@@ -150,15 +150,9 @@ Partial Public Class WinFormContentThSpeed
         Try
 
 
-            ' A reset at second 5 stores key "5", and calls during second 6 (IsNow = 5) then add
-            ' their length. A call that triggers a reset does not count its own length.
-            Dim IsNow As Integer = Now.Second - 1
-
-            If VBase.ProjectTh_MasterTop_SpeedTimerShow.Key = IsNow Then
-                VBase.ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)(IsNow, VBase.ProjectTh_MasterTop_SpeedTimerShow.Value + VContentLenght)
-            Else
-                VBase.ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)((IsNow + 1).ToString(), 0)
-            End If
+            ' Every length adds to the window the timer keyed last, whatever the second; the
+            ' timer shows that window and restarts it, so no length between two ticks is lost.
+            VBase.ProjectTh_MasterTop_SpeedTimerShow = New KeyValuePair(Of String, Integer)(VBase.ProjectTh_MasterTop_SpeedTimerShow.Key, VBase.ProjectTh_MasterTop_SpeedTimerShow.Value + VContentLenght)
 
         Catch ex As Exception
             Mlog.WriteLog(StringDecoder._3199(), ex, TextLog.ShowLogType.Normal)
