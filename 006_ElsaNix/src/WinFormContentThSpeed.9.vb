@@ -44,7 +44,7 @@ Partial Public Class WinFormContentThSpeed
                 .ZOrder = 1
                 Dim solidBrush As New SolidBrushObject
                 solidBrush.Color = Color.FromArgb(228, 219, 243)
-                .Appearance.ContentBrush = linearGradientBrush
+                .Appearance.ContentBrush = solidBrush
                 solidBrush = New SolidBrushObject
                 ' The bar color is set only for skin 0; other skin values leave this brush's color
                 ' unset here.
