@@ -59,9 +59,9 @@ Partial Public Class WinFormContentThSpeed
             End If
 
             Dim InfoDt As DataTable = VBase.FileSyn_InfoListGet(StringDecoder.DecodeString160)
-            ' Row handles are used directly as DataTable row indexes, which only lines up while
-            ' neither the grid nor the DefaultView is sorted or filtered.
-            Dim Rowobj = InfoDt.Rows(e.RowHandle).Item(StringDecoder._1199)
+            ' Row handles are mapped to DataTable row indexes, so the flag stays with its row when
+            ' the grid is sorted or filtered.
+            Dim Rowobj = InfoDt.Rows(DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).GetDataSourceRowIndex(e.RowHandle)).Item(StringDecoder._1199)
             ' Rows whose flag column is False are painted red; HighPriority lets this win over the
             ' selected and focused row appearances.
             If Rowobj = False Then
@@ -231,12 +231,12 @@ Partial Public Class WinFormContentThSpeed
         If MSkinSet.RegRed = 0 Then
             Dim ConditionRuleDatabar = New DevExpress.XtraEditors.FormatConditionRuleDataBar
             With ConditionRuleDatabar
-                ' Because both types are Automatic, the bar's ends are taken from the values in
-                ' the column rather than from these 0 and 100.
+                ' Because both types are Number, the bar's ends are these fixed 0 and 100
+                ' rather than the values in the column.
                 .Maximum = 100
-                .MaximumType = DevExpress.XtraEditors.FormatConditionValueType.Automatic
+                .MaximumType = DevExpress.XtraEditors.FormatConditionValueType.Number
                 .Minimum = 0
-                .MinimumType = DevExpress.XtraEditors.FormatConditionValueType.Automatic
+                .MinimumType = DevExpress.XtraEditors.FormatConditionValueType.Number
                 .Appearance.GradientMode = Drawing2D.LinearGradientMode.Horizontal
                 .Appearance.BackColor = Color.FromArgb(206, 188, 238)
                 .Appearance.BackColor2 = Color.FromArgb(206, 188, 238)
