@@ -53,7 +53,7 @@ Public Class WinFormEditRes_EditValue
 
             VParent.GridView1.SetRowCellValue(VRosHandler, "Value", Me.MemoEdit2.Text)
             VParent.VIsEdit = True
-            LabelControl3.ForeColor = System.Drawing.ColorTranslator.FromHtml("#00A65A") : LabelControl3.Text = "Lưu thành công lúc: ".Mu & Now.ToString("dd/MM/yyyy hh:mm:ss") : LabelControl3.ToolTip = LabelControl3.Text
+            LabelControl3.ForeColor = System.Drawing.ColorTranslator.FromHtml("#00A65A") : LabelControl3.Text = "Lưu thành công lúc: ".Mu & Now.ToString("dd/MM/yyyy HH:mm:ss") : LabelControl3.ToolTip = LabelControl3.Text
         Catch ex As Exception
             LabelControl3.ForeColor = Drawing.Color.DarkRed : LabelControl3.Text = "Lỗi".Mu & ex.Message : LabelControl3.ToolTip = LabelControl3.Text
             Mlog.WriteLog("CbTrVi_SelectedIndexChanged", ex, Qt.Config.TextLog.ShowLogType.Normal)
