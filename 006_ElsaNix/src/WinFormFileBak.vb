@@ -789,7 +789,7 @@ Public Class WinFormFileBak
                 If Count < 5 Then VMsgStr += IO.Path.GetFileName(VFileBakData.BakFilePath) & " : "
                 Count += 1
             Next
-            If GridView1.SelectedRowsCount > 5 Then
+            If Count > 5 Then
                 VMsgStr += "......等"
             End If
 
