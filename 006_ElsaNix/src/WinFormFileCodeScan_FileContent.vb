@@ -53,6 +53,7 @@ Public Class WinFormFileCodeScan_FileContent
             ComboBoxEdit1_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             Mlog.WriteLog(My.Resources.CommonMulLang.Error_Log02, ex, ShowLogType.Normal)
+            SimpleButton4.Enabled = False
             Textbox1.Text = ex.Message
 
         End Try
@@ -65,6 +66,7 @@ Public Class WinFormFileCodeScan_FileContent
             Me.Text = Path.GetFileName(VFileInfo.FillPath)
             ' Every encoding change reads the file again from disk, replacing any unsaved edits.
             Textbox1.Text = (File.ReadAllText(VFileInfo.FillPath, System.Text.Encoding.GetEncoding(ComboBoxEdit1.EditValue)))
+            SimpleButton4.Enabled = True
 
             ' 設置文本換行
             Textbox1.Properties.WordWrap = True
@@ -74,6 +76,7 @@ Public Class WinFormFileCodeScan_FileContent
             Textbox1.Properties.HideSelection = False
 
         Catch ex As Exception
+            SimpleButton4.Enabled = False
             Textbox1.Text = ex.Message
 
         End Try
