@@ -143,8 +143,9 @@ Public Class WinFormFileCodeScan_ResultInfo
                     ' because sorting or the find panel change the visible order while VList keeps
                     ' its own order.
                     Dim resultItem = VList(GridView1.GetDataSourceRowIndex(hitInfo.RowHandle))
-                    Dim Vdesc As New WinFormFileCodeScan_ResultInfoDesc(resultItem.vName, resultItem.ItemValue)
-                    Vdesc.ShowDialog(Me)
+                    Using Vdesc As New WinFormFileCodeScan_ResultInfoDesc(resultItem.vName, resultItem.ItemValue)
+                        Vdesc.ShowDialog(Me)
+                    End Using
                 End If
 
             End If
