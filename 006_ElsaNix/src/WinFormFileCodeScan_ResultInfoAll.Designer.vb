@@ -285,11 +285,11 @@ Partial Class WinFormFileCodeScan_ResultInfoAll
         Me.DateEdit2.Name = "DateEdit2"
         Me.DateEdit2.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.DateEdit2.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.DateEdit2.Properties.DisplayFormat.FormatString = "yyyY/MM/dd HH:mm:ss"
+        Me.DateEdit2.Properties.DisplayFormat.FormatString = "yyyy/MM/dd HH:mm:ss"
         Me.DateEdit2.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DateEdit2.Properties.EditFormat.FormatString = "yyyY/MM/dd HH:mm:ss"
+        Me.DateEdit2.Properties.EditFormat.FormatString = "yyyy/MM/dd HH:mm:ss"
         Me.DateEdit2.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DateEdit2.Properties.MaskSettings.Set("MaskManagerSignature", "yyyY/MM/dd HH:mm:ss")
+        Me.DateEdit2.Properties.MaskSettings.Set("MaskManagerSignature", "yyyy/MM/dd HH:mm:ss")
         Me.DateEdit2.Size = New System.Drawing.Size(178, 24)
         Me.DateEdit2.TabIndex = 2
         '
@@ -300,11 +300,11 @@ Partial Class WinFormFileCodeScan_ResultInfoAll
         Me.DateEdit1.Name = "DateEdit1"
         Me.DateEdit1.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.DateEdit1.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.DateEdit1.Properties.DisplayFormat.FormatString = "yyyY/MM/dd HH:mm:ss"
+        Me.DateEdit1.Properties.DisplayFormat.FormatString = "yyyy/MM/dd HH:mm:ss"
         Me.DateEdit1.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DateEdit1.Properties.EditFormat.FormatString = "yyyY/MM/dd HH:mm:ss"
+        Me.DateEdit1.Properties.EditFormat.FormatString = "yyyy/MM/dd HH:mm:ss"
         Me.DateEdit1.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DateEdit1.Properties.MaskSettings.Set("MaskManagerSignature", "yyyY/MM/dd HH:mm:ss")
+        Me.DateEdit1.Properties.MaskSettings.Set("MaskManagerSignature", "yyyy/MM/dd HH:mm:ss")
         Me.DateEdit1.Properties.MaxValue = New Date(9999, 12, 31, 0, 0, 0, 0)
         Me.DateEdit1.Size = New System.Drawing.Size(178, 24)
         Me.DateEdit1.TabIndex = 1
