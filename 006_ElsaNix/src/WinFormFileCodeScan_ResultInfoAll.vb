@@ -56,7 +56,7 @@ Public Class WinFormFileCodeScan_ResultInfoAll
         Try
             Dim saveFile As New SaveFileDialog()
             saveFile.Filter = MultiLangDll.StringExtensions.Mu("Xls文件(*.xls)") + "|*.xls"
-            saveFile.FileName = Date.Now.ToString("FileCodeScan_Export")
+            saveFile.FileName = "FileCodeScan_Export"
             Dim result = saveFile.ShowDialog()
             If result = DialogResult.OK Then
                 Dim op = New DevExpress.XtraPrinting.XlsExportOptions()
@@ -80,8 +80,9 @@ Public Class WinFormFileCodeScan_ResultInfoAll
             If HI.InRowCell Then
                 If e.Clicks = 2 AndAlso e.Button = MouseButtons.Left Then
                     Dim D = TryCast(XCll.Object(G.GetDataSourceRowIndex(HI.RowHandle)), FileCodeScan_ResultData.ResultData)
-                    Dim m = New WinFormFileCodeScan_ResultInfoDesc(D.vName, D.Value)
-                    m.ShowDialog(Me)
+                    Using m = New WinFormFileCodeScan_ResultInfoDesc(D.vName, D.Value)
+                        m.ShowDialog(Me)
+                    End Using
                 End If
             End If
         Catch ex As Exception
@@ -102,7 +103,7 @@ Public Class WinFormFileCodeScan_ResultInfoAll
                        ProgressPanel1.Visible = True
                    End Sub)
 
-            XCll = FileCodeScan_ResultData.GetColl(DateEdit1.DateTime, DateEdit2.DateTime)
+            XCll = FileCodeScan_ResultData.GetColl(VStartDate, VEndDate)
 
             If Not IsNothing(XCll) Then
                 Invoke(Sub()
@@ -113,12 +114,17 @@ Public Class WinFormFileCodeScan_ResultInfoAll
         Catch ex As Exception
             Mlog.WriteLog("ShowData() Ex", ex, Qt.Config.TextLog.ShowLogType.Normal)
         End Try
-        ' Also reached after a failure, so the editors are re-enabled and the panel hidden.
-        Invoke(Sub()
-                   DateEdit1.Enabled = True
-                   DateEdit2.Enabled = True
-                   ProgressPanel1.Visible = False
-               End Sub)
+        ' Also reached after a failure, so the editors and button are re-enabled and the panel hidden.
+        Try
+            Invoke(Sub()
+                       DateEdit1.Enabled = True
+                       DateEdit2.Enabled = True
+                       SimpleButton1.Enabled = True
+                       ProgressPanel1.Visible = False
+                   End Sub)
+        Catch ex As Exception
+            Mlog.WriteLog("ShowData() Ex", ex, Qt.Config.TextLog.ShowLogType.Normal)
+        End Try
     End Sub
 
     Private Sub GridView1_DoubleClick(sender As Object, e As EventArgs) Handles GridView1.DoubleClick
@@ -156,10 +162,12 @@ Public Class WinFormFileCodeScan_ResultInfoAll
     End Sub
 
     Private Sub WinFormFileCodeScan_ResultInfoAll_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        SimpleButton1.Enabled = False
         Threading.ThreadPool.QueueUserWorkItem(Sub() ShowData())
     End Sub
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
+        SimpleButton1.Enabled = False
         Threading.ThreadPool.QueueUserWorkItem(Sub() ShowData())
     End Sub
 
