@@ -34,9 +34,10 @@ Public Class WinFormHisThHis
             VPageSouces.GetEndPaget()
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("下一页", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -67,10 +68,11 @@ Public Class WinFormHisThHis
         ' A criteria of True selects every HisInof object.
         Dim xc As New DevExpress.Xpo.XPCollection(GetType(HisInof), CType(True, DevExpress.Data.Filtering.CriteriaOperator))
         GridControl1.DataSource = xc
-        Console.WriteLine((Now() - mdate).Milliseconds)
+        Console.WriteLine((Now() - mdate).TotalMilliseconds)
     End Sub
 
     Public Sub Handler()
+        Try
         VPageSouces = New F_SqlLitePageSouces(MSqllite)
         ' Handler runs on a thread-pool thread, so the grid and labels may only be touched inside
         ' Invoke. The page source itself is built before the Invoke, off the UI thread.
@@ -88,6 +90,9 @@ Public Class WinFormHisThHis
                        MLog.WriteLog("加载列表:", ex, ShowLogType.Normal)
                    End Try
                End Sub)
+        Catch ex As Exception
+            MLog.WriteLog("加载列表:", ex, ShowLogType.Normal)
+        End Try
     End Sub
     Private Sub SimpleButton3_Click(sender As Object, e As EventArgs) Handles SimpleButton3.Click
         Try
@@ -99,9 +104,10 @@ Public Class WinFormHisThHis
             VPageSouces.GetFristPage()
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("清空记录:", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -111,9 +117,10 @@ Public Class WinFormHisThHis
             VPageSouces.GetFristPage()
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("首页:", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -160,9 +167,10 @@ Public Class WinFormHisThHis
             VPageSouces.FindContent(TextEdit1.Text, "翻译内容")
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("查找内容:", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -176,9 +184,10 @@ Public Class WinFormHisThHis
             VPageSouces.GetUpperPage()
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("上一页:", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -278,9 +287,10 @@ Public Class WinFormHisThHis
             VPageSouces.GetNextPage()
             ReShow()
             RePageIdex()
-            PanelControl1.Enabled = True
         Catch ex As Exception
             MLog.WriteLog("下一页:", ex, ShowLogType.Normal)
+        Finally
+            PanelControl1.Enabled = True
         End Try
     End Sub
 
@@ -301,7 +311,7 @@ Public Class WinFormHisThHis
             Dim control = CType(menuStrip.SourceControl, DevExpress.XtraGrid.GridControl)
             Dim view = CType(control.DefaultView, DevExpress.XtraGrid.Views.Grid.GridView)
             Dim SaveFileDialog As New SaveFileDialog
-            SaveFileDialog.Filter = MultiLangDll.StringExtensions.Mu("Excel表格文件") & "(*.xlsx)|*.xlsx"
+            SaveFileDialog.Filter = MultiLangDll.StringExtensions.Mu("Excel表格文件") & "(*.xls)|*.xls"
             SaveFileDialog.FileName = Now().ToString("yyyy-MM-dd")  '设置文件名称
             If SaveFileDialog.ShowDialog() <> DialogResult.OK Then Return
             Dim set1 As New DevExpress.XtraPrinting.XlsExportOptions()
