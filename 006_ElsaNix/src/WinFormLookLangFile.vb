@@ -41,7 +41,7 @@ Public Class WinFormLookLangFile
 		End If
 		' This call is outside the Try. A dropped file that cannot be loaded throws to the caller,
 		' and DropHandler catches it.
-		Dim VAss = System.Reflection.Assembly.LoadFrom(VFilePath)
+		Dim VAss = System.Reflection.Assembly.Load(IO.File.ReadAllBytes(VFilePath))
 		If IsNothing(VAss) Then
 			MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("DLL可能已经损坏，请联系管理员"), MsgBoxStyle.OkOnly, String.Empty, Me)
 			Exit Sub
@@ -89,7 +89,7 @@ Public Class WinFormLookLangFile
 			MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("文件不存在"), MsgBoxStyle.OkOnly, String.Empty, VForm)
 			Exit Sub
 		End If
-		Dim VAss = System.Reflection.Assembly.LoadFrom(vPath)
+		Dim VAss = System.Reflection.Assembly.Load(IO.File.ReadAllBytes(vPath))
 		If IsNothing(VAss) Then
 			MessageBoxHelper.Show_(MultiLangDll.StringExtensions.Mu("DLL可能已经损坏，请联系管理员"), MsgBoxStyle.OkOnly, String.Empty, VForm)
 			Exit Sub
@@ -101,6 +101,7 @@ Public Class WinFormLookLangFile
 		vLookForm.TopMost = True
 		If IsShowDialog Then
 			vLookForm.ShowDialog()
+			vLookForm.Dispose()
 		Else
 			vLookForm.Show()
 		End If
@@ -220,7 +221,7 @@ Public Class WinFormLookLangFile
 
 	Public Sub ShowItem()
 		Try
-			VItemList.Clear()
+			Dim VNewList As New List(Of vItem)
 			Invoke(Sub()
 
 					   ' SelectedValue is read on the UI thread. The worker then uses this field
@@ -228,7 +229,7 @@ Public Class WinFormLookLangFile
 					   VResxName = ImageListBoxControl1.SelectedValue.ToString
 					   ProgressPanel1.Visible = True
 					   ' The list and grid stay disabled until the rows are bound, so no new
-					   ' selection can be made while a reader is still filling VItemList.
+					   ' selection can be made while a reader is still filling the list.
 					   ImageListBoxControl1.Enabled = False
 					   GridControl1.Enabled = False
 				   End Sub)
@@ -246,7 +247,7 @@ Public Class WinFormLookLangFile
 					' the loop, and only the rows read before it are shown.
 					Dim vItem As New vItem With {.vName = CType(iter.Key, String),
 												.Value = CType(iter.Value, String)}
-					VItemList.Add(vItem)
+					VNewList.Add(vItem)
 				End While
 			Catch ex As Exception
 				Mlog.WriteLog("打开资源文件失败", ex, Qt.Config.TextLog.ShowLogType.Normal)
@@ -254,6 +255,7 @@ Public Class WinFormLookLangFile
 
 			Invoke(Sub()
 
+					   VItemList = VNewList
 					   GridControl1.DataSource = VItemList
 					   GridView1.RefreshData()
 					   ProgressPanel1.Visible = False
