@@ -5,11 +5,12 @@ Partial Class WinFormProjectSysSet
     End Sub
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
-        Dim resxForm As New WinFormBuildResxSet()
-        ' Setting Owner keeps the dialog above this form. ShowDialog blocks until the dialog is
-        ' closed.
-        resxForm.Owner = Me
-        resxForm.ShowDialog()
+        Using resxForm As New WinFormBuildResxSet()
+            ' Setting Owner keeps the dialog above this form. ShowDialog blocks until the dialog is
+            ' closed.
+            resxForm.Owner = Me
+            resxForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click
