@@ -174,7 +174,7 @@ Public Class WinFormResxBuild
                         Select Case Info.VAttartKey
                             Case NameOf(ResoucesBuild.VAttrModel.VHandlerResxCount)
                                 VHandlerResxCount = CInt(Info.VAttartValue)
-                            Case NameOf(ResoucesBuild.VAttrModel.CurrentInfo)
+                            Case NameOf(VResxFileCount)
                                 VResxFileCount = CInt(Info.VAttartValue)
                             Case NameOf(ResoucesBuild.VAttrModel.VBuildLangCount)
                                 VBuildLangCount = CInt(Info.VAttartValue)
@@ -232,7 +232,7 @@ Public Class WinFormResxBuild
                 If VResxFailCount > 0 OrElse VLangFailCount > 0 Then
                     AddShow(vbCrLf & VErrorInfo)
                     MessageBoxHelper.Show_(("在处理Resx配置文件或者生成语言包时发生错误." & vbCrLf & vbCrLf &
-                                  "可参考列表及日志,先还原Resx配置文件,然后重新检查项目自动生成语言包.").Mu(), MsgBoxStyle.YesNo, String.Empty, Nothing)
+                                  "可参考列表及日志,先还原Resx配置文件,然后重新检查项目自动生成语言包.").Mu(), MsgBoxStyle.OkOnly, String.Empty, Nothing)
                     MemoEdit1.Properties.ScrollBars = System.Windows.Forms.ScrollBars.Both
                 Else
                     If VResxFailCount > 0 Then AddShow("Resx配置文件处理失败:".Mu() & VResxFailCount.ToString)
