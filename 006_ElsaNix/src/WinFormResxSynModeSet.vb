@@ -13,9 +13,10 @@ Public Class WinFormResxSynModeSet
         InitializeComponent()
         ' 在 InitializeComponent() 调用之后添加任何初始化。
         VDataBinda = New BaseDataBind(Me, MConfig, Nothing, Nothing, New Dictionary(Of String, String))
-        ' The handler only runs on a change, so call it once to match TextEdit1 and SimpleButton2
-        ' to CheckEdit1's starting state.
+        ' The handlers only run on a change, so call them once to match TextEdit1 and SimpleButton2
+        ' to CheckEdit1's starting state, and CheckEdit1 to ToggleSwitch1's starting state.
         CheckEdit1_CheckedChanged(Nothing, Nothing)
+        ToggleSwitch1_Toggled(Nothing, Nothing)
     End Sub
 
     Private Sub ComboBoxEdit1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxEdit1.SelectedIndexChanged
