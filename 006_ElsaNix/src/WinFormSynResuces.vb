@@ -167,7 +167,7 @@ Public Class WinFormSynResuces
                 ' to the caller.
                 ProgressBarControl1.Properties.Maximum = CLng(argb)
                 ProgressBarControl1.Position = 0
-                ProgressBarControl1.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.None
+                ProgressBarControl1.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom
                 ProgressBarControl1.Properties.DisplayFormat.FormatString = (StringDecoder.DecodeString173).Mu & argc
 
             End If
