@@ -347,7 +347,7 @@ Public Class WinFormSystemSet
         ' treats index 0 as "no SDK" and clears LabelControl4.
         ComboBoxEdit3.Properties.Items.Add(StringExtensions.Mu(My.Resources.NoValueSelect))
         ComboBoxEdit3.Properties.Items.AddRange(BaseSdkTool.GetAllSdkVersionStr)
-        If ComboBoxEdit3.Properties.Items.Count <= 0 Then
+        If ComboBoxEdit3.Properties.Items.Count <= 1 Then
             LinkLabel2.Visible = True
         End If
         ' The designer size is replaced for every language other than zh_CN.
