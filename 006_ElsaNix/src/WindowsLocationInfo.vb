@@ -297,6 +297,7 @@ Partial Public Class WindowsLocationInfo
                 MdbItem = GWinResults.First()
                 newSession.Disconnect()
             Else
+                newSession.Disconnect()
                 Return Nothing
             End If
             Return MdbItem
