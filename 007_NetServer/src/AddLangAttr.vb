@@ -23,15 +23,15 @@ Public Class AddLangAttr
         Dim existingAttrNode As SyntaxNode = FindAttributeNode(root, attrName, isVB)
 
         ' 创建互操作性安全的属性节点
-        Dim newAttr As SyntaxNode = editor.Generator.AddAttributes(Nothing,
+        Dim newAttr As SyntaxNode = editor.Generator.GetAttributes(editor.Generator.AddAttributes(editor.Generator.CompilationUnit(),
             editor.Generator.Attribute(attrName,
                 editor.Generator.AttributeArgument(editor.Generator.LiteralExpression(value))
             )
-        )
+        )).First()
         If existingAttrNode IsNot Nothing Then
-            ' The new list takes the place of the found list; without a match, the attribute is
-            ' added to the compilation unit as an assembly attribute.
-            editor.ReplaceNode(existingAttrNode, newAttr)
+            ' The new list is an assembly attribute list and takes the place of the found list;
+            ' without a match, it is added to the compilation unit.
+            editor.ReplaceNode(existingAttrNode, newAttr.WithTriviaFrom(existingAttrNode))
         Else
             editor.AddAttribute(root, newAttr)
         End If
@@ -95,16 +95,14 @@ Public Class AddLangAttr
         Dim systemImport = generator.NamespaceImportDeclaration("System.Resources")
         Dim reflectionImport = generator.NamespaceImportDeclaration("System.Reflection")
 
-        Dim attr1 = generator.AddAttributes(Nothing,
-            generator.Attribute(AttrSatellite, generator.AttributeArgument(generator.LiteralExpression(vValue))))
+        Dim attr1 = generator.Attribute(AttrSatellite, generator.AttributeArgument(generator.LiteralExpression(vValue)))
 
-        Dim attr2 = generator.AddAttributes(Nothing,
-            generator.Attribute(AttrNeutral, generator.AttributeArgument(generator.LiteralExpression(lValue))))
+        Dim attr2 = generator.Attribute(AttrNeutral, generator.AttributeArgument(generator.LiteralExpression(lValue)))
 
         ' System.Resources supplies NeutralResourcesLanguage and System.Reflection supplies
         ' AssemblyCulture, so the generated attributes resolve without qualification.
-        Dim [imports] As New List(Of SyntaxNode) From {systemImport, reflectionImport, attr1, attr2}
-        Dim compilationUnit As SyntaxNode = generator.CompilationUnit([imports])
+        Dim [imports] As New List(Of SyntaxNode) From {systemImport, reflectionImport}
+        Dim compilationUnit As SyntaxNode = generator.AddAttributes(generator.CompilationUnit([imports]), attr1, attr2)
 
         ' 构建标准目录路径
         Dim dir = IO.Path.GetDirectoryName(project.FilePath)
@@ -116,8 +114,17 @@ Public Class AddLangAttr
         Dim fileName As String = IO.Path.Combine(dir, If(isVB, "AssemblyInfo.vb", "AssemblyInfo.cs"))
         ' UTF8Encoding(True) writes a byte order mark at the start of the file.
         IO.File.WriteAllText(fileName, compilationUnit.NormalizeWhitespace().ToFullString(), New System.Text.UTF8Encoding(True))
+        AddCompileItem(project.FilePath, fileName)
         MInfo.Send(InfoType.INFO, "新的程序集信息文档已创建：" & fileName, ShowLogType.None)
 
+    End Sub
+
+    Private Sub AddCompileItem(projectPath As String, fileName As String)
+        Dim doc As XDocument = XDocument.Load(projectPath)
+        Dim ns = doc.Root.Name.Namespace
+        Dim include As String = fileName.Substring(IO.Path.GetDirectoryName(projectPath).Length).TrimStart(IO.Path.DirectorySeparatorChar, IO.Path.AltDirectorySeparatorChar)
+        doc.Root.Add(New XElement(ns + "ItemGroup", New XElement(ns + "Compile", New XAttribute("Include", include))))
+        doc.Save(projectPath)
     End Sub
 
     Private Sub UpdateXmlTag(parent As XElement, name As XName, value As String)
@@ -264,7 +271,7 @@ Public Class AddLangAttr
         ' 创建文件的逻辑（如果不存在则创建）
         If assemblyInfoDoc Is Nothing Then
             ' The file is only written to disk; the Roslyn project object is not changed.
-            CreateNewAssemblyInfo(Mproject, vValue, lValue)
+            CreateNewAssemblyInfo(Mproject, String.Empty, lValue)
             Return
         End If
         ' 使用 Roslyn 的 DocumentEditor 安全修改文件
@@ -273,7 +280,7 @@ Public Class AddLangAttr
         ' come from the same document that was passed to CreateAsync.
         Dim root As SyntaxNode = Await assemblyInfoDoc.GetSyntaxRootAsync()
         ' 处理两个属性
-        ProcessAttribute(editor, root, AttrSatellite, vValue, isVB)
+        ProcessAttribute(editor, root, AttrSatellite, String.Empty, isVB)
         ProcessAttribute(editor, root, AttrNeutral, lValue, isVB)
 
         ' 应用更改并保存文档
