@@ -129,9 +129,9 @@ Public Class AddProjectLangAttr
                             Dim StrValue As String = v
                             Dim treeNod = CType(choleMem, SyntaxNode)
 
-                            ' Same check for the version marker. The version text is compared as
-                            ' given against the lowercased node text.
-                            If treeNod.ToFullString.ToLower.IndexOf(MessageTexts._42 & MConfig.BaseCurrentVersionLang & MessageTexts._42) > -1 Then
+                            ' Same check for the version marker. The version text is lowercased
+                            ' and compared against the lowercased node text.
+                            If treeNod.ToFullString.ToLower.IndexOf(MessageTexts._42 & MConfig.BaseCurrentVersionLang.ToLower & MessageTexts._42) > -1 Then
                                 Call MInfo.Send(InfoType.Info, MessageTexts._43.Mu & ShowStrRmTem(treeNod.ToFullString), ShowLogType.ShowMsg)
                                 WriteLog(treeNod.ToFullString, ShowLogType.ShowLog)
                                 issetV = True
