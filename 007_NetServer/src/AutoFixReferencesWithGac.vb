@@ -43,7 +43,7 @@ Public Class AutoFixReferencesWithGac
         gacPaths.Add(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "Microsoft.NET/assembly/GAC_32"))
         gacPaths.Add(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "Microsoft.NET/assembly/GAC_MSIL"))
 
-        For Each fixName In fixes
+        For Each fixName In fixes.Distinct()
             ' 跳过项目内已引用的程序集
             If fixedProject.MetadataReferences.Any(Function(r) r.Display.Contains(fixName & ".dll")) Then Continue For
 
@@ -61,8 +61,8 @@ Public Class AutoFixReferencesWithGac
                     If IO.Directory.Exists(baseGac) Then
                         Dim componentPath = IO.Path.Combine(baseGac, fixName)
                         If IO.Directory.Exists(componentPath) Then
-                            ' 获取版本目录并按名称降序排序，取最新的版本目录 (FirstOrDefault 在 Order By 之后选择第一项)
-                            Dim latestVersionDir As String = IO.Directory.GetDirectories(componentPath).OrderByDescending(Function(d) d).FirstOrDefault()
+                            ' 获取版本目录并按版本号降序排序，取最新的版本目录 (FirstOrDefault 在 Order By 之后选择第一项)
+                            Dim latestVersionDir As String = IO.Directory.GetDirectories(componentPath).OrderByDescending(Function(d) GacDirVersion(d)).ThenByDescending(Function(d) d).FirstOrDefault()
                             If latestVersionDir IsNot Nothing Then
                                 Dim potentialDllPath = IO.Path.Combine(latestVersionDir, fixName & ".dll")
                                 If IO.File.Exists(potentialDllPath) Then
@@ -84,6 +84,13 @@ Public Class AutoFixReferencesWithGac
 
         ' Roslyn projects are immutable, so the additions appear only on the returned project.
         Return If(added.Any(), fixedProject.AddMetadataReferences(added), fixedProject)
+    End Function
+
+    Private Shared Function GacDirVersion(dir As String) As Version
+        Dim parts = IO.Path.GetFileName(dir).Split("_"c)
+        Dim v As Version = Nothing
+        If parts.Length > 1 AndAlso Version.TryParse(parts(1), v) Then Return v
+        Return New Version()
     End Function
 
 End Class
