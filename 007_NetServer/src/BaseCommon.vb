@@ -252,7 +252,7 @@ Public Class BaseCommon
             VFileSavePath = MConfig.FileBackPath + VFileSavePath
         Else
             '极特殊情况，Startup项目
-            VFileSavePath = MConfig.FileBackPath + IO.Path.GetFileName(mOldPath)
+            VFileSavePath = MConfig.FileBackPath + IO.Path.DirectorySeparatorChar + IO.Path.GetFileName(mOldPath)
         End If
 
         VFileSavePath = VFileSavePath.Replace("/", IO.Path.DirectorySeparatorChar)
@@ -339,12 +339,13 @@ Public Class BaseCommon
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(mBakPath))
             End If
             ' The backup path was free when computed, so Copy without overwrite normally succeeds;
-            ' on failure the error is logged and whatever mBakPath held is returned.
+            ' on failure the error is logged and an empty string is returned.
             IO.File.Copy(FilePath, mBakPath)
             MInfo.Send(NetConfig.InfoType.FileBak, FilePath, mBakPath, EncodingPage, NetConfig.ShowLogType.Error)
             Call (MessageTexts._309() + FilePath + "   " + mBakPath).WriteLog(NetConfig.ShowLogType.Debug)
         Catch ex As Exception
             Call (MessageTexts._292().Mu + FilePath + MessageTexts._293().Mu + mBakPath).WriteLog(ex, NetConfig.ShowLogType.Info)
+            mBakPath = String.Empty
         End Try
         Common.FileUserContentBak(FilePath)
         Return mBakPath
