@@ -36,7 +36,7 @@ Public Class CodeSynCach
             MConnection.Open()
 
             Dim Mcommand = New SqliteCommand(String.Empty, MConnection)
-            Mcommand.CommandText = MessageTexts._357() + SortFilePath + MessageTexts._358() + MHash_ + MessageTexts._359() + CodeResxFileSortPath + MessageTexts._360() + CodeResxFileMd5 + MessageTexts._361()
+            Mcommand.CommandText = MessageTexts._357() + SortFilePath.Replace("'", "''") + MessageTexts._358() + MHash_ + MessageTexts._359() + CodeResxFileSortPath.Replace("'", "''") + MessageTexts._360() + CodeResxFileMd5 + MessageTexts._361()
             Dim MValue As Object = Mcommand.ExecuteScalar()
 
 
@@ -82,7 +82,7 @@ Public Class CodeSynCach
             Mcommand.Transaction = MTransaction
             Dim MSql As String = String.Empty
             For Each Item As CacheItem In NewList
-                Mcommand.CommandText = MessageTexts._362() + Item.SoucesFile + MessageTexts._363() + Item.SoucesFileMd5 + MessageTexts._363() + Item.TragetFile + MessageTexts._363() + MHash_2 + MessageTexts._364()
+                Mcommand.CommandText = MessageTexts._362() + Item.SoucesFile.Replace("'", "''") + MessageTexts._363() + Item.SoucesFileMd5 + MessageTexts._363() + Item.TragetFile.Replace("'", "''") + MessageTexts._363() + MHash_2 + MessageTexts._364()
                 Mcommand.ExecuteNonQuery()
             Next
 
