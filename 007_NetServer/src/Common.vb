@@ -194,9 +194,10 @@ RunDef:
     End Sub
 
     Public Shared Function GetRuntimeVersion(dllPath As String)
-        ' 使用反射只加载程序集元数据
-        Dim asm = Assembly.ReflectionOnlyLoadFrom(dllPath)
+        ' 从字节数组加载程序集，无文件锁
+        Dim asm = Assembly.Load(File.ReadAllBytes(dllPath))
         Console.WriteLine("Runtime Version: " & asm.ImageRuntimeVersion)
+        Return asm.ImageRuntimeVersion
     End Function
 
 #Region "用户信息"
