@@ -74,18 +74,18 @@ Public Class DocAddNamespaces
             ' VB.NET 最后一个 Imports 后应有一个空行
             ' 我们通过确保下一个节点有正确的前导 Trivia 来实现（在 newRoot 中，而不是 root 中）
             Dim firstMember As SyntaxNode = generator.GetMembers(newRoot).FirstOrDefault()
-            ' This replaces all leading trivia of the first member with one line break, separating
-            ' it from the imports.
+            ' This puts one line break ahead of the first member's existing leading trivia,
+            ' separating it from the imports.
             If firstMember IsNot Nothing Then
                 ' 在第一个成员前设置换行符作为前导 Trivia
                 newRoot = newRoot.ReplaceNode(firstMember,
-                    firstMember.WithLeadingTrivia(indentTrivia))
+                    firstMember.WithLeadingTrivia(firstMember.GetLeadingTrivia().Insert(0, indentTrivia)))
             End If
 
 
             ' 10. 添加 Formatter 注解以优化格式
             Dim formatterAnnotation = Formatter.Annotation
-            newRoot = newRoot.WithAdditionalAnnotations(formatterAnnotation)
+            newRoot = newRoot.ReplaceNodes(generator.GetNamespaceImports(newRoot), Function(o, n) n.WithAdditionalAnnotations(formatterAnnotation))
 
             ' 11. 创建新文档并格式化
             Dim newDocument As Document = document.WithSyntaxRoot(newRoot)
@@ -119,9 +119,9 @@ Public Class DocAddNamespaces
                 If content.Contains(us) Then
                     Continue For
                 End If
-                ' Each line is prepended, so the added imports end up in reverse order. For
-                ' example, A then B gives "Imports B" above "Imports A".
-                content = us & content
+                ' Each line is inserted ahead of the earlier ones, so the added imports end up in
+                ' reverse order. For example, A then B gives "Imports B" above "Imports A".
+                content = If(isCS, us & content, InsertAfterOptions(content, us))
             Next
 
             Return document.WithText(Microsoft.CodeAnalysis.Text.SourceText.From(content))
@@ -129,5 +129,25 @@ Public Class DocAddNamespaces
             MLog.WriteLog("添加命名空间失败", ex)
             Return document
         End Try
+    End Function
+
+    Private Shared Function InsertAfterOptions(ByVal content As String, ByVal line As String) As String
+        Dim pos = 0
+        Dim insertAt = 0
+        While pos < content.Length
+            Dim lineEnd = content.IndexOf(ChrW(10), pos)
+            Dim nextPos = If(lineEnd < 0, content.Length, lineEnd + 1)
+            Dim text = content.Substring(pos, nextPos - pos).Trim()
+            If text.StartsWith("Option ", StringComparison.OrdinalIgnoreCase) Then
+                insertAt = nextPos
+            ElseIf text.Length > 0 AndAlso Not text.StartsWith("'") Then
+                Exit While
+            End If
+            pos = nextPos
+        End While
+        If insertAt > 0 AndAlso content(insertAt - 1) <> ChrW(10) Then
+            line = Environment.NewLine & line
+        End If
+        Return content.Substring(0, insertAt) & line & content.Substring(insertAt)
     End Function
 End Class

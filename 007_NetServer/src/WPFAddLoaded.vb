@@ -192,6 +192,7 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
                 Dim statementsd As List(Of SyntaxNode) = generator.GetStatements(methodDeclaration).ToList()
                 statementsd.Add(invocation2)
                 ChildEventMethod = generator.WithStatements(ChildEventMethod, statementsd)
+                ChildEventMethod = ChildEventMethod.WithAdditionalAnnotations(Formatter.Annotation)
 
             End If
 
