@@ -27,40 +27,39 @@ Public Class GetCurrentRunFramewrok
                 Return FrameEnum.NetFramework
             Else
                 Dim Back = FrameEnum.NetFramework
-                ' Matching is by exact whole string. Every listed name returns NetFramework except
-                ' the "30.0"/"31.0" spellings, which return NetCore. A variant like
+                ' Matching is by exact whole string. Every listed name returns NetCore. A variant like
                 ' "net8.0-windows7.0" or "net9.0" falls to Case Else.
                 Select Case TragetVersion
                     Case "net8.0"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "net8.0-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "net7-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "net6-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "net5-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp6.0"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp6.0-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp5.0"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp5.0-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp3.0-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp3.0"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp3.1-windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp3.1"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp3.1windows"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcorecoreapp3.1"
-                        Back = FrameEnum.NetFramework
+                        Back = FrameEnum.NetCore
                     Case "netcoreapp30.0-windows"
                         Back = FrameEnum.NetCore
                     Case "netcoreapp31.0"
@@ -73,9 +72,14 @@ Public Class GetCurrentRunFramewrok
                         Back = FrameEnum.NetCore
                     Case "netcorecoreapp31.0"
                         Back = FrameEnum.NetCore
-                    ' Any unlisted name that contains "net" ends here and returns NetCore.
+                    ' Any unlisted name that contains "net" ends here. "net" followed only by digits,
+                    ' such as "net48", returns NetFramework; anything else returns NetCore.
                     Case Else
-                        Back = FrameEnum.NetCore
+                        If System.Text.RegularExpressions.Regex.IsMatch(TragetVersion, "^net\d+$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                            Back = FrameEnum.NetFramework
+                        Else
+                            Back = FrameEnum.NetCore
+                        End If
                 End Select
                 ' The chosen value and the raw input are logged on every path that reaches the
                 ' Select.
