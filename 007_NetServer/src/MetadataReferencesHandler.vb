@@ -38,7 +38,7 @@ Public Class MetadataReferencesHandler
                     ' Loading from bytes leaves the file on disk unlocked. The loaded assembly
                     ' stays in the process.
                     VAssembly = System.Reflection.Assembly.Load(System.IO.File.ReadAllBytes(VR.Display))
-                    If VAssembly.FullName.ToLower() = V_System_Runtime.ToLower Then
+                    If VAssembly.GetName().Name.ToLower() = V_System_Runtime.ToLower Then
                         VSyatemRuntimeContains = True
                         StringExtensions.WriteLog("扫描到已加载.Net程序集:".Mu() & VR.Display, ShowLogType.Debug)
                         Exit For
