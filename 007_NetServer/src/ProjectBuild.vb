@@ -22,11 +22,16 @@ Public Class ProjectBuild
 
         Public VQueue As New Queue(Of KeyValuePair(Of NetConfig.InfoType, String))
         Private VTime As New System.Timers.Timer()
+        Private ReadOnly vTimeLock As New Object()
+        Private vTimeStopped As Boolean = False
         Private Sub Elapsed_(sender As Object, e As System.Timers.ElapsedEventArgs)
             VTime.Stop()
             Try
                 If VQueue.Count > 0 Then
-                    Dim MItem = VQueue.Dequeue
+                    Dim MItem As KeyValuePair(Of NetConfig.InfoType, String)
+                    SyncLock VQueue
+                        MItem = VQueue.Dequeue
+                    End SyncLock
                     Select Case MItem.Key
                         Case NetConfig.InfoType.Info
                             MInfo.Send(NetConfig.InfoType.Info, MItem.Value, NetConfig.ShowLogType.Lable)
@@ -40,13 +45,26 @@ Public Class ProjectBuild
             Catch ex As Exception
 
             End Try
-            VTime.Start()
+            SyncLock vTimeLock
+                If Not vTimeStopped Then VTime.Start()
+            End SyncLock
+        End Sub
+        Friend Sub StopTimer()
+            SyncLock vTimeLock
+                vTimeStopped = True
+                VTime.Stop()
+                VTime.Dispose()
+            End SyncLock
         End Sub
         Public Sub AddInfo(Type As NetConfig.InfoType, VContent As String)
-            VQueue.Enqueue(New KeyValuePair(Of NetConfig.InfoType, String)(Type, VContent))
+            SyncLock VQueue
+                VQueue.Enqueue(New KeyValuePair(Of NetConfig.InfoType, String)(Type, VContent))
+            End SyncLock
         End Sub
         Public Overrides Sub Write(ByVal value As String)
-            VQueue.Enqueue(New KeyValuePair(Of NetConfig.InfoType, String)(NetConfig.InfoType.Info, value))
+            SyncLock VQueue
+                VQueue.Enqueue(New KeyValuePair(Of NetConfig.InfoType, String)(NetConfig.InfoType.Info, value))
+            End SyncLock
 
         End Sub
     End Class
@@ -90,6 +108,9 @@ Public Class ProjectBuild
         While VWriteInfo.VQueue.Count > 0
             Continue While
         End While
+        VWriteInfo.StopTimer()
+        projectCollection.UnloadAllProjects()
+        projectCollection.Dispose()
 
     End Sub
 
