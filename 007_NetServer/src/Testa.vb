@@ -7,6 +7,7 @@ Public Class Testa
     Public Shared Async Sub AnalyzeSolutionOrProject()
 
         Dim workspace As MSBuildWorkspace = MSBuildWorkspace.Create()
+        Try
 
         ' 1. 确定要分析的解决方案或项目文件路径
 
@@ -23,7 +24,9 @@ Public Class Testa
         Console.ReadLine()
 
         ' Disposed only after Enter is pressed, so the workspace stays open while output is read.
+        Finally
         workspace.Dispose()
+        End Try
 
     End Sub
 
