@@ -29,16 +29,20 @@ Public Class AssemblyInfoUpdater
 
         ' Every lookup runs against OriginalRoot, so a later name does not see edits queued by
         ' earlier iterations.
+        Dim handled As Boolean = False
         For Each name In names
+            If handled Then Exit For
             Dim attrNode = FindAttributeNode(root, name, isVB)
             If attrNode IsNot Nothing Then
                 ' Met à jour la valeur de l'attribut
                 Dim newAttr = CreateAttributeNode(name, value)
                 editor.ReplaceNode(attrNode, newAttr)
-            Else
+                handled = True
+            ElseIf Not names.Any(Function(n) FindAttributeNode(root, n, isVB) IsNot Nothing) Then
                 ' Ajoute l'attribut si absent
                 Dim newAttr = CreateAttributeNode(name, value)
                 editor.AddAttribute(editor.OriginalRoot, newAttr)
+                handled = True
             End If
         Next
     End Sub
@@ -72,9 +76,10 @@ Public Class AssemblyInfoUpdater
         Dim root As XElement = xdoc.Root
 
         ' Cherche ou crée un PropertyGroup pour insérer les propriétés
-        Dim propertyGroup As XElement = root.Element("PropertyGroup")
+        Dim ns = root.Name.Namespace
+        Dim propertyGroup As XElement = root.Element(ns + "PropertyGroup")
         If propertyGroup Is Nothing Then
-            propertyGroup = New XElement("PropertyGroup")
+            propertyGroup = New XElement(ns + "PropertyGroup")
             root.AddFirst(propertyGroup)
         End If
 
@@ -86,11 +91,11 @@ Public Class AssemblyInfoUpdater
 
         ' Pour chaque propriété, update ou ajout s'il n'existe pas
         For Each kvp In properties
-            Dim versionElement = propertyGroup.Element(kvp.Key)
+            Dim versionElement = propertyGroup.Element(ns + kvp.Key)
             If versionElement IsNot Nothing Then
                 versionElement.Value = kvp.Value
             Else
-                propertyGroup.Add(New XElement(kvp.Key, kvp.Value))
+                propertyGroup.Add(New XElement(ns + kvp.Key, kvp.Value))
             End If
         Next
 
@@ -109,15 +114,14 @@ Public Class AssemblyInfoUpdater
         Dim literalExpr = gen.LiteralExpression(value)
         Dim attrArg = gen.AttributeArgument(literalExpr)
         Dim attrNode = gen.Attribute(attrName, {attrArg})
-        Dim fullAttrList = gen.AddAttributes(Nothing, {attrNode})
-        Return fullAttrList
+        Return gen.GetAttributes(gen.AddAttributes(gen.CompilationUnit(), attrNode)).First()
     End Function
     Sub CreateNewAssemblyInfo(project As Project, attrNames() As String, value As String)
         Dim assemblyInfoFileName = If(project.Language = "Visual Basic", "AssemblyInfo.vb", "AssemblyInfo.cs")
         Dim assemblyInfoFilePath = IO.Path.Combine(IO.Path.GetDirectoryName(project.FilePath), assemblyInfoFileName)
 
         Dim attributes As New List(Of String)
-        For Each name In attrNames
+        For Each name In attrNames.Take(1)
             Dim attrNode = CreateAttributeNode(name, value)
             attributes.Add(attrNode.NormalizeWhitespace().ToFullString())
         Next
@@ -166,13 +170,13 @@ Public Class AssemblyInfoUpdater
         ' Chercher un fichier déjà ouvert avec 'AssemblyInfo'
         Dim doc = project.Documents.FirstOrDefault(Function(d) d.Name.Contains("AssemblyInfo"))
         Dim attrNode = gen.Attribute("SatelliteContractVersion", gen.AttributeArgument(gen.LiteralExpression("1.0.0")))
-        Dim fullAttrList = gen.AddAttributes(Nothing, attrNode)
+        Dim fullAttrList = gen.AddAttributes(gen.CompilationUnit(), attrNode)
 
         If doc Is Nothing Then
             ' Pas de fichier AssemblyInfo : on en crée un
             Dim fileName = If(project.Language = "Visual Basic", "AssemblyInfo.vb", "AssemblyInfo.cs")
 
-            Dim code = gen.CompilationUnit(fullAttrList).NormalizeWhitespace().ToFullString()
+            Dim code = fullAttrList.NormalizeWhitespace().ToFullString()
             ' Roslyn objects are immutable: the returned project holds the new document, but
             ' nothing reaches disk here.
             Dim newDoc = project.AddDocument(fileName, code, folders:={"Properties"})
@@ -187,9 +191,8 @@ Public Class AssemblyInfoUpdater
         Dim editor As DocumentEditor = Await DocumentEditor.CreateAsync(doc)
         Dim generator = editor.Generator
         Dim root = Await doc.GetSyntaxRootAsync()
-        ' DescendantNodes walks in document order, so the first node whose text contains the name
-        ' can be a large enclosing node.
-        Dim attrNode = root.DescendantNodes().FirstOrDefault(Function(n) n.ToString().Contains(attrName))
+        ' Looks up the assembly attribute list that carries the name.
+        Dim attrNode = FindAttributeNode(root, attrName, doc.Project.Language = LanguageNames.VisualBasic)
         Dim newAttr = CreateAttributeNode(attrName, newValue)
 
         If attrNode IsNot Nothing Then
@@ -231,10 +234,10 @@ Public Class AssemblyInfoUpdater
         If assemblyDoc IsNot Nothing Then
             Dim editorAsm = Await DocumentEditor.CreateAsync(assemblyDoc)
             Dim asmRoot = Await assemblyDoc.GetSyntaxRootAsync()
-            ' Takes the first node whose text contains "Version".
-            Dim attrNodeLegacy = asmRoot.DescendantNodes().FirstOrDefault(Function(n) n.ToString().Contains("Version"))
+            ' Takes the assembly attribute list that carries SatelliteContractVersion.
+            Dim attrNodeLegacy = FindAttributeNode(asmRoot, ShortAttrName, Module1.Mproject.Language = LanguageNames.VisualBasic)
             If attrNodeLegacy IsNot Nothing Then
-                editorAsm.ReplaceNode(attrNodeLegacy, attrNode)
+                editorAsm.ReplaceNode(attrNodeLegacy, CreateAttributeNode(ShortAttrName, value))
             Else
                 editorAsm.AddAttribute(asmRoot, attrNode)
             End If
@@ -246,7 +249,7 @@ Public Class AssemblyInfoUpdater
             Dim dir = System.IO.Path.GetDirectoryName(projectPath)
             Dim fileName = If(Mproject.Language = "Visual Basic", "AssemblyInfo.vb", "AssemblyInfo.cs")
             Dim fullPath = System.IO.Path.Combine(dir, fileName)
-            Dim code = gen.CompilationUnit(gen.AddAttributes(Nothing, attrNode)).NormalizeWhitespace.ToFullString()
+            Dim code = gen.AddAttributes(gen.CompilationUnit(), attrNode).NormalizeWhitespace.ToFullString()
             System.IO.File.WriteAllText(fullPath, code)
             Console.WriteLine($"Fichier {fileName} créé avec attribut SatelliteContractVersion.")
         End If
@@ -268,6 +271,7 @@ Public Class AssemblyInfoUpdater
                 Dim editor As DocumentEditor = Await DocumentEditor.CreateAsync(assemblyDoc)
                 UpdateOrAddAttributes(editor, attrNames, attributeValue)
                 Dim changedDoc = editor.GetChangedDocument()
+                System.IO.File.WriteAllText(assemblyDoc.FilePath, (Await changedDoc.GetTextAsync()).ToString())
             Else
 
                 CreateNewAssemblyInfo(project, attrNames, attributeValue)
