@@ -152,7 +152,7 @@ Namespace WinLocal
 
                             End If
                             If Not IsNothing(node.Attributes("Name")) Then
-                                If node.Name.ToLower() = "SpanTID" Then
+                                If node.Name.ToLower() = "spantid" Then
                                     KeyStr = node.Attributes("Name").Value
                                     If Not _Keys.Add(KeyStr) Then
                                         Continue For
@@ -176,9 +176,11 @@ Namespace WinLocal
 
                 End If
 
-                ' The marker is appended on every call, whether or not the loaded file already
-                ' contains one.
-                VDoc.DocumentElement.AppendChild(XmlLocalElement(VDoc))
+                ' The marker is appended only when the file at VSavePath does not already
+                ' contain one.
+                If Not IsReadResxIsEnabledLocatol(VSavePath, VDoc) Then
+                    VDoc.DocumentElement.AppendChild(XmlLocalElement(VDoc))
+                End If
 
                 ' These keys get a "--$Arh_MsgId_Mu" suffix, so "Title" is written as
                 ' "Title--$Arh_MsgId_Mu". They do not pass through _Keys.
