@@ -10,7 +10,7 @@ Public Class ConcatenateExpressionVB
     ''' <summary>
     ''' Rebuilds the text of an &amp; chain by prepending each level's parts to Value_. For ("a"
     ''' &amp; Chr(66)) &amp; "c", this level adds "c" and the nested level adds "B" then "a", giving
-    ''' "aBc". Each level uses only its first Chr call and its first literal.
+    ''' "aBc". Each level uses only its first Chr call, but each of its literals.
     ''' </summary>
     Public Shared Function GetPropertyName(ByRef VConcate As BinaryExpressionSyntax, ByRef Value_ As String) As Boolean
         Try
@@ -30,22 +30,27 @@ Public Class ConcatenateExpressionVB
             End If
             '存在藏语文本的时候
             Dim Tibetan As SyntaxNode = Nothing
+            Dim ChrText As String = ""
             If VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).Count > 0 Then
                 Tibetan = VConcate.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).First
                 If (CType(Tibetan, InvocationExpressionSyntax).Expression.ToFullString) = "Chr" Then
                     ' The first run of digits is read as a code and passed to ChrW, so Chr(66)
                     ' gives "B". With no digits, CInt throws and the function returns False.
                     Dim RepValue As String = System.Text.RegularExpressions.Regex.Match(Tibetan.ToFullString, "\d+").Value
-                    Value_ = $"{ChrW(CInt(RepValue))}" & Value_
+                    ChrText = $"{ChrW(CInt(RepValue))}"
+                    Value_ = ChrText & Value_
                 Else
                     Call $"发现文本解析不是:  {Tibetan.ToFullString}".WriteLog(NetConfig.ShowLogType.LogShowTypeAll)
                 End If
             End If
-            If VConcate.ChildNodes.Where(Function(x) x.IsKind(VisualBasic.SyntaxKind.StringLiteralExpression)).Count <> 0 Then
-                Tibetan = VConcate.ChildNodes.Where(Function(x) x.IsKind(VisualBasic.SyntaxKind.StringLiteralExpression)).First
+            For Each Tibetan In VConcate.ChildNodes.Where(Function(x) x.IsKind(VisualBasic.SyntaxKind.StringLiteralExpression)).Reverse
                 Dim TibetanStr = Tibetan.GetFirstToken.ValueText
-                Value_ = TibetanStr & Value_
-            End If
+                If ChrText <> "" AndAlso VConcate.Right Is Tibetan Then
+                    Value_ = ChrText & TibetanStr & Value_.Substring(ChrText.Length)
+                Else
+                    Value_ = TibetanStr & Value_
+                End If
+            Next
             '只要还有二位运算就启用递归
             If VConcate.ChildNodes.Where(Function(x) x.IsKind(VisualBasic.SyntaxKind.ConcatenateExpression)).Count > 0 Then
                 ' Recursion follows only the first nested concatenation. Because & is
