@@ -41,7 +41,7 @@ Namespace WinLocal
                     IsForm = True
                     Return True
                 End If
-                If baseTypeName.Contains("System.Windows.Forms.Component") Then Return True
+                If baseTypeName.Contains("System.ComponentModel.Component") Then Return True
                 baseType = baseType.BaseType
             End While
             Return False
@@ -96,10 +96,10 @@ Namespace WinLocal
                     MInfo.Send(InfoType.InputItemFile, "FormCreateItem", "AddItem", String.Empty, {VFullPath, VfullName, VnameSpace, VClass, VTimerToke}, ShowLogType.Debug)
 
                     If IsNothing(symbol.DeclaringSyntaxReferences) Then StringExtensions.WriteLog("获取空白的语法符号" & obj_Doc.FilePath, ShowLogType.Debug) : Continue While
-                    ' Skips the class when any of its declarations contains an identifier named
-                    ' InitializeComponent. Since this runs after the report above, the host still
+                    ' Skips the class when the source of any of its declarations already contains
+                    ' a localization call. Since this runs after the report above, the host still
                     ' hears about such classes; they just are not rewritten.
-                    If IsLocalizationEnabledInSymbol(symbol) Then StringExtensions.WriteLog("已处理过:" & obj_Doc.FilePath, ShowLogType.Debug) : Continue While
+                    If IsLocalizationEnabledInSymbol_(symbol) Then StringExtensions.WriteLog("已处理过:" & obj_Doc.FilePath, ShowLogType.Debug) : Continue While
                     Dim targetDocument As Document = Nothing
                     For Each syntaxRef In symbol.DeclaringSyntaxReferences
                         Dim syntaxTree = syntaxRef.SyntaxTree
@@ -429,10 +429,10 @@ Namespace WinLocal
 
             ' 使用正则表达式移除空行
             Dim methodText As String = methodNode.ToFullString()
-            ' Each run of line breaks and spaces that ends right before a line break or the end of
-            ' the text becomes two line breaks. The Formatter pass below then reflows the
+            ' Each line break followed by one or more lines holding only spaces or tabs becomes a
+            ' single line break. The Formatter pass below then reflows the
             ' whitespace.
-            Dim cleanedMethodText As String = Regex.Replace(methodText, "(?:\r\n|\n|\r|\u0020)+(?=\r\n|\n|\r|$)", Environment.NewLine & Environment.NewLine)
+            Dim cleanedMethodText As String = Regex.Replace(methodText, "(?:\r\n|\n|\r)(?:[\u0020\t]*(?:\r\n|\n|\r))+", Environment.NewLine)
 
             ' 重新创建一个方法节点
             Dim newMethodNode As SyntaxNode = If(document.Project.Language = "C#", Microsoft.CodeAnalysis.CSharp.CSharpSyntaxTree.ParseText(cleanedMethodText).GetRoot.ChildNodes.FirstOrDefault, VisualBasicSyntaxTree.ParseText(cleanedMethodText).GetRoot.ChildNodes.FirstOrDefault)
