@@ -102,6 +102,7 @@ Public Class WindowsVisitCharp : Inherits CSharpSyntaxRewriter
                         Continue For
                     End If
 
+                    VParentName = String.Empty
                     ' A property symbol means the target belongs to the form itself, so it is
                     ' grouped under the seeded form key.
                     If VSymbol.Kind = SymbolKind.Property Then
@@ -396,6 +397,9 @@ Public Class WindowsVisitCharp : Inherits CSharpSyntaxRewriter
 
                         End If
                     Case SyntaxKind.InvocationExpression
+                        If PropertyValue.Contains(Common.VClassSplitStr) Then
+                            PropertyValue = PropertyValue.Substring(0, PropertyValue.LastIndexOf(Common.VClassSplitStr))
+                        End If
                         If Not VFieldType.ContainsKey(PropertyName) Then
                             Continue For
                         End If
@@ -456,7 +460,7 @@ Web10:
                             Next
 
                             If ReplaceText.EndsWith(vbCrLf) Then
-                                ReplaceText = ReplaceText.Substring(0, ReplaceText.Length - 1)
+                                ReplaceText = ReplaceText.Substring(0, ReplaceText.Length - vbCrLf.Length)
                             End If
                             ' The replacement is always an Items.AddRange call on the control,
                             ' whichever of the three control types jumped here.
