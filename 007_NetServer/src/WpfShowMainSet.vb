@@ -7,7 +7,7 @@ Imports NetConfig
 Module WpfShowMainSet
 
     ''' <summary>
-    ''' The empty Catch hides every failure, including a Nothing document reaching the next lookup.
+    ''' The Catch passes every failure on to the caller, including a Nothing document reaching the next lookup.
     ''' Failures inside the Async Sub below are not caught here.
     ''' </summary>
     Public Sub WepShowSet()
@@ -18,6 +18,7 @@ Module WpfShowMainSet
 
             SetMainShow(rr)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
     Public Async Sub SetMainShow(ByVal CtorNode As SyntaxNode)
@@ -45,8 +46,8 @@ Module WpfShowMainSet
         Dim exprInvocation As SyntaxNode = CtorNode.DescendantNodes.
             FirstOrDefault(Function(d)
                                ' The first descendant whose text contains that name is taken. In
-                               ' VB that is any node containing "New".
-                               Return d.ToString.Contains(ifrS)
+                               ' VB that is any node containing "New" outside the Sub New header.
+                               Return d.ToString.Contains(ifrS) AndAlso Not d.AncestorsAndSelf().OfType(Of VisualBasic.Syntax.SubNewStatementSyntax)().Any()
                            End Function)
 
         If Not exprInvocation Is Nothing Then
@@ -86,10 +87,12 @@ Module WpfShowMainSet
             End If
 
 
-            ' The edit exists only in the local result document. This method writes nothing to
-            ' disk.
+            ' The edit is made in the local result document and its text is written back to the
+            ' document's file.
             If Not containingStatement Is Nothing Then
                 result = doc.WithSyntaxRoot(root.ReplaceNode(containingStatement, setupStatement))
+                Dim newText = Await result.GetTextAsync()
+                System.IO.File.WriteAllText(doc.FilePath, newText.ToString(), If(newText.Encoding, System.Text.Encoding.UTF8))
                 WriteLog("已替换 InitializeComponent 模块 : " & doc.FilePath, ShowLogType.Success)
             End If
         End If
