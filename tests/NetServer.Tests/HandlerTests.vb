@@ -70,4 +70,34 @@ Public Class HandlerTests
         Assert.Contains("ComponentResourceManager(GetType(Form1))", VDesigner)
         Assert.DoesNotContain("""你好""", VDesigner)
     End Sub
+
+    <Fact>
+    Public Sub AddUsingDirectivesKeepsLeadingComments()
+        Dim VDoc = New Microsoft.CodeAnalysis.AdhocWorkspace().AddProject("P", Microsoft.CodeAnalysis.LanguageNames.VisualBasic).AddDocument("M.vb",
+            "Option Strict On" & vbCrLf & "' Keep me" & vbCrLf & "Module M" & vbCrLf & "End Module" & vbCrLf)
+        Dim VText = DocAddNamespaces.AddUsingDirectives(VDoc, {"NetServer"}).GetTextAsync().Result.ToString()
+        Assert.Contains("Imports NetServer", VText)
+        Assert.Contains("' Keep me", VText)
+    End Sub
+
+    <Theory>
+    <InlineData("""a"" & ""b"" & ""c""", "abc")>
+    <InlineData("Chr(66) & ""c""", "Bc")>
+    Public Sub ConcatenateValueKeepsTextInOrder(VExpr As String, VExpected As String)
+        Dim VConcate = DirectCast(Microsoft.CodeAnalysis.VisualBasic.SyntaxFactory.ParseExpression(VExpr), Microsoft.CodeAnalysis.VisualBasic.Syntax.BinaryExpressionSyntax)
+        Dim VValue = String.Empty
+        Assert.True(NetServer.WinLocal.ConcatenateExpressionVB.GetConcatenateExpressionValue(VConcate, VValue))
+        Assert.Equal(VExpected, VValue)
+    End Sub
+
+    <Fact>
+    Public Sub WinResxHandlerProcessesCSharpForm()
+        Dim VProj = NewProject("A.csproj", "<TargetFramework>net48</TargetFramework></PropertyGroup><ItemGroup><Reference Include=""System.Windows.Forms"" /><PackageReference Include=""Microsoft.NETFramework.ReferenceAssemblies.net48"" Version=""1.0.3"" /></ItemGroup><PropertyGroup>",
+            "Form1.cs", "public partial class Form1 : System.Windows.Forms.Form { public Form1() { InitializeComponent(); } }",
+            "Form1.Designer.cs", "partial class Form1 {" & vbLf & "private void InitializeComponent() {" & vbLf & "this.button1 = new System.Windows.Forms.Button();" & vbLf & "this.SuspendLayout();" & vbLf &
+            "this.button1.Text = ""你好"";" & vbLf & "this.ResumeLayout(false);" & vbLf & "}" & vbLf & "private System.Windows.Forms.Button button1;" & vbLf & "}")
+        Module1.MConfig.FileCodeScan_WinLocal_EnabledCachSet = False
+        NetServer.WinLocal.WinResxHandler.StartHandler()
+        Assert.Contains("你好", File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), "form1.Designer.resx")))
+    End Sub
 End Class
