@@ -55,6 +55,26 @@ Public Class HandlerTests
     End Sub
 
     <Fact>
+    Public Sub AddLangAttrKeepsLegacyAssemblyNeutral()
+        Dim VProj = NewProject("A.csproj", "<TargetFramework>net10.0</TargetFramework>", "AssemblyInfo.cs", "using System.Reflection;" & vbLf & "[assembly: AssemblyCulture("""")]")
+        File.WriteAllText(VProj, "<Project xmlns=""http://schemas.microsoft.com/developer/msbuild/2003""><ItemGroup><Compile Include=""AssemblyInfo.cs"" /></ItemGroup><Import Project=""$(MSBuildToolsPath)\Microsoft.CSharp.targets"" /></Project>")
+        ProjectHost.ProjectHnadler.OpenProjectAsync(VProj).GetAwaiter().GetResult()
+        Call New AddLangAttr().ExecuteAsync(VProj, "1.0", "en").GetAwaiter().GetResult()
+        Dim VText = File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), "AssemblyInfo.cs")).Replace(" ", "")
+        Assert.Contains("[assembly:AssemblyCultureAttribute("""")]", VText)
+        Assert.Contains("[assembly:NeutralResourcesLanguageAttribute(""en"")]", VText)
+    End Sub
+
+    <Fact>
+    Public Sub AddLangAttrCompilesNewAssemblyInfo()
+        Dim VProj = NewProject("A.csproj", "<TargetFramework>net10.0</TargetFramework>")
+        File.WriteAllText(VProj, "<Project xmlns=""http://schemas.microsoft.com/developer/msbuild/2003""><Import Project=""$(MSBuildToolsPath)\Microsoft.CSharp.targets"" /></Project>")
+        ProjectHost.ProjectHnadler.OpenProjectAsync(VProj).GetAwaiter().GetResult()
+        Call New AddLangAttr().ExecuteAsync(VProj, "1.0", "en").GetAwaiter().GetResult()
+        Assert.Contains(XDocument.Load(VProj).Descendants(), Function(i) i.Name.LocalName = "Compile" AndAlso i.Attribute("Include")?.Value = "AssemblyInfo.cs")
+    End Sub
+
+    <Fact>
     Public Sub WinResxHandlerMakesFormLocalizable()
         Dim VProj = NewProject("A.vbproj", "<TargetFramework>net48</TargetFramework><MyType>Empty</MyType></PropertyGroup><ItemGroup><Reference Include=""System.Windows.Forms"" /><PackageReference Include=""Microsoft.NETFramework.ReferenceAssemblies.net48"" Version=""1.0.3"" /></ItemGroup><PropertyGroup>",
             "Form1.vb", "Public Class Form1" & vbLf & "End Class",
