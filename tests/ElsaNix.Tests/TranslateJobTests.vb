@@ -21,4 +21,15 @@ Public Class TranslateJobTests
         Assert.False(CBool(ok))
         Assert.Equal(StringDecoder._343.Mu(), args(4))
     End Sub
+
+    <Fact>
+    Public Sub EveryFileBarOfTheRunGetsARowOfItsOwn()
+        ' The screen adds one bar per language file (AddProcessDoc, Right); here none has finished yet.
+        Dim bars As New QT.DevExpress_.DocumentManager_WidgetView_Sort(New DevExpress.XtraEditors.XtraScrollableControl, False)
+        For i = 1 To 23
+            bars.Process_Add("file" & i, 10, 0)
+        Next
+        Assert.Equal(23, bars.VWidgetView.Rows.Count)
+        Assert.Equal(23 * 43, bars.VXtraUserControl.Height)
+    End Sub
 End Class

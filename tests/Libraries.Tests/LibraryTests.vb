@@ -8,7 +8,8 @@ Imports Xunit
 ' assembly), so these tests run this assembly as a program in an application domain of its own.
 Public Module Program
     Public Sub Main(args As String())
-        If args.Length > 2 Then QtLang.SetShowLang(args(2))
+        QtLang.EanbledCach = args.Length > 3 ' a fourth argument turns the cache on
+        If args.Length > 2 Then QtLang.SetShowLang(args(2)) : Call "Hello".Mu() : Call "Hi".Mu("Greeting")
         If args(0) <> "" Then QtLang.SetShowLang(args(0))
         Thread.CurrentThread.CurrentUICulture = CultureInfo.InvariantCulture
         QtLang.ReadLangShow()
@@ -43,6 +44,19 @@ Public Class MultiLangTests
     <Fact>
     Public Sub UnknownLanguageKeepsTheOneSetBefore()
         Assert.Equal({"fr", "fr", "Bonjour", "Salut", "Untranslated"}, RunAsProgram("not-a-language-xx", "fr"))
+    End Sub
+
+    <Fact>
+    Public Sub CachedTextsFollowALanguageSwitch()
+        Assert.Equal({"de", "de", "Hello", "Hi", "Untranslated"}, RunAsProgram("de", "fr", "cache"))
+    End Sub
+
+    <Fact>
+    Public Sub DeletesAKeyDirectlyUnderTheHive()
+        Dim key As String = "HKEY_CURRENT_USER\LibrariesTests" & Guid.NewGuid().ToString("N")
+        Assert.True(Qt.Computer.Registry.SetALLBitRegistryValue(key, "Value", "1"))
+        Assert.True(Qt.Computer.Registry.DeleteALLBitRegistryKey(key))
+        Assert.False(Qt.Computer.Registry.IsExists(key))
     End Sub
 
     <Fact>
