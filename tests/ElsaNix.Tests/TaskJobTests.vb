@@ -56,6 +56,12 @@ Public Class TaskJobTests
         GetType(ThCharCount).GetMethod("CountHandler", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {False})
         Assert.Equal(5L, MConfig.Count_ThCount)
         Assert.Equal(11L, MConfig.Count_NoAllCount)
+        ' Translated later the same day: the file is counted again, not taken from the cache.
+        File.WriteAllText(Path.Combine(MConfig.GetLangDirPath, "de", "Form1.rs_resx"), "<root>" & entry(True, "Hello") & entry(False, "Bye") & "</root>")
+        ThCharCount.VResxCountCach = New ResxCountCach
+        GetType(ThCharCount).GetMethod("CountHandler", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {False})
+        Assert.Equal(10L, MConfig.Count_ThCount)
+        Assert.Equal(6L, MConfig.Count_NoAllCount)
     End Sub
 
     <Fact>
@@ -64,6 +70,7 @@ Public Class TaskJobTests
         FileCodeScan_ResultData.GetIniSession() ' as the scan screen's Load does
         Dim items = {New WinFormFileCodeScan_ResultInfo.vItem("文件更新结果", "成功, Program.vb", Now)}
         FileCodeScan_ResultData.AddItem(items)
+        Assert.Equal(1, FileCodeScan_ResultData.GetColl(Now, Now).Count) ' today's results, asked for today only
         Using all As New WinFormFileCodeScan_ResultInfoAll
             S.Pump(AddressOf all.Show, 3000, Function() all.GridView1.RowCount > 0)
             Assert.Equal("成功, Program.vb", all.GridView1.GetRowCellValue(0, "Value"))
