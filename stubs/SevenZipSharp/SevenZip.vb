@@ -25,6 +25,7 @@ Namespace SevenZip
 
     Public Class SevenZipExtractor
         Inherits SevenZipBase
+        Implements IDisposable
         Private ReadOnly VArchivePath As String
 
         Public Event Extracting As EventHandler(Of ProgressEventArgs)
@@ -33,6 +34,10 @@ Namespace SevenZip
         Public Sub New(archiveFullName As String)
             If Not IO.File.Exists(archiveFullName) Then Throw New IO.FileNotFoundException(archiveFullName, archiveFullName)
             VArchivePath = archiveFullName
+        End Sub
+
+        ''' <summary>ExtractArchive opens and closes the archive itself, so nothing stays held to release here.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         ''' <summary>Writes every entry under directory, keeping the archive's folders and overwriting files; Extracting reports each new percent, ExtractionFinished the end.</summary>
