@@ -52,4 +52,21 @@ Public Class ProjectDataTests
         Assert.Equal("5D41402ABC4B2A76B9719D911017C592", Qt.Security.Md5Hasher.GetFileHashBlack(file))
         Assert.Equal("", Qt.Security.Md5Hasher.GetFileHashBlack(file & ".missing"))
     End Sub
+
+    <Fact>
+    Public Sub SdkCheckReadsClassicAndSdkStyleProjects()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        ' A classic project as Visual Studio writes it: the MSBuild namespace and the version with its "v".
+        Dim classic As String = Path.Combine(dir, "Classic.vbproj")
+        File.WriteAllText(classic, "<Project ToolsVersion=""15.0"" xmlns=""http://schemas.microsoft.com/developer/msbuild/2003""><PropertyGroup>" &
+                          "<TargetFrameworkVersion>v4.0</TargetFrameworkVersion><PlatformTarget>x64</PlatformTarget></PropertyGroup></Project>")
+        Assert.Equal({"4.0.x64.", "vs_BuildTools.exe"}, New NetFrameworkFaDown().GetNeedInstallIitem(classic).Select(Function(i) i.DotNetVersion))
+        ' An SDK-style project is .NET Core by its TargetFramework, unless that names .NET Framework.
+        Dim sdk As String = Path.Combine(dir, "Sdk.csproj")
+        File.WriteAllText(sdk, "<Project Sdk=""Microsoft.NET.Sdk""><PropertyGroup><TargetFramework>net8.0</TargetFramework></PropertyGroup></Project>")
+        Assert.Equal(NetFrameworkFaDown.NetFramework.NetCore, NetFrameworkFaDown.GetKindForProject(sdk))
+        File.WriteAllText(sdk, "<Project Sdk=""Microsoft.NET.Sdk""><PropertyGroup><TargetFramework>net48</TargetFramework></PropertyGroup></Project>")
+        Assert.Equal(NetFrameworkFaDown.NetFramework.NetFramework, NetFrameworkFaDown.GetKindForProject(sdk))
+    End Sub
 End Class
