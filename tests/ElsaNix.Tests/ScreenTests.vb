@@ -63,6 +63,24 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub DetailsWindowColoursTheWholeMessageWithItsExtraLines()
+        Using f As New BaseShowInfoDetails
+            Pump(AddressOf f.Show, 200)
+            f.vOpertionInofEvent(NetConfig.InfoType.Info, "Start", String.Empty, String.Empty, Nothing)
+            f.vOpertionInofEvent(NetConfig.InfoType.Error, "Load", String.Empty, String.Empty, {"first", "second"})
+            Dim box = f.RichTextBox1
+            Dim text As String = box.Text
+            For Each i In {text.IndexOf("1-Load"), text.LastIndexOf("second") + 5}
+                box.Select(i, 1)
+                Assert.Equal(Drawing.Color.Red.ToArgb, box.SelectionColor.ToArgb)
+            Next
+            ' The "( " before the message and the line above keep their own colours.
+            box.Select(text.IndexOf("1-Load") - 2, 1)
+            Assert.NotEqual(Drawing.Color.Red.ToArgb, box.SelectionColor.ToArgb)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SignInFailsWithTheProgramsOwnMessage()
         SignedInWithProject()
         MUser = Nothing

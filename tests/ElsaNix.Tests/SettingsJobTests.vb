@@ -47,6 +47,23 @@ Public Class SettingsJobTests
     End Sub
 
     <Fact>
+    Public Sub SavingWithoutASourceLanguageChangesNoLanguageList()
+        T.SignedInWithProject()
+        Dim before As String = MConfig.LangGenLang
+        Using f As New BaseProjectSet
+            T.Pump(AddressOf f.Show, 200)
+            f.ComboBoxEdit1.SelectedItem = "fr"
+            f.SimpleButton3.PerformClick()
+            f.ComboBoxEdit2.SelectedIndex = -1
+            f.ToggleSwitch1.IsOn = False
+            T.Pump(AddressOf f.SimpleButton4.PerformClick, 300)
+            Assert.True(f.Visible)
+        End Using
+        Assert.Equal(before, MConfig.LangGenLang)
+        Assert.Equal({Mu("源语言不能为空,请重新选择(The source language cannot be empty, please select it again.)")}, T.Shown)
+    End Sub
+
+    <Fact>
     Public Sub UnpaidUserIsCappedAt22TargetLanguages()
         T.SignedInWithProject()
         Using f As New BaseProjectSet
