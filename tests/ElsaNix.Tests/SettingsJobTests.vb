@@ -166,4 +166,13 @@ Public Class SettingsJobTests
         Assert.Equal(2, T.Shown.Count)
         Assert.All(T.Shown, Sub(m) Assert.Equal(Mu("当前用户未购买永久VIP,确认立即开通吗?"), m))
     End Sub
+
+    <Fact>
+    Public Sub HistoryPagingStaysUsableWhenAPageChangeFails()
+        T.SignedInWithProject()
+        Using f As New WinFormHisThHis
+            UserDoes(f.SimpleButton5, "OnClick") ' last page, pressed before the first page has loaded
+            Assert.True(f.PanelControl1.Enabled)
+        End Using
+    End Sub
 End Class

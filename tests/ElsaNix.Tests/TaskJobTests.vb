@@ -84,6 +84,19 @@ Public Class TaskJobTests
     End Sub
 
     <Fact>
+    Public Sub CodeScanViewerOfAFileItCannotReadOffersNoSave()
+        S.SignedInWithProject()
+        Dim source As String = Path.Combine(Path.GetDirectoryName(MConfig.GetProjectConfigFilePath), "Form1.vb")
+        File.WriteAllText(source, "Class Form1" & vbLf & "End Class")
+        Dim scan = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(WinFormFileCodeScan)), WinFormFileCodeScan) ' only numbers the match
+        Dim match As New WinFormFileCodeScan.TreeItem(scan) With {.FillPath = source, .Encode_CodePage = 65001}
+        ' Another program holds the file open, so the viewer shows the read error instead of the code.
+        Using held As New FileStream(source, FileMode.Open, FileAccess.ReadWrite, FileShare.None), viewer As New WinFormFileCodeScan_FileContent(match)
+            Assert.False(viewer.SimpleButton4.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BackupsAreListedComparedAndRestored()
         S.SignedInWithProject()
         MSystemConfig.Lang_FileUpdateIsBak = True
