@@ -168,7 +168,7 @@ Public Class BaseCommon
 
     ''' <summary>
     ''' Returns a fixed message, not a path, when the source file is missing or backups are turned
-    ''' off. On an exception it returns whatever path was built so far, which may be empty.
+    ''' off. On an exception it returns an empty string.
     ''' </summary>
     Public Shared Function FileBakHeandler(VFile As String, Optional vBackDirNameToke As String = "",
                                            Optional vSession As Session = Nothing,
@@ -224,7 +224,7 @@ Public Class BaseCommon
             Return BakFilePath
         Catch ex As Exception
             Mlog.WriteLog("备份文件出错", ex, TextLog.ShowLogType.Normal)
-            Return BakFilePath
+            Return String.Empty
         End Try
     End Function
 
