@@ -242,7 +242,7 @@ Public Class DocLangAttrableVisitorVB
         ' attributes is judged by that one alone.
         If node.AttributeLists.LongCount > 0 AndAlso node.AttributeLists(0).Attributes.Count > 0 AndAlso Not IsNothing(node.AttributeLists(0).Attributes(0).Target) Then
             '  < Assembly: System.Resources.NeutralResourcesLanguage("en-US") >
-            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText = "Assembly" Then
+            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText.ToLower = "Assembly".ToLower Then
                 ' This is a substring test on the lowered name, so a short
                 ' NeutralResourcesLanguage written without the System.Resources prefix is not
                 ' recorded.
@@ -250,7 +250,7 @@ Public Class DocLangAttrableVisitorVB
                     VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(ResourceLang, node))
                 End If
             End If
-            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText = "Assembly" Then
+            If node.AttributeLists(0).Attributes(0).Target.AttributeModifier.ValueText.ToLower = "Assembly".ToLower Then
                 If node.AttributeLists(0).Attributes(0).Name.ToFullString.ToLower.IndexOf("System.Windows.ThemeInfo".ToLower()) > -1 Then
                     VInfo.VSyntaxList.Add(New KeyValuePair(Of String, Object)(ResUtilityIsArg, node))
                 End If
