@@ -171,13 +171,12 @@ Partial Public Class WinFormContentThSpeed
 
     Private Sub ProjectResoucesFileSyn_NavigationPage_RowStyle(ByVal sender As Object, ByVal e As RowStyleEventArgs)
         Try
-            ' This assumes the row handle equals the DataTable row index. Handle -1 is skipped
-            ' because Rows(-1) would throw, and sorting or filtering the view would color the
-            ' wrong rows.
+            ' The row handle is mapped to its DataTable row, so sorting or filtering the view keeps
+            ' the colour with its row. Handle -1 is skipped because it has no data row.
             If e.RowHandle = -1 Then Exit Sub
             Dim pDtable = VBase.ProjectResoucesFileSyn_InfoListGet(StringDecoder.DecodeString160())
 
-            Dim o = pDtable.Rows(e.RowHandle)(StringDecoder._1199())
+            Dim o = pDtable.Rows(DirectCast(sender, GridView).GetDataSourceRowIndex(e.RowHandle))(StringDecoder._1199())
 
             If o = False Then
                 ' HighPriority lets these colors win over the selected and focused row appearance,
@@ -202,7 +201,7 @@ Partial Public Class WinFormContentThSpeed
                 Dim pDtable = VBase.FileSyn_InfoListGet(StringDecoder.DecodeString160())
                 ' 100 or more shows apply_16x16; for example 99 shows apply2_16x16. A new editor
                 ' is created for each cell request.
-                If pDtable.Rows(e.RowHandle)(StringDecoder._1354()) >= 100 Then
+                If pDtable.Rows(DirectCast(sender, GridView).GetDataSourceRowIndex(e.RowHandle))(StringDecoder._1354()) >= 100 Then
                     VItem.ContextImageOptions.Image = My.Resources.apply_16x16
                 Else
                     VItem.ContextImageOptions.Image = My.Resources.apply2_16x16

@@ -273,12 +273,12 @@ Partial Public Class WinFormContentThSpeed
 
     Private Sub ProjectResxFileSyn_NavigationPage_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs)
         Try
-            ' The handle is used directly as a DataTable index, so grid order must match table
-            ' order.
+            ' The handle is mapped to its DataTable row, so the colour stays with its row when the
+            ' grid is sorted or filtered.
             If e.RowHandle = -1 Then Exit Sub
             Dim Tables As DataTable = VBase.ProjectResxFileSyn_InfoListGet(StringDecoder.DecodeString160())
 
-            Dim mValue As Object = Tables.Rows(e.RowHandle).Item(StringDecoder._1199())
+            Dim mValue As Object = Tables.Rows(DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView).GetDataSourceRowIndex(e.RowHandle)).Item(StringDecoder._1199())
             ' Rows whose flag is False are drawn red. HighPriority keeps that colour when the row
             ' is focused or selected.
             If mValue = False Then
