@@ -364,7 +364,6 @@ Retry:
             End Try
 
             odr.Close()
-            Dim dsp1 As TimeSpan = Now - dd
             Dim ffs As Integer = MSqllite.ExecuteNonQuery("Delete  From  ResoucesFileSyn")
             Return Back
         Catch

@@ -38,7 +38,6 @@ Public Class BaseEncodeAutoRead
                     VEncode_ = Encoding.GetEncoding(VEncode)
                 End If
                 TextStr = File.ReadAllText(FilePath, VEncode_)
-                Dim Refcount As Integer = TextStr.Length
                 EnocdeContent = TextStr
                 V_FOR_Is = True
                 For Each VContent In VItem.ContentList

@@ -7,9 +7,7 @@ Public Class BaseHeadMouseRightMent
     Private Shared Sub GrupMentMoveClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If IsNothing(CType(sender, ToolStripMenuItem).Tag) OrElse String.IsNullOrWhiteSpace(CType(sender, ToolStripMenuItem).Tag.ToString) Then Exit Sub
-            Dim VSenderString As String = CType(sender, ToolStripMenuItem).Tag.ToString
             Dim VMoveitem As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
-            Dim VContextMenu As ContextMenuStrip = VMoveitem.Owner
             Select Case VMoveitem.Tag.ToString
                 ' "AllLang" clears the flag and "NoAllLang" sets it. The menu only offers the item
                 ' opposite to the current flag, so each click flips it.

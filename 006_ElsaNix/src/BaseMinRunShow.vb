@@ -42,7 +42,6 @@ Public Class BaseMinRunShow
         End If
         ' With row 3 and key "A", the line shown is "[3" & SpliteText & "A".
         buf = VRowIindex.ToString & buf
-        Dim KeyStartIndex As Integer = buf.IndexOf(SpliteText) + 1
 
         If (RichTextBox1.TextLength + buf.Length) > (RichTextBox1.MaxLength) Then
             RichTextBox1.SelectionStart = buf.Length

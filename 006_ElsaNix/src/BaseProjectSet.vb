@@ -52,7 +52,6 @@ Public Class BaseProjectSet
         Me.ActiveControl = SimpleButton4
         MentInitial()
 
-        Dim TS = (Now - TimeNow).TotalMilliseconds
         Console.WriteLine()
     End Sub
 
@@ -326,7 +325,6 @@ Public Class BaseProjectSet
         fileDialog.Filter = MultiLangDll.StringExtensions.Mu("签名文件") + Chr(124) + Chr(42) + Chr(46) + Chr(70) + Chr(105) + Chr(108) + Chr(101) + Chr(115) + Chr(42) + Chr(46) + Chr(112) + Chr(102) + Chr(120)
         Dim VMessage = fileDialog.ShowDialog()
         If VMessage <> DialogResult.OK Then Exit Sub
-        Dim tptype = Path.GetExtension(fileDialog.FileName).ToLower
         TextEdit4_SnkPath.Text = GetConfigRelativePath(fileDialog.FileName)
 
         If TextEdit4_SnkPath.Text.StartsWith(Chr(92)) Then

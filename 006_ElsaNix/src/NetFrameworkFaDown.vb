@@ -635,7 +635,6 @@ Public Class NetFrameworkFaDown
         '################ 1.VS2010,
         'https://www.microsoft.com/zh-cn/download/details.aspx?id=17718
         'https://www.microsoft.com/zh-cn/download/details.aspx?id=17851
-        Dim VSSetupName As String = "vs2015__83.exe"
         Select Case TargetFrameworkVersion
             Case "4", "4.0"
                 Select Case PlatformTarget

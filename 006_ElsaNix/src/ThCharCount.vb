@@ -22,7 +22,6 @@ Public Class ThCharCount
             End If
 
             Dim LangArr() As String = MConfig.LangGenLang.Split({","}, StringSplitOptions.RemoveEmptyEntries)
-            Dim VLangName As String = String.Empty
 
             Dim VOutLangDir As String = MConfig.GetLangDirPath & "\"
             Dim VBaseResxDir As String = VLangOutDir & "\Resx"

@@ -38,7 +38,6 @@ Partial Public Class WinFormContentThSpeed
                 .OptionsToolTip.TooltipTitleFormat = String.Empty
                 .OptionsToolTip.TooltipFormat = String.Empty
             End With
-            Dim linearGradientBrush As LinearGradientBrushObject = New LinearGradientBrushObject
             Dim rangebar1 = circularGauge1.AddRangeBar()
             With rangebar1
                 .ZOrder = 1

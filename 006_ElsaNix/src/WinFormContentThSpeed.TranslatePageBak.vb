@@ -217,7 +217,6 @@ Partial Public Class WinFormContentThSpeed
 
 
                 Dim speedRateSeries As Series = New Series()
-                Dim seriesLabel As PieSeriesLabel = New PieSeriesLabel()
                 Dim view As PieSeriesView = New PieSeriesView()
                 Dim animation As PieGrowUpAnimation = New PieGrowUpAnimation()
                 Dim eas As QuarticEasingFunction = New QuarticEasingFunction()

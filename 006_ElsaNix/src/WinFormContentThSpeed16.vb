@@ -18,7 +18,6 @@ Partial Public Class WinFormContentThSpeed
                     Dim vMultiStr As String() = {StringDecoder._3001().Mu(), StringDecoder._3002().Mu(), StringDecoder._3003().Mu(), StringDecoder._3004().Mu(), StringDecoder._3005().Mu(), StringDecoder._3006().Mu(), StringDecoder._3042().Mu()}
                     Dim vMultiToolTip As String() = {StringDecoder._3008().Mu(), StringDecoder.DecodeString097().Mu(), StringDecoder._3010().Mu(), StringDecoder.DecodeString097().Mu(), StringDecoder.DecodeText083().Mu(), StringDecoder._3012().Mu(), StringDecoder.DecodeString097().Mu()}
                     Dim vElementText As String() = {StringDecoder._3013().Mu(), StringDecoder._3014().Mu(), StringDecoder._3015().Mu(), StringDecoder._3016().Mu(), StringDecoder.DecodeString200().Mu(), StringDecoder._3018().Mu(), StringDecoder._3043().Mu()}
-                    Dim vVVtext As String() = {StringDecoder._3020(), StringDecoder._3021(), StringDecoder._3022(), StringDecoder._3023(), StringDecoder._3024(), StringDecoder._3025(), StringDecoder.DecodeText115()}
 
                     vTile.Groups(0).Items.Item(0).Elements(0).Text = StringDecoder._3001().Mu()
                     vTile.Groups(0).Items.Item(1).Elements(0).Text = StringDecoder._3002().Mu()

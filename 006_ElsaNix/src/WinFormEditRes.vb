@@ -674,7 +674,6 @@ Public Class WinFormEditRes
                 Exit Sub
             End If
             Dim VFiles As String() = Directory.GetFiles(VPath, "*.resx", SearchOption.AllDirectories)
-            Dim VAllDaxCount As Integer = VFiles.Count
             Dim VcountNowIndex As Integer = 0
             ' Inside this loop, File is the path string and shadows System.IO.File.
             For Each File In VFiles

@@ -9,11 +9,9 @@ Imports MultiLangDll.StringExtensions
 Imports ElsaNix.QT
 
 Public Class WinFormFileBak
-    Dim VDefaultRegex As String = String.Empty
     Public VIsAllowClose As Boolean = True
 
     Public VDataList As List(Of FileBak.FileBakData) = New List(Of FileBak.FileBakData)
-    Dim VConfigBind As BaseDataBind = Nothing
     Public VListData As List(Of FileBak.FileBakData) = Nothing
     Sub New()
 

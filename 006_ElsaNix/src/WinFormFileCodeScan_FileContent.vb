@@ -15,7 +15,6 @@ Public Class WinFormFileCodeScan_FileContent
     Public ReadOnly Property NumberOfVisibleLines As Integer
         Get
             Dim VPoint1 As Integer = Textbox1.GetCharIndexFromPosition(New Point(1, 1))
-            Dim VText As String = Textbox1.Text.Substring(VPoint1, Math.Min(100, Textbox1.Text.Length - VPoint1))
             Dim VPoint2 As Integer = Textbox1.GetCharIndexFromPosition(New Point(1, Textbox1.Size.Height - 10))
             Dim VStartLine As Integer = Textbox1.GetLineFromCharIndex(VPoint1)
             Dim VEndLine As Integer = Textbox1.GetLineFromCharIndex(VPoint2)

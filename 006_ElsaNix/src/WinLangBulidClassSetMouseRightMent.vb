@@ -50,7 +50,6 @@ Public Class WinLangBulidClassSetMouseRightMent
             If IsNothing(CType(sender, ToolStripMenuItem).Tag) OrElse String.IsNullOrWhiteSpace(CType(sender, ToolStripMenuItem).Tag.ToString) Then
                 Exit Sub
             End If
-            Dim VCtlText As String = CType(sender, ToolStripMenuItem).Tag.ToString
             Dim VButton As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
             ' The cases call the same decoder functions used to tag the items, so both sides
             ' change together.

@@ -26,7 +26,6 @@ Namespace BNServer
         Private VOutTtime As System.Timers.Timer = Nothing
 
         Public VIsEnd As New Object
-        Dim VRunPocessId As Integer = 0
         Private VOutTimerDate As Date = Now
 
         Private Vkll64 As String = IO.Path.GetDirectoryName(Application.ExecutablePath) & "\BNNet\BNNet\bin\Debug\Klogger64.exe"

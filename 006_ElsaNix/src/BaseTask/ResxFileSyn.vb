@@ -203,7 +203,6 @@ Partial Public Class ResxFileSyn
             ResxFileAllList = NewResxList
             Me.ProgressEvent.Invoke("TotalProgressInfo", "TextEntry", TotalProgressMaxIndex.ToString, "", Nothing)
             Dim SynThCount As UInt64 = 0
-            Dim _OutputNewLangLogFilePath As String = String.Empty
             For Each ResxItem As GetProjectAllResxXmlFileName_Info In ResxFileAllList
                 '创建所有语言文件目录，并导出指定Resx文件副本。
                 For Each LangCode As String In LangCodeList

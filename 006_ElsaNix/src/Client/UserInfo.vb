@@ -444,7 +444,6 @@ Public Class DocumentManager_WidgetView_Sort
     Private Sub Sort()
         Me.VWidgetView.BeginUpdateAnimation()
         Try
-            Dim VSeq As Integer = Me.VWidgetView.Documents.Count * -1
             Dim VSortedDictionary As New SortedDictionary(Of Date, DevExpress.XtraBars.Docking2010.Views.Widget.Document)
             For Each VDocument As DevExpress.XtraBars.Docking2010.Views.Widget.Document In Me.VWidgetView.Documents
                 ' Two documents with the same timestamp make Add throw. The catch below then skips

@@ -3,7 +3,6 @@ Public Class Common
 
     Public Sub ReflectionGetResource()
 
-        Dim LP As System.ComponentModel.ComponentResourceManager = Nothing
         Dim Assembly As System.Reflection.Assembly = System.Reflection.Assembly.LoadFrom(ResourceKeys._510())
 
         Dim Assemilist() As String = Assembly.GetManifestResourceNames

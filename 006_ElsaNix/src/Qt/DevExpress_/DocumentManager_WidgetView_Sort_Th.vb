@@ -84,7 +84,6 @@ Namespace QT.DevExpress_
         Private Sub Sort()
             VWidgetView.BeginUpdateAnimation()
             Try
-                Dim VI As Integer = Me.VWidgetView.Documents.Count * -1
                 ' Documents stamped with the same time get keys one tick apart, in collection
                 ' order, so each has its own key.
                 Dim VSs As New SortedDictionary(Of Date, Widget.Document)

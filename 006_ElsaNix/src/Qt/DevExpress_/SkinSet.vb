@@ -114,7 +114,6 @@ Namespace QT.DevExpress_
 
                 Dim Vcombo As ComboBoxEdit = CType(sender, ComboBoxEdit)
 
-                Dim SelVal As Integer = Vcombo.SelectedIndex
 
                 ' The value is saved first and then read back through RegRed, so the applied skin
                 ' is the one that was persisted.

@@ -151,7 +151,6 @@ Public Class DES
         Dim btKey As Byte() = Encoding.UTF8.GetBytes(deskey)
         Dim btIV As Byte() = Encoding.UTF8.GetBytes(_IV)
         Using des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
-        Dim desKeySize As Integer = des.KeySize
         Using ms As MemoryStream = New MemoryStream()
         Using enc As ICryptoTransform = des.CreateEncryptor(btKey, btIV)
         Using cs As CryptoStream = New CryptoStream(ms, enc, CryptoStreamMode.Write)

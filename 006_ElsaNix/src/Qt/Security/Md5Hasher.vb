@@ -37,7 +37,6 @@ Public Class Md5Hasher
         Dim result As String = String.Empty
         Using objStreamObj As New IO.FileStream(FilePath, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read, 1)
             Dim cp As Long = 0
-            Dim Cbi As Integer = 0
             Dim isBig As Boolean = False
             ' Files over 5 MB (5,242,880 bytes) are sampled rather than read whole, so their
             ' result differs from GetFileHash. For a 200 MB file, cp is 2,097,152 and one buffer
