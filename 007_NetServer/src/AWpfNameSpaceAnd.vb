@@ -69,7 +69,6 @@ Public Class AWpfNameSpaceAnd
 
                 Dim editor = DocumentEditor.CreateAsync(document).Result
                 Dim generator = editor.Generator
-                Dim hasTargetClass As Boolean = False
                 Dim classNodes = root.DescendantNodes().Where(Function(n) generator.GetDeclarationKind(n) = DeclarationKind.Class)
                 Dim hasLoaded As Boolean = False
                 For Each node In classNodes

@@ -19,7 +19,6 @@ Public Class AddGlobalNamespace
             If IsVbProj Then
 
 
-                Dim MHasTargetFramework As Boolean = xmlDoc.DocumentElement.HasAttribute(MessageTexts._10())
 
 
                 Dim nsmgr As New System.Xml.XmlNamespaceManager(xmlDoc.NameTable)

@@ -61,7 +61,6 @@ Public Class AddProjectLangAttr
                     If ProjectHost.VProjectHnadler.VIsStop Then Return
 
                     Dim choleMem = cu.Value
-                    Dim newMemVal = String.Empty
 
                     Select Case cu.Key
 

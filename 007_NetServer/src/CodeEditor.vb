@@ -116,7 +116,6 @@ Public Class WpfShowMainSet
 
     Public Shared Sub WepShowSet()
         Try
-            Dim VBinPathString As String = String.Empty
             ' The two strings are joined with no separator added, since GetDirectoryName returns
             ' no trailing separator.
             Dim VProjectAppWpfXamlCsPathString As String = IO.Path.GetDirectoryName(Mproject.FilePath) & User_AppxamlcsPath
@@ -225,7 +224,6 @@ Public Class DocLangAttrableVisitorVB
 
     Public VInfo As DocItem = Nothing
 
-    Dim vSemanticModel As SemanticModel = Nothing
 
     Public Sub New(ByRef Vitem As DocItem)
         ' False means attributes inside structured trivia are not visited.
@@ -236,7 +234,6 @@ Public Class DocLangAttrableVisitorVB
 #Region "VB项目"
 
     Public Overrides Function VisitAttributesStatement(node As AttributesStatementSyntax) As SyntaxNode
-        Dim attributeText = node.ToFullString.Trim.ToLower()
 
         ' Only the first attribute of the first list is examined; a statement holding several
         ' attributes is judged by that one alone.

@@ -80,7 +80,6 @@ Public Class CodeSynCach
             Dim Mcommand = New SqliteCommand(String.Empty, MConnection)
             Dim MTransaction As SqliteTransaction = MConnection.BeginTransaction()
             Mcommand.Transaction = MTransaction
-            Dim MSql As String = String.Empty
             For Each Item As CacheItem In NewList
                 Mcommand.CommandText = MessageTexts._362() + Item.SoucesFile.Replace("'", "''") + MessageTexts._363() + Item.SoucesFileMd5 + MessageTexts._363() + Item.TragetFile.Replace("'", "''") + MessageTexts._363() + MHash_2 + MessageTexts._364()
                 Mcommand.ExecuteNonQuery()

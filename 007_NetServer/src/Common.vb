@@ -351,7 +351,6 @@ Public Class WindowsLocationEnabledCach
             ' closes without a commit and none of them are written.
             Dim Transaction = MucLangEnabledconnection.BeginTransaction
             cmd.Transaction = Transaction
-            Dim sqlltext = String.Empty
             For Each uu In NewList
 
                 cmd.CommandText = "INSERT INTO Language (Fil, MD5Value) VALUES ($fil, $md5)"

@@ -17,7 +17,6 @@ Public Class SetDefaultShowLang
         Try
             Dim VShwoLang = MConfig.ProjectSyn_IsSetShowLoangValue
             WriteLog("获取目前项目设置的默认显示语言值为:" & VShwoLang, ShowLogType.Debug)
-            Dim VAsStr = MProject.CompilationOptions.MainTypeName
 
             ' 根据配置的项目类型进行分支处理
             If MConfig.ProjectType = ProjectTypeEnum.WinForms AndAlso MConfig.ProjectLang = ProjectLangEnum.VB Then
@@ -176,7 +175,6 @@ Public Class SetDefaultShowLang
         Dim IsCSharp = TargetNode.Language = "C#"
 
         Dim Document = Mproject.GetDocument(TargetNode.SyntaxTree)
-        Dim DocumentText = Document.GetTextAsync().Result.ToString()
         ' 1. 获取 DocumentEditor 和 SyntaxGenerator
         Dim Compilation = (Document.GetSemanticModelAsync()).Result.Compilation
         ' The editor tracks nodes of this Document's root. Every node passed to it must come from
@@ -319,7 +317,6 @@ Public Class SetDefaultShowLang
 
         Try
             Dim ChangedDocument = Editor.GetChangedDocument()
-            Dim HasRoot = ChangedDocument.GetSyntaxTreeAsync.Result.HasCompilationUnitRoot
             ' The whole document is reformatted, not just the inserted lines.
             Dim FormattedDocument = Await Formatter.FormatAsync(Editor.GetChangedDocument())
             Dim SourceTextValue = Await FormattedDocument.GetTextAsync()

@@ -85,7 +85,6 @@ Public Class WPFAddLoaded
             Dim updatedDocument2 As Document = editor.GetChangedDocument()
 
             Dim dvxf As Document = Formatter.FormatAsync(updatedDocument2, Formatter.Annotation).Result
-            Dim n2 As String = dvxf.GetTextAsync().Result.ToString
 
             Return dvxf
 
@@ -180,7 +179,6 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
 
                 ChildEventMethod = ChildEventMethod.WithAdditionalAnnotations(Formatter.Annotation)
 
-                Dim source4 As String = ChildEventMethod.ToFullString()
 
 
                 Console.WriteLine()
@@ -208,7 +206,6 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
             If members3.Count > 0 AndAlso Mproject.Language = "Visual Basic" Then
 
                 Dim first As SyntaxNode = members3.First
-                Dim sPrevText As String = first.ToFullString
                 Dim sText As String = ChildEventMethod.ToFullString
 
                 editor.InsertBefore(members3.First, ChildEventMethod)
@@ -226,7 +223,6 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
 
             ' Only annotated nodes are reformatted.
             Dim formattedDocument As Document = Formatter.FormatAsync(editedDocument, Formatter.Annotation).Result
-            Dim ntext As String = formattedDocument.GetTextAsync().Result.ToString
 
             Return formattedDocument
 

@@ -83,7 +83,6 @@ Public Class XamlScanHandler
             If PropertyMap.ContainsKey(elementName) Then
                 Dim targetProperty = PropertyMap.Item(elementName)
                 Dim langKeyName = defaultNamespace + "Key"
-                Dim langClassName = defaultNamespace + "Class"
 
                 Dim keyAttr = element.Attribute(langKeyName)
                 Dim classAttr = element.Attribute(targetProperty)

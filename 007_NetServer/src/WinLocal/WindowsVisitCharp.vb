@@ -60,7 +60,6 @@ Public Class WindowsVisitCharp : Inherits CSharpSyntaxRewriter
         Dim IsExistsEndPoint As Boolean = False
         Dim InitialText As Boolean = False
         Dim InitialTextV As String = String.Empty
-        Dim GetC As SyntaxNode = Nothing
 
         For Each VFieldTypeV In VFieldType
 
@@ -243,13 +242,11 @@ Public Class WindowsVisitCharp : Inherits CSharpSyntaxRewriter
                 If child.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).Count > 0 Then
                     child = child.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).First
                 Else
-                    Dim s1 As String = ic.ToFullString
                     Console.WriteLine()
                     Return False
                 End If
             End If
 
-            Dim descendedNode = ic.ToFullString()
 
             Dim VSimpleMemberEx = child.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.SimpleMemberAccessExpression)).First
 
@@ -557,7 +554,6 @@ Web10:
         Try
             Dim HasInitialize As Boolean = False
             For Each child In node.ChildTokens
-                Dim Dt As String = child.ValueText
                 If child.ValueText = Common.InitializeFuncName Then
                     HasInitialize = True
                     Exit For
@@ -580,7 +576,6 @@ Web10:
                 If VConstructor.Count > 0 Then
                     Try
                         Dim VName = VConstructor.First.ChildNodes.First
-                        Dim VLastNode = VConstructor.First.ChildNodes.Last
                         Dim VType = vSemanticModel.GetTypeInfo(VName).Type.ToDisplayString
                         Dim VDeclarator = VConstructor.First.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.VariableDeclarator)).First
                         Dim VIdentifier As String = VDeclarator.ChildTokens.Where(Function(x) x.IsKind(SyntaxKind.IdentifierToken)).First.ValueText

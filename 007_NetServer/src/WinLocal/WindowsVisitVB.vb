@@ -51,13 +51,11 @@ Public Class WindowsVisitVB
             ElseIf ftm.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).Count > 0 Then
                 ftm = ftm.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.InvocationExpression)).First
             Else
-                Dim XX = ic.ToFullString
                 Console.WriteLine()
                 Return False
             End If
 
 
-            Dim IcTypeStr = ic.ToFullString
 
 
             ' Left comes before Right among the child nodes, so First picks the assignment target
@@ -171,7 +169,6 @@ Public Class WindowsVisitVB
     Public Overrides Function VisitMethodStatement(node As MethodStatementSyntax) As SyntaxNode
         Dim HasMthodName = False
         For Each col In node.ChildTokens
-            Dim str = col.GetIdentifierText
             If col.GetIdentifierText = ("InitializeComponent") Then
                 HasMthodName = True
                 Exit For
@@ -556,7 +553,6 @@ Public Class WindowsVisitVB
                             TStr = col.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.StringLiteralExpression)).First.GetFirstToken.ValueText
                         ElseIf col.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.ConcatenateExpression)).Count > 0 Then
 
-                            Dim Ae = col.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.ConcatenateExpression)).First.ToFullString
 
                             If ConcatenateExpressionVB.GetConcatenateExpressionValue(col.ChildNodes.Where(Function(x) x.IsKind(SyntaxKind.ConcatenateExpression)).First, TStr) Then
 

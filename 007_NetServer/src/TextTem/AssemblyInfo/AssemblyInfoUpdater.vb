@@ -264,7 +264,6 @@ Public Class AssemblyInfoUpdater
             Dim attrNames = {"SatelliteContractVersion", "System.Resources.SatelliteContractVersionAttribute"}
 
             Dim attributeValue As String = "1.0.0"
-            Dim attrs = compilation.Assembly.GetAttributes
             ' 2. Trouver ou créer le fichier contenant AssemblyInfo
             Dim assemblyDoc = project.Documents.FirstOrDefault(Function(d) d.Name.Contains("AssemblyInfo"))
             If assemblyDoc IsNot Nothing Then
