@@ -265,11 +265,6 @@ Public Class BaseProjectSet
 
         End If
         Try
-            ' Without a source language the method returns here without saving and leaves the
-            ' dialog open; the earlier check already stops before LangGenLang is assigned.
-            If ComboBoxEdit2.SelectedIndex <= -1 Then
-                Exit Sub
-            End If
             MConfig.LangSourcesLang = ComboBoxEdit2.SelectedItem
             MConfig.Project_ContentRegex = BaseCommon.GetDefaultLangRegexStr()
         Catch ex As Exception
