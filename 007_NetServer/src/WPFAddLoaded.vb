@@ -177,8 +177,6 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
                 ddfsStatements.Add(invocation2)
                 ChildEventMethod = generator.WithStatements(ChildEventMethod, ddfsStatements)
 
-                ChildEventMethod = ChildEventMethod.WithAdditionalAnnotations(Formatter.Annotation)
-
 
 
                 Console.WriteLine()
@@ -190,9 +188,9 @@ generator.ParameterDeclaration("e", generator.IdentifierName("RoutedEventArgs"))
                 Dim statementsd As List(Of SyntaxNode) = generator.GetStatements(methodDeclaration).ToList()
                 statementsd.Add(invocation2)
                 ChildEventMethod = generator.WithStatements(ChildEventMethod, statementsd)
-                ChildEventMethod = ChildEventMethod.WithAdditionalAnnotations(Formatter.Annotation)
 
             End If
+            ChildEventMethod = ChildEventMethod.WithAdditionalAnnotations(Formatter.Annotation)
 
             ' The class is looked up again with the same first-class rule, this time in the
             ' current root.
