@@ -27,24 +27,19 @@ Public Class AssemblyInfoUpdater
         Dim root = editor.OriginalRoot
         Dim isVB = editor.SemanticModel.Language = "Visual Basic"
 
-        ' Every lookup runs against OriginalRoot, so a later name does not see edits queued by
-        ' earlier iterations.
-        Dim handled As Boolean = False
+        ' Every lookup runs against OriginalRoot. The first name found is updated; when none is
+        ' found, the attribute is added once under the first name.
         For Each name In names
-            If handled Then Exit For
             Dim attrNode = FindAttributeNode(root, name, isVB)
             If attrNode IsNot Nothing Then
                 ' Met à jour la valeur de l'attribut
                 Dim newAttr = CreateAttributeNode(name, value)
                 editor.ReplaceNode(attrNode, newAttr)
-                handled = True
-            ElseIf Not names.Any(Function(n) FindAttributeNode(root, n, isVB) IsNot Nothing) Then
-                ' Ajoute l'attribut si absent
-                Dim newAttr = CreateAttributeNode(name, value)
-                editor.AddAttribute(editor.OriginalRoot, newAttr)
-                handled = True
+                Return
             End If
         Next
+        ' Ajoute l'attribut si absent
+        editor.AddAttribute(editor.OriginalRoot, CreateAttributeNode(names(0), value))
     End Sub
 
     Private Sub UpdateSdkProjectFile(path As String, value As String)
