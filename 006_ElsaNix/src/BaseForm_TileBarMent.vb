@@ -67,9 +67,9 @@ Partial Public Class BaseForm
 		Try
 			Dim VTag As String = e.Item.Tag.ToString()
 			Select Case VTag
-				Case "ProjectOpen"
-					NewConfigFile()
 				Case "ProjectCreate"
+					NewConfigFile()
+				Case "ProjectOpen"
 					' The fuller open (plain filter, working connection strings, upgrade, SDK check), then the refresh a new project gets.
 					If BaseCommon.OpenConfigFile() Then
 						InitialContentMent()
