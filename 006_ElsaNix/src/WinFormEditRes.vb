@@ -190,6 +190,10 @@ Public Class WinFormEditRes
     ''' The loaded resx document. Saving rewrites its data elements and keeps everything else.
     ''' </summary>
     Dim VXmlDoc As XmlDocument = Nothing
+    ''' <summary>
+    ''' The data elements of VXmlDoc that stand for the rows of Vlist; saving replaces only these.
+    ''' </summary>
+    Dim VListNodes As New List(Of XmlNode)
 #End Region
 
     Private Sub Initial()
@@ -500,17 +504,17 @@ Public Class WinFormEditRes
 
             '保存替换文件
             Dim VXmlNodelist As XmlNodeList = VXmlDoc.DocumentElement.GetElementsByTagName("data")
-            ' Every data element is removed, while header and other non-data nodes stay as loaded.
-            ' The list is queried again after each removal until it is empty.
-            Do While Not IsNothing(Vlist) And VXmlNodelist.Count > 0
-                VXmlDoc.DocumentElement.RemoveChild(VXmlNodelist.Item(0))
-                VXmlNodelist = VXmlDoc.DocumentElement.GetElementsByTagName("data")
-            Loop
+            ' The data elements loaded into Vlist are removed; entries the load skipped, header and
+            ' other non-data nodes stay as loaded.
+            For Each VNode As XmlNode In VListNodes
+                VXmlDoc.DocumentElement.RemoveChild(VNode)
+            Next
+            VListNodes.Clear()
 
-            ' Data elements are rebuilt only from Vlist, in list order. Entries deleted in the
-            ' grid, or never loaded into Vlist, are not written back.
+            ' The loaded entries are rebuilt from Vlist, in list order. Entries deleted in the grid
+            ' are not written back.
             For Each Item In Vlist
-                VXmlDoc.DocumentElement.AppendChild(CreateXmlElement(VXmlDoc, Item))
+                VListNodes.Add(VXmlDoc.DocumentElement.AppendChild(CreateXmlElement(VXmlDoc, Item)))
             Next
 
             If Not File.Exists(VCurrentOperiton.CRResxPath) Then
@@ -944,6 +948,7 @@ Public Class WinFormEditRes
             Dim VuiFilePath2 As String = MConfig.GetLangDirPath & "\" & ComboBoxEdit1.SelectedItem.ToString & "\" & MConfig.ScanCustom_WpfResourcesName & ".resx"
 
             Vlist = New List(Of ResxDataItem)
+            VListNodes.Clear()
 
             VCurrentOperiton = ListBoxControl1.SelectedItem
             VCurrentOperiton.CRResxPath = MConfig.GetLangDirPath & "\" & ComboBoxEdit1.SelectedItem.ToString & "\" & VCurrentOperiton.Path
@@ -952,8 +957,8 @@ Public Class WinFormEditRes
             VXmlDoc.Load(VCurrentOperiton.CRResxPath)
             Dim Sytpc2 As ResxSynTypeData = Nothing
 
-            ' Only AllSyn entries enter Vlist. Since saving rebuilds every data element from
-            ' Vlist, entries skipped here are dropped from the file on the next save.
+            ' Only AllSyn entries enter Vlist. Saving rebuilds just those, so entries skipped here
+            ' stay in the file.
             For Each Stc As XmlNode In VXmlDoc.DocumentElement.ChildNodes
                 If Stc.Name.ToLower <> "data" Then
                     Continue For
@@ -998,6 +1003,7 @@ Public Class WinFormEditRes
                         End With
 
                         Vlist.Add(item)
+                        VListNodes.Add(Stc)
                     Case Else
                         Continue For
                 End Select

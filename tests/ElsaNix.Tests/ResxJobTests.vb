@@ -72,6 +72,20 @@ Public Class ResxJobTests
         End Using
         Assert.Equal({"本地翻译的resx文件不存在。"}, S.Shown)
     End Sub
+
+    <Fact>
+    Public Sub EditTranslationsKeepsTheEntriesTheScreenDoesNotList()
+        IO.File.Delete(SignedInWithLangResx())
+        Dim file As String = Path.Combine(MConfig.GetLangDirPath, "de", "Form1.resx")
+        IO.File.WriteAllText(file, "<root><data name=""Label1.Text""><value>Hallo</value></data></root>")
+        Using f As New WinFormEditRes
+            S.Pump(AddressOf f.Show, 300)
+            Assert.Equal(0, f.GridView1.RowCount)
+            f.VIsEdit = True
+            S.Pump(AddressOf f.SimpleButton10.PerformClick, 300)
+        End Using
+        Assert.Equal({"Label1.Text"}, XDocument.Load(file).Root.Elements("data").Select(Function(e) e.@name))
+    End Sub
     <Fact>
     Public Sub ResxAssociationsAreAddedRemovedAndKeptInTheProject()
         S.SignedInWithProject()
