@@ -230,9 +230,11 @@ Public Class SetDefaultShowLang
         End If
 
         ' 4. 查找构造函数内是否已有 ShowLang 赋值语句
+        ' The last node in document order that holds the text is the innermost one (the
+        ' assignment itself), not the method body that also contains it.
         Dim FoundNode = TargetNode.
             DescendantNodes().
-            FirstOrDefault(Function(d) d.ToString().Contains("ShowLang ="))
+            LastOrDefault(Function(d) d.ToString().Contains("ShowLang ="))
 
         ' Matching is on source text. Only the exact spacing "ShowLang =" is found, so
         ' "ShowLang="x"" is missed and another assignment is inserted.
