@@ -35,27 +35,26 @@ Public Class WPFAddLoaded
 
 
         Dim members3 As List(Of SyntaxNode) = generator.GetMembers(classNode).ToList
-        ' Matches the exact name without regard to case, or any member whose name contains
-        ' "_Loaded" with exact case. For example, class "MainWindow" gives "MainWindow_Loaded",
-        ' but "Button1_Loaded" also matches.
-        Dim method2 = members3.Any(Function(m) generator.GetName(m).Equals(programEnv2, StringComparison.OrdinalIgnoreCase) OrElse generator.GetName(m).Contains("_Loaded") OrElse generator.GetName(m).Contains("_Loaded"))
+        ' Matches the class's own handler name without regard to case. For example, class
+        ' "MainWindow" gives "MainWindow_Loaded"; a child control's "Button1_Loaded" does not match.
+        Dim method2 = members3.Any(Function(m) generator.GetName(m).Equals(programEnv2, StringComparison.OrdinalIgnoreCase))
 
         If method2 Then
 
 
             ' The first matching member is passed back to the caller through Mef. On the add path
             ' Mef is set to Nothing instead.
-            Mef = members3.FirstOrDefault(Function(m) generator.GetName(m).Equals(programEnv2, StringComparison.OrdinalIgnoreCase) OrElse generator.GetName(m).Contains("_Loaded") OrElse generator.GetName(m).Contains("_Loaded"))
+            Mef = members3.FirstOrDefault(Function(m) generator.GetName(m).Equals(programEnv2, StringComparison.OrdinalIgnoreCase))
 
             Dim invocation21 As SyntaxNode = generator.ExpressionStatement(
                 generator.InvocationExpression(
             generator.MemberAccessExpression(generator.ThisExpression(), "InitializeComponent")))
 
             If Mproject.Language = "Visual Basic" Then
-                invocation21 = invocation21.WithTrailingTrivia(SyntaxFactory.ElasticCarriageReturnLineFeed)
+                invocation21 = invocation21.WithTrailingTrivia(VisualBasic.SyntaxFactory.ElasticCarriageReturnLineFeed)
 
             Else
-                invocation21 = invocation21.WithTrailingTrivia(VisualBasic.SyntaxFactory.ElasticCarriageReturnLineFeed)
+                invocation21 = invocation21.WithTrailingTrivia(SyntaxFactory.ElasticCarriageReturnLineFeed)
             End If
 
 
@@ -63,10 +62,12 @@ Public Class WPFAddLoaded
             ' rest of the file as written.
             invocation21 = invocation21.WithAdditionalAnnotations(Formatter.Annotation)
 
-            ' The matched member must be a Visual Basic method block. Anything else makes
-            ' DirectCast throw InvalidCastException.
-            Dim block3 As MethodBlockSyntax = DirectCast(Mef, MethodBlockSyntax)
-            If block3.Statements.Any Then
+            ' A Visual Basic method block takes the call through its own syntax below; a C# method
+            ' takes it through the generator, ahead of its statements as well.
+            Dim block3 As MethodBlockSyntax = TryCast(Mef, MethodBlockSyntax)
+            If block3 Is Nothing Then
+                editor.ReplaceNode(Mef, generator.WithStatements(Mef, {invocation21}.Concat(generator.GetStatements(Mef))))
+            ElseIf block3.Statements.Any Then
 
                 ' The call goes ahead of the existing statements, so InitializeComponent runs
                 ' before the rest of the handler. An empty body takes the AddStatements path
