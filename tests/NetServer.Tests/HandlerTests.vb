@@ -80,8 +80,10 @@ Public Class HandlerTests
             "Form1.vb", "Public Class Form1" & vbLf & "End Class",
             "Form1.Designer.vb", "Partial Class Form1" & vbLf & "Inherits System.Windows.Forms.Form" & vbLf &
             "Private Sub InitializeComponent()" & vbLf & "Me.Button1 = New System.Windows.Forms.Button()" & vbLf & "Me.SuspendLayout()" & vbLf &
-            "Me.Button1.Text = ""你好""" & vbLf & "Me.ResumeLayout(False)" & vbLf & "End Sub" & vbLf &
-            "Friend WithEvents Button1 As System.Windows.Forms.Button" & vbLf & "End Class")
+            "Me.Button1.Text = ""你好""" & vbLf & "Label1.Text = ""你好吗""" & vbLf &
+            "Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1})" & vbLf & "Me.ResumeLayout(False)" & vbLf & "End Sub" & vbLf &
+            "Friend WithEvents Button1 As System.Windows.Forms.Button" & vbLf & "Friend WithEvents Label1 As System.Windows.Forms.Label" & vbLf &
+            "Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView" & vbLf & "Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn" & vbLf & "End Class")
         Module1.MConfig.FileCodeScan_WinLocal_EnabledCachSet = False
         NetServer.WinLocal.WinResxHandler.StartHandler()
         Dim VDir = Path.GetDirectoryName(VProj)
@@ -89,6 +91,9 @@ Public Class HandlerTests
         Dim VDesigner = File.ReadAllText(Path.Combine(VDir, "Form1.Designer.vb"))
         Assert.Contains("ComponentResourceManager(GetType(Form1))", VDesigner)
         Assert.DoesNotContain("""你好""", VDesigner)
+        ' A text set without Me is applied to its object; the designer's column list stays as written.
+        Assert.Contains("resources.ApplyResources(Label1, ""Label1"")", VDesigner)
+        Assert.Contains("{Me.Column1})", VDesigner)
     End Sub
 
     <Fact>
@@ -115,9 +120,35 @@ Public Class HandlerTests
         Dim VProj = NewProject("A.csproj", "<TargetFramework>net48</TargetFramework></PropertyGroup><ItemGroup><Reference Include=""System.Windows.Forms"" /><PackageReference Include=""Microsoft.NETFramework.ReferenceAssemblies.net48"" Version=""1.0.3"" /></ItemGroup><PropertyGroup>",
             "Form1.cs", "public partial class Form1 : System.Windows.Forms.Form { public Form1() { InitializeComponent(); } }",
             "Form1.Designer.cs", "partial class Form1 {" & vbLf & "private void InitializeComponent() {" & vbLf & "this.button1 = new System.Windows.Forms.Button();" & vbLf & "this.SuspendLayout();" & vbLf &
-            "this.button1.Text = ""你好"";" & vbLf & "this.ResumeLayout(false);" & vbLf & "}" & vbLf & "private System.Windows.Forms.Button button1;" & vbLf & "}")
+            "this.button1.Text = ""你好"";" & vbLf & "label1.Text = ""你好吗"";" & vbLf & "this.ResumeLayout(false);" & vbLf & "}" & vbLf &
+            "private System.Windows.Forms.Button button1;" & vbLf & "private System.Windows.Forms.Label label1;" & vbLf & "}")
         Module1.MConfig.FileCodeScan_WinLocal_EnabledCachSet = False
         NetServer.WinLocal.WinResxHandler.StartHandler()
         Assert.Contains("你好", File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), "form1.Designer.resx")))
+        Assert.Contains("resources.ApplyResources(label1, ""label1"");", File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), "Form1.Designer.cs")))
+    End Sub
+
+    <Fact>
+    Public Sub ShowLangReplacesOnlyTheAssignmentOfAnEarlierRun()
+        Dim VProj = NewProject("A.csproj", "<TargetFramework>net10.0</TargetFramework><OutputType>Exe</OutputType>",
+            "P.cs", "class P { static string ShowLang; static void Main() { System.Console.WriteLine(1); ShowLang = ""de""; } }")
+        Module1.MConfig.ProjectType = ProjectTypeEnum.WinForms
+        Module1.MConfig.ProjectLang = ProjectLangEnum.Charp
+        Module1.MConfig.ProjectSyn_IsSetShowLoangValue = "en"
+        SetDefaultShowLang.SetShowLang()
+        Dim VText = File.ReadAllText(Path.Combine(Path.GetDirectoryName(VProj), "P.cs"))
+        Assert.Contains("WriteLine(1)", VText)
+        Assert.Contains("ShowLang = ""en"";", VText)
+    End Sub
+
+    <Theory>
+    <InlineData("Visual Basic", "Class MainWindow" & vbLf & "Private Sub MainWindow_Loaded(sender As Object, e As Object)" & vbLf & "Dim a = 1" & vbLf & "End Sub" & vbLf & "End Class", "Me.InitializeComponent()")>
+    <InlineData("C#", "class MainWindow { void MainWindow_Loaded(object sender, object e) { int a = 1; } }", "this.InitializeComponent();")>
+    <InlineData("Visual Basic", "Class MainWindow" & vbLf & "Private Sub Button1_Loaded(sender As Object, e As Object)" & vbLf & "End Sub" & vbLf & "End Class", "Sub MainWindow_Loaded(")>
+    Public Sub WpfLoadedHandlerOfTheWindowCallsInitializeComponent(VLanguage As String, VCode As String, VExpected As String)
+        Dim VDoc = New Microsoft.CodeAnalysis.AdhocWorkspace().AddProject("P", VLanguage).AddDocument("MainWindow", VCode)
+        Module1.Mproject = VDoc.Project
+        Dim VText = WPFAddLoaded.EnsureLoadedEventAsync(VDoc, Nothing).GetTextAsync().Result.ToString()
+        Assert.Contains(VExpected, VText)
     End Sub
 End Class

@@ -382,7 +382,10 @@ Public Class WindowsVisitCharp : Inherits CSharpSyntaxRewriter
                                                                   String.Empty))
                                 Dim InsertValue = String.Format(Common.VClassFormat, ResxName, ResxName) & BaseCommon.GetFileCodeScan_NewRowStr()
                                 If IsMidClass = True Then
-                                    InsertValue = String.Format(Common.VClassMidFormat, ResxName, ResxName) & BaseCommon.GetFileCodeScan_NewRowStr()
+                                    ' The object is the path without its last member, e.g. label1 for
+                                    ' label1.Text, whose Text then comes from the resource "label1.Text".
+                                    Dim VObjectName = ResxName.Substring(0, ResxName.LastIndexOf(Common.VClassSplitStr))
+                                    InsertValue = String.Format(Common.VClassMidFormat, VObjectName, VObjectName) & BaseCommon.GetFileCodeScan_NewRowStr()
                                 End If
                                 VOpertion.Add(New FileTextEidt.ContentItem(FileTextEidt.ModeEnum.Add,
                                                                   Vs.GetLocation.SourceSpan.Start,

@@ -593,7 +593,10 @@ Public Class WindowsVisitVB
                                                        String.Empty))
                             Dim ReplaceStr = $"{VResxName} = resources.GetString(""{VResxName}"")" & BaseCommon.GetFileCodeScan_NewRowStr()
                             If tIsMedControl Then
-                                ReplaceStr = $"resources.ApplyResources({VResxName}, ""{VResxName}"")" & BaseCommon.GetFileCodeScan_NewRowStr()
+                                ' ApplyResources takes the object and its name, e.g. Button1 and
+                                ' "Button1", and then sets its Text from the resource "Button1.Text".
+                                Dim VObjectName = VResxName.Substring(0, VResxName.LastIndexOf("."c))
+                                ReplaceStr = $"resources.ApplyResources({VObjectName}, ""{VObjectName}"")" & BaseCommon.GetFileCodeScan_NewRowStr()
                             End If
                             VOpertion.Add(New FileTextEidt.ContentItem(
                                                        FileTextEidt.ModeEnum.Add,
@@ -621,7 +624,7 @@ Public Class WindowsVisitVB
                             If Not Common.RegexVerify(VEStr2, VRegex) Then
                                 Continue For
                             End If
-                            VEStr = String.Format("{0}.InitializeProperty(""{1}"",resources.GetString(""{1}""));", CtName, VEStr1) & BaseCommon.GetFileCodeScan_NewRowStr()
+                            VEStr = String.Format("{0}.InitializeProperty(""{1}"",resources.GetString(""{1}.Items""));", CtName, VEStr1) & BaseCommon.GetFileCodeScan_NewRowStr()
 
                             VOpertion.Add(New FileTextEidt.ContentItem(
                                                        FileTextEidt.ModeEnum.Remove,
@@ -643,6 +646,9 @@ Public Class WindowsVisitVB
                             Dim VGetStringLiteral As New VisualGetStringLiteral
                             ' Collects every string literal in the statement, in source order.
                             VGetStringLiteral.VisitExpressionStatement(col)
+                            ' A statement with no literal, such as the designer's list of column
+                            ' fields, has no text to localize and stays as written.
+                            If VGetStringLiteral.VList.Count = 0 Then Continue For
 
                             Dim ReplaceStr As String = String.Empty
                             Dim ResxKey = String.Empty
@@ -653,8 +659,8 @@ Public Class WindowsVisitVB
                                 ResxName = VColSl.GetFirstToken.ValueText
                                 ' Keys are numbered from the second literal on, e.g. DataGridView1
                                 ' with three literals gives Columns, Columns1 and Columns2, each
-                                ' followed by ."Text" with the quotes kept.
-                                ResxKey = $"{CtName}.Columns{IIf(FSno = 0, String.Empty, FSno.ToString)}.""Text"""
+                                ' followed by ".Text".
+                                ResxKey = $"{CtName}.Columns{IIf(FSno = 0, String.Empty, FSno.ToString)}.Text"
                                 FSno = FSno + 1
                                 ReplaceStr = ReplaceStr & String.Format("resources.GetString(""" & ResxKey & """)", New Object() {}) & ","
 
@@ -663,12 +669,10 @@ Public Class WindowsVisitVB
                                 ' is queued.
                                 VResxPropertyList.Add(ResxKey, ResxName)
                             Next
-                            ' With no literals, ReplaceStr is empty and the statement is still
-                            ' replaced by an AddRange with an empty initializer.
                             If ReplaceStr.EndsWith(",") Then
                                 ReplaceStr = ReplaceStr.Substring(0, ReplaceStr.Length - 1)
                             End If
-                            ReplaceStr = "Me." & CtName & ".Columns.AddRange(new System.Windows.Forms.DataGridViewColumn()" & "{" & ReplaceStr & "});"
+                            ReplaceStr = "Me." & CtName & ".Columns.AddRange(New System.Windows.Forms.DataGridViewColumn()" & " {" & ReplaceStr & "})"
 
                             VOpertion.Add(New FileTextEidt.ContentItem(
                                                        FileTextEidt.ModeEnum.Remove,
