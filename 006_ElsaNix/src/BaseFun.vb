@@ -11,8 +11,13 @@ Public Class BaseFun
         Public XmlNodeListCount As Integer = 0
         Public ThNodeList As List(Of WindowsForms_ThXmlNode) = Nothing
     End Class
+    <Serializable()>
     Public Class WindowsForms_ThXmlNode
         Public FilePath As String = String.Empty
+        ''' <summary>
+        ''' An XML node cannot be serialized, so copies made by CopyWorkTaskInfo carry Nothing here.
+        ''' </summary>
+        <NonSerialized()>
         Public XmlNode As Xml.XmlNode = Nothing
         Public XmlNodeInnerText As String = String.Empty
         Public VSourcesLang As String = String.Empty

@@ -47,6 +47,7 @@ Partial Public Class BaseTaske
         Public Result As ResultEnum = ResultEnum.None
     End Class
 
+    <Serializable()>
     Public Class TaskItemInfo
         Public ClientResult As New ElsaNix.Client.ThResult
         Public ThXmlNode As BaseFun.WindowsForms_ThXmlNode = Nothing

@@ -32,4 +32,12 @@ Public Class TranslateJobTests
         Assert.Equal(23, bars.VWidgetView.Rows.Count)
         Assert.Equal(23 * 43, bars.VXtraUserControl.Height)
     End Sub
+
+    <Fact>
+    Public Sub AWorkTaskIsCopiedWithItsTextItem()
+        Dim node As New BaseFun.WindowsForms_ThXmlNode With {.VTagLang = "de", .XmlNode = New Xml.XmlDocument().CreateElement("data")}
+        Dim task As New BaseTaske.WorkTask With {.TaskItem = New BaseTaske.TaskItemInfo With {.ThXmlNode = node}}
+        Dim copy = CType(GetType(BaseTaske).GetMethod("CopyWorkTaskInfo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(New BaseTaske, {task}), BaseTaske.WorkTask)
+        Assert.Equal("de", copy.TaskItem.ThXmlNode.VTagLang)
+    End Sub
 End Class
