@@ -40,8 +40,11 @@ Namespace QT.DevExpress_
                 ' RegRed falls back to this index when no value is stored, so it is updated
                 ' together with the saved value.
                 DefaultSkinIndex = TempSkinIndex
-                RegSet(TempSkinIndex)
                 Dim SkinName As String = SkinManager.Default.Skins(TempSkinIndex).SkinName
+                ' Stored as the skin's place in VSkinArray, which the combo and SetSkin() read; a
+                ' skin outside it keeps its full-list index, which the constructor reads. An index
+                ' outside the list throws above and stores nothing.
+                RegSet(If(VSkinArray.Contains(SkinName), Array.IndexOf(VSkinArray, SkinName), TempSkinIndex))
                 UserLookAndFeel.Default.SetSkinStyle(SkinName)
 
             Catch EX As Exception
