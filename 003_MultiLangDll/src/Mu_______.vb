@@ -47,8 +47,9 @@ Public Module StringExtensions
     ''' 3，Alt+Q 查看快速操作列表  
     ''' </remarks>
     <System.Runtime.CompilerServices.Extension()>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Function Mu(ByVal aStrin As String) As String
-        Return QtLang.F(aStrin)
+        Return QtLang.CommonGetResource(aStrin, "", System.Reflection.Assembly.GetCallingAssembly)
     End Function
     ''' <summary>
     ''' 将字符串扩展语言，例如：Label9.Text = "Label9".Mu("Label9_HeaderText")
@@ -62,8 +63,9 @@ Public Module StringExtensions
     ''' 3，Alt+Q 查看快速操作列表  
     ''' </remarks>
     <System.Runtime.CompilerServices.Extension()>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Function Mu(ByVal aStrin As String, ByVal DataId As String) As String
-        Return QtLang.F(aStrin, DataId)
+        Return QtLang.CommonGetResource(aStrin, DataId, System.Reflection.Assembly.GetCallingAssembly)
     End Function
     ''' <summary>
     ''' 不需要翻译的浮动于Mu上

@@ -942,19 +942,22 @@ Public Class QtLang
     ''' </summary>
     ''' <param name="VContent">文本</param>
     ''' <returns></returns>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Shared Function F(ByVal VContent As String) As String
         ' Translation is keyed by the text's hash, so the exact text passed in, including
-        ' spaces and case, must match the text the resources were built from.
-        Return CommonGetResource(VContent)
+        ' spaces and case, must match the text the resources were built from. The caller's
+        ' assembly is taken here, where it is still the program's, not this library.
+        Return CommonGetResource(VContent, "", Assembly.GetCallingAssembly)
     End Function
     ''' <summary>
     ''' 获取多语言文本
     ''' </summary>
     ''' <param name="VContent">文本</param>
     ''' <returns></returns>
+    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Shared Function F(VContent As String, DataId As String) As String
         ' A non-blank DataId replaces the hash as the resource key.
-        Return CommonGetResource(VContent, DataId)
+        Return CommonGetResource(VContent, DataId, Assembly.GetCallingAssembly)
     End Function
     ''' <summary>
     ''' 获取多语言文本内容
@@ -962,7 +965,7 @@ Public Class QtLang
     ''' <param name="VContent">文本内容</param>
     ''' <param name="DataId">数据唯一标识</param>
     ''' <returns></returns>
-    Friend Shared Function CommonGetResource(VContent As String, Optional DataId As String = "") As String
+    Friend Shared Function CommonGetResource(VContent As String, DataId As String, VCallingAssembly As Assembly) As String
         Try
 
             ' Empty, Nothing or all-blank text returns "", not VContent, and no hash is
@@ -997,9 +1000,9 @@ Public Class QtLang
 
             Dim pShow As String = Thread.CurrentThread.CurrentUICulture.Name
             ' GetEntryAssembly returns Nothing when no managed entry point exists, for example
-            ' under ASP.NET hosting. The calling assembly is used in that case.
+            ' under ASP.NET hosting. The assembly that called F or Mu is used in that case.
             Dim ValiAsm As Assembly = Assembly.GetEntryAssembly '启动应用程序（入口文件 这个地方会导致vb框应用，运行时没有返回入口应用集，而是运行目录.net 运行时
-            If IsNothing(ValiAsm) Then ValiAsm = Assembly.GetCallingAssembly '为空时，表示为asp.net iis部署 
+            If IsNothing(ValiAsm) Then ValiAsm = VCallingAssembly '为空时，表示为asp.net iis部署 
             Dim _Location As String = ValiAsm.Location
 
             Dim _directory As String = Path.GetDirectoryName(_Location)
@@ -1072,10 +1075,10 @@ Public Class QtLang
 
                 End If
             End If
-            ' This block always runs. From here the name, directory and paths come from
-            ' Assembly.GetCallingAssembly instead of the entry assembly.
+            ' This block always runs. From here the name, directory and paths come from the
+            ' assembly that called F or Mu instead of the entry assembly.
             If True Then
-                ValiAsm = Assembly.GetCallingAssembly '为空时，表示为asp.net iis部署 
+                ValiAsm = VCallingAssembly '为空时，表示为asp.net iis部署 
                 _Location = ValiAsm.Location
                 _directory = Path.GetDirectoryName(_Location)
                 _AssemblyName = ValiAsm.GetName.Name
