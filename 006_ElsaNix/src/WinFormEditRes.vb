@@ -503,7 +503,6 @@ Public Class WinFormEditRes
             End If
 
             '保存替换文件
-            Dim VXmlNodelist As XmlNodeList = VXmlDoc.DocumentElement.GetElementsByTagName("data")
             ' The data elements loaded into Vlist are removed; entries the load skipped, header and
             ' other non-data nodes stay as loaded.
             For Each VNode As XmlNode In VListNodes
